@@ -175,12 +175,12 @@ Public Class CR1Ph30Plugin
             bolIsChanged = True
         End If
 
-        objLoadConfigAcount = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Account)
+        objLoadConfigAcount = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.UserAuth)
         ' A function is stamped only when DoLoad is set and it came from the device or the data is
         ' managed locally.
         If objLoadConfigAcount.DoLoad Then
             If objLoadConfigAcount.LoadOption = ELoadOption.Device OrElse objDeviceManagementInfo.IsLocalFileManagement = True Then
-                objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Account).LastAccessDate = current
+                objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.UserAuth).LastAccessDate = current
                 bolIsChanged = True
             End If
         End If
@@ -193,10 +193,10 @@ Public Class CR1Ph30Plugin
             End If
         End If
 
-        objLoadConfigAbbr = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Administration)
+        objLoadConfigAbbr = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Admin)
         If objLoadConfigAbbr.DoLoad Then
             If objLoadConfigAbbr.LoadOption = ELoadOption.Device OrElse objDeviceManagementInfo.IsLocalFileManagement = True Then
-                objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Administration).LastAccessDate = current
+                objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Admin).LastAccessDate = current
             End If
         End If
 

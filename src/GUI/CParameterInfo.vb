@@ -1843,7 +1843,7 @@ Public Class CParameterInfo
         ' parameter. Otherwise it is forced to NoEditData, which counts as neither edited nor in
         ' error.
         Dim enmAdminType As Device.Common.CEnumDefine.EEditFlag
-        If myDeviceManagementInfo.LoadConfigList.ItemByFunction(InterfaceDefine.CEnumDefine.EFunction.AdminSetting).DoLoad = True Then
+        If myDeviceManagementInfo.LoadConfigList.ItemByFunction(InterfaceDefine.CEnumDefine.EFunction.Admin).DoLoad = True Then
             UpdateAdminTree(enmAdminType)
         Else
             enmAdminType = Device.Common.CEnumDefine.EEditFlag.NoEditData

@@ -233,11 +233,11 @@ Namespace MainControl
                 '++ Address.Abbr ++'
                 For index As Integer = 1 To 2000
 
-                    Dim abbr_ As New CAbbr
+                    Dim abbr_ As New Device.Address.CAbbr
                     ' "D3" sets a minimum width of three digits: 7 gives "007", and 2000 gives
                     ' "2000". Group and program key numbers use the same format.
                     abbr_.AbbrNo = index.ToString("D3")
-                    abbr_.EditFlag = CEnumDefine.EEditFlag.EmptyData
+                    abbr_.EditFlag = CEnumDefine.EEditFlag.NonData
                     .AbbrCollection.Add(abbr_.Copy)
 
                 Next
@@ -245,17 +245,17 @@ Namespace MainControl
                 '++ Address.Group Abbr ++'
 
                 For index As Integer = 1 To 100
-                    Dim groupAbbr As New CGroupAbbr
+                    Dim groupAbbr As New Device.Address.CGroupAbbr
                     groupAbbr.GroupAbbrNo = index.ToString("D3")
-                    groupAbbr.EditFlag = CEnumDefine.EEditFlag.EmptyData
+                    groupAbbr.EditFlag = CEnumDefine.EEditFlag.NonData
                     .GroupAbbrCollection.Add(groupAbbr.Copy)
                 Next
 
                 '++ Address.Program Key ++'
                 For index As Integer = 1 To 400
-                    Dim programKey As New CProgramKey
+                    Dim programKey As New Device.Address.CProgramKey
                     programKey.KeyNo = index.ToString("D3")
-                    programKey.EditFlag = CEnumDefine.EEditFlag.EmptyData
+                    programKey.EditFlag = CEnumDefine.EEditFlag.NonData
                     .ProgramKeyCollection.Add(programKey.Copy)
                 Next
 
@@ -726,7 +726,7 @@ Namespace MainControl
                 Select Case abbr.EditFlag
                     ' Only new and updated entries are checked for a missing box. Deleted and
                     ' empty ones are skipped here.
-                    Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData
+                    Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData
 
                         ' A new public box is made only when the send mode is "Box" and no BoxID
                         ' is set yet. An entry that already has a BoxID keeps it, and nothing is
@@ -757,7 +757,7 @@ Namespace MainControl
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
                 Dim pk = _Device.DeviceData.Address.ProgramKeyCollection.Item(i)
                 Select Case pk.EditFlag
-                    Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData
+                    Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData
 
                         ' Program keys follow the same rule as address entries: a blank BoxID in
                         ' "Box" mode gets a new public box.
@@ -781,9 +781,9 @@ Namespace MainControl
             For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
                 Dim abbr = _Device.DeviceData.Address.AbbrCollection.Item(i)
                 Select Case abbr.EditFlag
-                    Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData
+                    Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData
                         'データの存在の確認
-                        abbr.EditFlag = CEnumDefine.EEditFlag.SearchAndSave
+                        abbr.EditFlag = CEnumDefine.EEditFlag.NoEditData
                         ' The entry's SMB data is updated after its flag changes, and only for new
                         ' and updated entries.
                         Call CAddressSetting.UpdateSmbData(abbr.SendConfiguration.AddressInfo)
@@ -791,9 +791,9 @@ Namespace MainControl
                         ' A deleted entry is replaced by a blank CAbbr that keeps only AbbrNo. The
                         ' slot stays in the collection, so the count and the numbering of the
                         ' other slots do not change.
-                        Dim newAbbr As New CAbbr
+                        Dim newAbbr As New Device.Address.CAbbr
                         newAbbr.AbbrNo = abbr.AbbrNo
-                        newAbbr.EditFlag = CEnumDefine.EEditFlag.EmptyData
+                        newAbbr.EditFlag = CEnumDefine.EEditFlag.NonData
                         abbr = newAbbr
                 End Select
                 _Device.DeviceData.Address.AbbrCollection.Item(i) = abbr
@@ -802,15 +802,15 @@ Namespace MainControl
             For i As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
                 Dim group = _Device.DeviceData.Address.GroupAbbrCollection.Item(i)
                 Select Case group.EditFlag
-                    Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData
+                    Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData
                         '登録
-                        group.EditFlag = CEnumDefine.EEditFlag.SearchAndSave
+                        group.EditFlag = CEnumDefine.EEditFlag.NoEditData
                     Case CEnumDefine.EEditFlag.DeleteData
                         ' As with the address book, a deleted group leaves a blank slot that keeps
                         ' its GroupAbbrNo, rather than being removed.
-                        Dim newGroup As New CGroupAbbr
+                        Dim newGroup As New Device.Address.CGroupAbbr
                         newGroup.GroupAbbrNo = group.GroupAbbrNo
-                        newGroup.EditFlag = CEnumDefine.EEditFlag.EmptyData
+                        newGroup.EditFlag = CEnumDefine.EEditFlag.NonData
                         group = newGroup
                 End Select
                 _Device.DeviceData.Address.GroupAbbrCollection.Item(i) = group
@@ -819,16 +819,16 @@ Namespace MainControl
             For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
                 Dim pk = _Device.DeviceData.Address.ProgramKeyCollection.Item(i)
                 Select Case pk.EditFlag
-                    Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData
+                    Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData
                         'データの存在の確認
-                        pk.EditFlag = CEnumDefine.EEditFlag.SearchAndSave
+                        pk.EditFlag = CEnumDefine.EEditFlag.NoEditData
                         Call CAddressSetting.UpdateSmbData(pk.SendConfiguration.AddressInfo)
                     Case CEnumDefine.EEditFlag.DeleteData
                         ' A deleted program key becomes a blank slot that keeps KeyNo, so the slot
                         ' count stays fixed.
-                        Dim newPk As New CProgramKey
+                        Dim newPk As New Device.Address.CProgramKey
                         newPk.KeyNo = pk.KeyNo
-                        newPk.EditFlag = CEnumDefine.EEditFlag.EmptyData
+                        newPk.EditFlag = CEnumDefine.EEditFlag.NonData
                         pk = newPk
                 End Select
                 _Device.DeviceData.Address.ProgramKeyCollection.Item(i) = pk
@@ -837,52 +837,52 @@ Namespace MainControl
             With _Device.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
                 For i As Integer = 0 To .SubjectSettingList.Count - 1
                     Select Case .SubjectSettingList.Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData
-                            .SubjectSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.SearchAndSave
+                        Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData
+                            .SubjectSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.NoEditData
                         Case CEnumDefine.EEditFlag.DeleteData
                             ' Only the subject setting also sets Entry to False before ClearData.
                             ' The content, prefix and suffix settings just clear and are flagged
-                            ' EmptyData.
+                            ' NonData.
                             .SubjectSettingList.Item(i).Entry = Boolean.FalseString
                             .SubjectSettingList.Item(i).ClearData()
-                            .SubjectSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.EmptyData
+                            .SubjectSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.NonData
                     End Select
                 Next
                 For i As Integer = 0 To .ContentSettingList.Count - 1
                     Select Case .ContentSettingList.Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData
-                            .ContentSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.SearchAndSave
+                        Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData
+                            .ContentSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.NoEditData
                         Case CEnumDefine.EEditFlag.DeleteData
                             .ContentSettingList.Item(i).ClearData()
-                            .ContentSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.EmptyData
+                            .ContentSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.NonData
                     End Select
                 Next
                 For i As Integer = 0 To .PrefixSettingList.Count - 1
                     Select Case .PrefixSettingList.Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData
-                            .PrefixSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.SearchAndSave
+                        Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData
+                            .PrefixSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.NoEditData
                         Case CEnumDefine.EEditFlag.DeleteData
                             .PrefixSettingList.Item(i).ClearData()
-                            .PrefixSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.EmptyData
+                            .PrefixSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.NonData
                     End Select
                 Next
                 For i As Integer = 0 To .SuffixSettingList.Count - 1
                     Select Case .SuffixSettingList.Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData
-                            .SuffixSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.SearchAndSave
+                        Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData
+                            .SuffixSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.NoEditData
                         Case CEnumDefine.EEditFlag.DeleteData
                             .SuffixSettingList.Item(i).ClearData()
-                            .SuffixSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.EmptyData
+                            .SuffixSettingList.Item(i).EditFlag = CEnumDefine.EEditFlag.NonData
                     End Select
                 Next
             End With
 
             '== 認証 ==
             'Server設定
-            Call CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
+            Call Utility.CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
 
             ' Auth Setting
-            _Device.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.SearchAndSave
+            _Device.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.NoEditData
 
             ' 削除されるユーザーは直ぐに削除する.
             For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
@@ -908,7 +908,7 @@ Namespace MainControl
                 For index As Integer = 0 To _Device.DeviceData.Authentication.UserCollection.Count - 1
                     Dim user As CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(index)
                     Select Case user.EditFlag
-                        Case CEnumDefine.EEditFlag.NewData
+                        Case CEnumDefine.EEditFlag.CreateData
                             Dim boxInfo As New CBoxInfo
                             ' The private box is named after the user's renumbered AuthNo and
                             ' owned by that user's UserName.
@@ -925,10 +925,10 @@ Namespace MainControl
             For index As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 Dim user As CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(index)
                 Select Case user.EditFlag
-                    ' SearchAndSave is listed too, so users already in that state keep it. Deleted
+                    ' NoEditData is listed too, so users already in that state keep it. Deleted
                     ' users are gone by this point. Any other flag is left as it is.
-                    Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData, CEnumDefine.EEditFlag.SearchAndSave
-                        user.EditFlag = CEnumDefine.EEditFlag.SearchAndSave
+                    Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData, CEnumDefine.EEditFlag.NoEditData
+                        user.EditFlag = CEnumDefine.EEditFlag.NoEditData
                 End Select
                 _Device.DeviceData.Authentication.UserCollection.Item(index) = user
             Next
@@ -946,8 +946,8 @@ Namespace MainControl
                 Dim track As CTrackInfo
                 track = _Device.DeviceData.Authentication.TrackCollection.Item(i)
                 Select Case track.EditFlag
-                    Case CEnumDefine.EEditFlag.NewData, CEnumDefine.EEditFlag.UpdateData, CEnumDefine.EEditFlag.SearchAndSave
-                        track.EditFlag = CEnumDefine.EEditFlag.SearchAndSave
+                    Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData, CEnumDefine.EEditFlag.NoEditData
+                        track.EditFlag = CEnumDefine.EEditFlag.NoEditData
                 End Select
                 _Device.DeviceData.Authentication.TrackCollection.Item(i) = track
             Next

@@ -159,7 +159,7 @@ Namespace MainControl
 		End Function
 
 		''' <summary>
-		''' Marks every named address, group, program key, track and user entry as WriteCheck.
+		''' Marks every named address, group, program key, track and user entry as UpdateData.
 		''' Entries with an empty name keep their current flag.
 		''' </summary>
 		Private Sub SetEditFlag()
@@ -168,35 +168,35 @@ Namespace MainControl
 			For Each objTemp In m_Device.DeviceData.Address.AbbrCollection
 				With CType(objTemp, CAbbr)
 					If .Name <> "" Then
-						.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.WriteCheck
+						.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData
 					End If
 				End With
 			Next
 			For Each objTemp In m_Device.DeviceData.Address.GroupAbbrCollection
 				With CType(objTemp, CGroupAbbr)
 					If .Name <> "" Then
-						.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.WriteCheck
+						.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData
 					End If
 				End With
 			Next
 			For Each objTemp In m_Device.DeviceData.Address.ProgramKeyCollection
 				With CType(objTemp, CProgramKey)
 					If .Name <> "" Then
-						.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.WriteCheck
+						.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData
 					End If
 				End With
 			Next
 			For Each objTemp In m_Device.DeviceData.Authentication.TrackCollection
 				With CType(objTemp, CTrackInfo)
 					If .TrackSetting.TrackName <> "" Then
-                        .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.WriteCheck
+                        .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData
 					End If
 				End With
 			Next
 			For Each objTemp In m_Device.DeviceData.Authentication.UserCollection
 				With CType(objTemp, CUserInfo)
 					If .AuthUserSetting.UserName <> "" Then
-						.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.WriteCheck
+						.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData
 					End If
 				End With
 			Next

@@ -146,7 +146,7 @@ Namespace MainControl
 		''' <param name="targetData">CDeviceData</param>
 		''' <remarks></remarks>
 		Private Sub preConvertData(ByVal targetData As CDeviceData)
-			' Refreshes shared-folder sending data before a write. Only Changed and NotChanged
+			' Refreshes shared-folder sending data before a write. Only UpdateData and NoEditData
 			' entries are refreshed, and entries with any other flag pass through untouched.
 			Dim addrAbbrEditFlag As DataObjectV23.Device.Common.CEnumDefine.EEditFlag
 			Dim programKeyEditFlag As DataObjectV23.Device.Common.CEnumDefine.EEditFlag
@@ -154,21 +154,21 @@ Namespace MainControl
 			For iCount As Integer = 0 To targetData.Address.AbbrCollection.Count - 1
 				addrAbbrEditFlag = targetData.Address.AbbrCollection.Item(iCount).EditFlag
 				' Unchanged entries are refreshed too, not only edited ones.
-				If addrAbbrEditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Changed OrElse addrAbbrEditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotChanged Then
+				If addrAbbrEditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData OrElse addrAbbrEditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData Then
 					Utility.CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection.Item(iCount).SendConfiguration.AddressInfo)
 				End If
 			Next
 
 			For iCount As Integer = 0 To targetData.Address.ProgramKeyCollection.Count - 1
 				programKeyEditFlag = targetData.Address.ProgramKeyCollection.Item(iCount).EditFlag
-				If programKeyEditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Changed OrElse programKeyEditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotChanged Then
+				If programKeyEditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData OrElse programKeyEditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData Then
 					Utility.CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection.Item(iCount).SendConfiguration.AddressInfo)
 				End If
 			Next
 
             ' Unlike the address entries, the auth setting is refreshed only when it is
-            ' NotChanged. A Changed auth setting is written as it stands.
-            If targetData.Authentication.AuthSetting.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotChanged Then
+            ' NoEditData. An UpdateData auth setting is written as it stands.
+            If targetData.Authentication.AuthSetting.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData Then
                 Utility.CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
             End If
 

@@ -17,7 +17,7 @@ Imports DRADEVIO.bt.psa.v2.DataObjectV23
 
 Namespace Utility
   Public Class CAbbr
-    Inherits MainControl.CommonBase
+    Inherits CommonBase
 
     '引数の略名をチェック 20140819
     Public Shared Function Validator(ByVal objAbbr As DataObjectV23.Device.Address.CAbbr, ByRef strErrorResource As String, ByVal strUseBoxID As String) As Boolean
@@ -56,11 +56,11 @@ Namespace Utility
       Dim errorResource As String = ""
       For Each objAbbr As DataObjectV23.Device.Address.CAbbr In objAbbrCollection
         With objAbbr
-          ' Only slots holding an entry are checked. Failures are marked ImportError, and
+          ' Only slots holding an entry are checked. Failures are marked OnError, and
           ' Validator clears the reused error string on each call.
           If (.IsEntry) Then
             If Validator(objAbbr, errorResource, sUseBoxID) = False Then
-              .EditFlag = CEnumDefine.EEditFlag.ImportError
+              .EditFlag = CEnumDefine.EEditFlag.OnError
             End If
           End If
         End With
@@ -141,9 +141,9 @@ Namespace Utility
       intErrorCount = 0
       For Each objAbbr As DataObjectV23.Device.Address.CAbbr In objAbbrCollection
         Select Case objAbbr.EditFlag
-          ' Only None, Edit and Error count as entries. Every other flag, such as Add, counts as
+          ' Only NoEditData, CreateData, UpdateData and OnError count as entries. Every other flag, such as NonData, counts as
           ' empty. For example, 100 slots with 30 such entries gives 70 empty.
-          Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Edit, CEnumDefine.EEditFlag.Error
+          Case CEnumDefine.EEditFlag.NoEditData, CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData, CEnumDefine.EEditFlag.OnError
             intEntryCount += 1
         End Select
       Next
@@ -211,7 +211,7 @@ Namespace Utility
       For FromIndex = 0 To objFromData.Count - 1
         For ToIndex = intEditStartRow To objToData.Count - 1
 
-          If objToData(ToIndex).EditFlag = CEnumDefine.EEditFlag.Add Then
+          If objToData(ToIndex).EditFlag = CEnumDefine.EEditFlag.NonData Then
             '各項目を設定
             objFromData(FromIndex).EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Edit
             objFromData(FromIndex).AbbrNo = objToData(ToIndex).AbbrNo
@@ -322,7 +322,7 @@ Namespace Utility
                 objMyAbbr = objClipAbbr.Copy
               End If
 
-            Case CEnumDefine.SendModeType.IPFax
+            Case CEnumDefine.SendModeType.IPAddressFax
               If objParameterInfo.IsSupportIPAddressFax(objMyDeviceInfo) Then
                 objMyAbbr = objClipAbbr.Copy
               End If
@@ -353,7 +353,7 @@ Namespace Utility
       Dim eEditSendgroupType As CEnumDefine.SendGroupType = GetSendGroupType(objEditAbbr.SendConfiguration.AddressInfo.SendMode)
 
       ' New entries are not yet linked anywhere, so no prompt is needed.
-      If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.Add Then Return DialogResult.OK
+      If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.NonData Then Return DialogResult.OK
       If eEditSendgroupType = eOriginalSendgroupType Then Return DialogResult.OK
 
       Dim lngAbbrCount As Integer
@@ -368,8 +368,8 @@ Namespace Utility
       For Each objGroup As DataObjectV23.Device.Address.CGroupAbbr In objGroupAbbrCollection
         With objGroup
           If .IsEntry Or .IsError Then
-            ' A Both type fits every group, so nothing is unlinked.
-            If eEditSendgroupType <> CEnumDefine.SendGroupType.Both Then
+            ' A DoNotCare type fits every group, so nothing is unlinked.
+            If eEditSendgroupType <> CEnumDefine.SendGroupType.DoNotCare Then
               If .WhatIsMySendGroup() <> eEditSendgroupType Then
                 lngNewNo = -1
                 lngAbbrCount = .AbbrNoList.Count
@@ -383,7 +383,7 @@ Namespace Utility
                   .AbbrNoList.RemoveAt(lngNewNo)
                   ' Removing the entry may clear the cause of the group's error, so the flag is
                   ' reset.
-                  If .EditFlag = CEnumDefine.EEditFlag.Error Then .EditFlag = CEnumDefine.EEditFlag.None
+                  If .EditFlag = CEnumDefine.EEditFlag.OnError Then .EditFlag = CEnumDefine.EEditFlag.NoEditData
                   lngAbbrCount -= 1
                 End If
 
@@ -404,7 +404,7 @@ Namespace Utility
       For Each objProgramKey As DataObjectV23.Device.Address.CProgramKey In objProgramKeyCollection
         With objProgramKey
           If .IsEntry Or .IsError Then
-            If eEditSendgroupType <> CEnumDefine.SendGroupType.Both Then
+            If eEditSendgroupType <> CEnumDefine.SendGroupType.DoNotCare Then
               If .WhatIsMySendGroup() <> eEditSendgroupType Then
                 ' Only keys that dial a speed-dial entry directly are checked against this entry's
                 ' number.
@@ -433,27 +433,27 @@ Namespace Utility
 
       Select Case strSendMode
         Case "Email"
-          Return CEnumDefine.SendGroupType.Both
+          Return CEnumDefine.SendGroupType.DoNotCare
         Case "Ftp"
-          Return CEnumDefine.SendGroupType.Folder
+          Return CEnumDefine.SendGroupType.Scan
         Case "Smb"
-          Return CEnumDefine.SendGroupType.Folder
+          Return CEnumDefine.SendGroupType.Scan
         Case "Fax"
           Return CEnumDefine.SendGroupType.FAX
         Case "Box"
-          Return CEnumDefine.SendGroupType.Both
+          Return CEnumDefine.SendGroupType.DoNotCare
         Case "Ifax"
-          Return CEnumDefine.SendGroupType.Both
+          Return CEnumDefine.SendGroupType.DoNotCare
         Case "Abbr"
-          Return CEnumDefine.SendGroupType.Both
+          Return CEnumDefine.SendGroupType.DoNotCare
         Case "GroupAbbr"
-          Return CEnumDefine.SendGroupType.Both
+          Return CEnumDefine.SendGroupType.DoNotCare
         Case "UniversalSend"
-          Return CEnumDefine.SendGroupType.Both
+          Return CEnumDefine.SendGroupType.DoNotCare
         Case "None"
-          Return CEnumDefine.SendGroupType.Both
+          Return CEnumDefine.SendGroupType.DoNotCare
         Case ""
-          Return CEnumDefine.SendGroupType.Both
+          Return CEnumDefine.SendGroupType.DoNotCare
         Case "SipFax"
         Case "IPAddressFax"
       End Select
@@ -487,7 +487,7 @@ Namespace Utility
 
 
     ''' <summary>
-    ''' Fills target slots flagged Add, in order, from intEditStartRow onward. Returns how many
+    ''' Fills target slots flagged NonData, in order, from intEditStartRow onward. Returns how many
     ''' source entries were placed, which is less than the source count when free slots run out.
     ''' </summary>
     Public Shared Function AddressAbbr(ByVal objFromData As CAbbrCollection, ByVal objToData As CAbbrCollection, ByVal intEditStartRow As Integer) As Integer
@@ -497,14 +497,14 @@ Namespace Utility
       For FromIndex = 0 To objFromData.Count - 1
         For ToIndex = intEditStartRow To objToData.Count - 1
 
-          If objToData(ToIndex).EditFlag = CEnumDefine.EEditFlag.Add Then
+          If objToData(ToIndex).EditFlag = CEnumDefine.EEditFlag.NonData Then
             '各項目を設定
-            objFromData(FromIndex).EditFlag = CEnumDefine.EEditFlag.Edit
+            objFromData(FromIndex).EditFlag = CEnumDefine.EEditFlag.CreateData
             objFromData(FromIndex).AbbrNo = objToData(ToIndex).AbbrNo
             objToData(ToIndex) = objFromData(FromIndex)
 
             ' Moving the start row past the slot just filled stops the next source entry from
-            ' landing in the same slot. For example, start row 5 with slots 5 and 7 flagged Add
+            ' landing in the same slot. For example, start row 5 with slots 5 and 7 flagged NonData
             ' and three sources: the first goes to 5, the second to 7, the third is skipped, and 2
             ' is returned.
             intEditStartRow = ToIndex + 1

@@ -16,7 +16,7 @@ Namespace Utility
 
         Private Shared Sub AllClearAbbr(ByVal objAbbrCollection As CAbbrCollection, ByVal objAbbrOriginalCollection As CAbbrCollection)
             Dim i As Integer = 0
-            For Each objItem As CAbbr In objAbbrCollection
+            For Each objItem As Address.CAbbr In objAbbrCollection
                 With objItem
                     If .IsError Then
                         ' EditFlag is assigned after SetDefault, so the flag set below is always
@@ -25,21 +25,21 @@ Namespace Utility
                         ' The original collection is read by position, so it must list the same
                         ' items in the same order and be at least as long as the edited one.
                         If objAbbrOriginalCollection(i).IsEntry Then
-                            ' An errored item is sent as a change if the original slot held an
-                            ' entry, otherwise as an addition.
-                            .EditFlag = EEditFlag.Modify
+                            ' An errored item is marked for deletion if the original slot held an
+                            ' entry, otherwise it becomes an empty slot.
+                            .EditFlag = EEditFlag.DeleteData
                         Else
-                            .EditFlag = EEditFlag.Add
+                            .EditFlag = EEditFlag.NonData
                         End If
                     ElseIf .IsEntry Then
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case EEditFlag.Delete
-                                ' An entry still present but flagged for deletion is sent as an
-                                ' addition instead.
-                                .EditFlag = EEditFlag.Add
+                            Case EEditFlag.CreateData
+                                ' A new entry, not on the device yet, just becomes an empty slot;
+                                ' any other entry is marked for deletion.
+                                .EditFlag = EEditFlag.NonData
                             Case Else
-                                .EditFlag = EEditFlag.Modify
+                                .EditFlag = EEditFlag.DeleteData
                         End Select
                     End If
                 End With
@@ -51,22 +51,22 @@ Namespace Utility
 
         Private Shared Sub AllClearGroupAbbr(ByVal objGroupAbbrCollection As CGroupAbbrCollection, ByVal objGroupAbbrOriginalCollection As CGroupAbbrCollection)
             Dim i As Integer = 0
-            For Each objItem As CGroupAbbr In objGroupAbbrCollection
+            For Each objItem As Address.CGroupAbbr In objGroupAbbrCollection
                 With objItem
                     If .IsError Then
                         .SetDefault(False)
                         If objGroupAbbrOriginalCollection(i).IsEntry Then
-                            .EditFlag = EEditFlag.Modify
+                            .EditFlag = EEditFlag.DeleteData
                         Else
-                            .EditFlag = EEditFlag.Add
+                            .EditFlag = EEditFlag.NonData
                         End If
                     ElseIf .IsEntry Then
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case EEditFlag.Delete
-                                .EditFlag = EEditFlag.Add
+                            Case EEditFlag.CreateData
+                                .EditFlag = EEditFlag.NonData
                             Case Else
-                                .EditFlag = EEditFlag.Modify
+                                .EditFlag = EEditFlag.DeleteData
                         End Select
                     End If
                 End With
@@ -76,22 +76,22 @@ Namespace Utility
 
         Private Shared Sub AllClearProgramKey(ByVal objProgramKeyCollection As CProgramKeyCollection, ByVal objProgramKeyOriginalCollection As CProgramKeyCollection)
             Dim i As Integer = 0
-            For Each objItem As CProgramKey In objProgramKeyCollection
+            For Each objItem As Address.CProgramKey In objProgramKeyCollection
                 With objItem
                     If .IsError Then
                         .SetDefault(False)
                         If objProgramKeyOriginalCollection(i).IsEntry Then
-                            .EditFlag = EEditFlag.Modify
+                            .EditFlag = EEditFlag.DeleteData
                         Else
-                            .EditFlag = EEditFlag.Add
+                            .EditFlag = EEditFlag.NonData
                         End If
                     ElseIf .IsEntry Then
                         .SetDefault(False)
                         Select Case .EditFlag
-                            Case EEditFlag.Delete
-                                .EditFlag = EEditFlag.Add
+                            Case EEditFlag.CreateData
+                                .EditFlag = EEditFlag.NonData
                             Case Else
-                                .EditFlag = EEditFlag.Modify
+                                .EditFlag = EEditFlag.DeleteData
                         End Select
                     End If
                 End With

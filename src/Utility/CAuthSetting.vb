@@ -66,7 +66,7 @@ Namespace Utility
 			' details go to the two lists instead.
 			If Not SecurityValidator(objAuthSetting, objSecurity, strSecurityErrorResourceList, objSecurityErrorItemList) Then
 				'エラーが発生した場合
-				objAuthSetting.EditFlag = CEnumDefine.EEditFlag.ErrorEdited '変更ありでエラー
+				objAuthSetting.EditFlag = CEnumDefine.EEditFlag.OnError '変更ありでエラー
 				Return False
 			End If
 

@@ -35,8 +35,8 @@ Namespace Utility
 
 
         ''' <summary>
-        ''' Only entries flagged Null, Original or ErrOriginal count as entries. Every other flag,
-        ''' such as Edited, Reset or Delete, counts as empty. Example: 10 groups, 4 with those
+        ''' Only entries flagged CreateData, NoEditData, UpdateData or OnError count as entries. Every other flag,
+        ''' such as NonData or DeleteData, counts as empty. Example: 10 groups, 4 with those
         ''' flags, gives intEntryCount 4 and intEmptyCount 6.
         ''' </summary>
         Public Shared Sub DataCount(ByVal objGroupAbbrCollection As Address.CGroupAbbrCollection, _
@@ -49,9 +49,9 @@ Namespace Utility
 
             For Each objGroupAbbr As Address.CGroupAbbr In objGroupAbbrCollection
                 Select Case objGroupAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.Null, _
-                         CEnumDefine.EEditFlag.Original, _
-                         CEnumDefine.EEditFlag.ErrOriginal
+                    Case CEnumDefine.EEditFlag.CreateData, _
+                         CEnumDefine.EEditFlag.NoEditData, CEnumDefine.EEditFlag.UpdateData, _
+                         CEnumDefine.EEditFlag.OnError
                         intEntryCount += 1
                 End Select
             Next
@@ -92,24 +92,24 @@ Namespace Utility
                             End If
                         Next
                     End If
-                    ' A group that still has numbers left is marked Null. A group left with no
+                    ' A group that still has numbers left is marked CreateData. A group left with no
                     ' numbers is reset to defaults, and its number is cleared from the program
                     ' keys.
                     If blnIsRemove Then
                         With objGroupAbbr
                             If .AbbrNoList.Count > 0 Then
-                                .EditFlag = CEnumDefine.EEditFlag.Null
+                                .EditFlag = CEnumDefine.EEditFlag.CreateData
                             Else
                                 ' The flag is read before SetDefault so the choice below uses the
-                                ' state the group had before the reset. An Original group becomes
-                                ' Delete; any other becomes Reset.
+                                ' state the group had before the reset. A NoEditData group becomes
+                                ' DeleteData; any other becomes NonData.
                                 enumEditFlag = .EditFlag
                                 .SetDefault(False)
                                 Select Case enumEditFlag
-                                    Case CEnumDefine.EEditFlag.Original
-                                        .EditFlag = CEnumDefine.EEditFlag.Delete
+                                    Case CEnumDefine.EEditFlag.NoEditData
+                                        .EditFlag = CEnumDefine.EEditFlag.DeleteData
                                     Case Else
-                                        .EditFlag = CEnumDefine.EEditFlag.Reset
+                                        .EditFlag = CEnumDefine.EEditFlag.NonData
                                 End Select
                                 ' Clear GroupAbbr data in program key
                                 CProgramKey.RemoveGroupAbbrData(objProgramKeyCollection, .GroupAbbrNo)
@@ -180,11 +180,11 @@ Namespace Utility
 #End Region
 
         ''' <summary>
-        ''' Returns OK without asking when the edited group is marked Delete, or when its send group
+        ''' Returns OK without asking when the edited group is marked DeleteData, or when its send group
         ''' is unchanged. If the user answers No, nothing is changed and No is returned.
         ''' </summary>
         Public Shared Function LinkCancelToProgram(ByVal objOriginalGroupAbbr As Address.CGroupAbbr, ByVal objEditGroupAbbr As Address.CGroupAbbr, ByVal objProgramKeyCollection As CProgramKeyCollection, ByVal objParameterInfo As GUI.CParameterInfo) As Windows.Forms.DialogResult
-            If objEditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Delete Then
+            If objEditGroupAbbr.EditFlag = CEnumDefine.EEditFlag.DeleteData Then
                 Return Windows.Forms.DialogResult.OK
             End If
             If objEditGroupAbbr.WhatIsMySendGroup() = objOriginalGroupAbbr.WhatIsMySendGroup() Then
@@ -219,7 +219,7 @@ Namespace Utility
         End Function
 
         ''' <summary>
-        ''' Null and ErrOriginal map to Reset. Original, Edited and ErrEdited map to Delete. Any
+        ''' CreateData and OnError map to NonData. NoEditData, UpdateData and Duplicate map to DeleteData. Any
         ''' other flag is left as it is.
         ''' </summary>
         Public Shared Sub DeleteGroupAbbr(ByVal objGroupAbbr As Address.CGroupAbbr, ByVal objProgramKeyCollection As CProgramKeyCollection)
@@ -227,13 +227,13 @@ Namespace Utility
                 ' Set Group Abbreviation to unregistered
                 ' Set Edit Flag
                 Select Case .EditFlag
-                    Case CEnumDefine.EEditFlag.Null, CEnumDefine.EEditFlag.ErrOriginal
-                        .EditFlag = CEnumDefine.EEditFlag.Reset
-                    Case CEnumDefine.EEditFlag.Original
-                        .EditFlag = CEnumDefine.EEditFlag.Delete
+                    Case CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.OnError
+                        .EditFlag = CEnumDefine.EEditFlag.NonData
+                    Case CEnumDefine.EEditFlag.NoEditData
+                        .EditFlag = CEnumDefine.EEditFlag.DeleteData
 
-                    Case CEnumDefine.EEditFlag.Edited, CEnumDefine.EEditFlag.ErrEdited
-                        .EditFlag = CEnumDefine.EEditFlag.Delete
+                    Case CEnumDefine.EEditFlag.UpdateData, CEnumDefine.EEditFlag.Duplicate
+                        .EditFlag = CEnumDefine.EEditFlag.DeleteData
                 End Select
                 'Set edited information to register information
                 .SetDefault(False)

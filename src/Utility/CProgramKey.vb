@@ -98,15 +98,15 @@ Namespace Utility
           ' False skips the None-mode check for imported keys. Only keys with IsEntry are
           ' validated, and a key that passes keeps its current flag.
           If .IsEntry AndAlso Validator(objProgramKey, errorResource, sUseBoxID, False) = False Then
-            .EditFlag = CEnumDefine.EEditFlag.EntryError
+            .EditFlag = CEnumDefine.EEditFlag.OnError
           End If
         End With
       Next
     End Sub
 
     ''' <summary>
-    ''' Refer, Entry and Edit count as entries. Every other flag, such as Empty, Delete, EntryError
-    ''' or Import, counts as empty. Example: 100 keys with 30 entries give 30 entries and 70 empty.
+    ''' NoEditData, CreateData, UpdateData and OnError count as entries. Every other flag, such as NonData, DeleteData
+    ''' or Duplicate, counts as empty. Example: 100 keys with 30 entries give 30 entries and 70 empty.
     ''' </summary>
     Public Shared Sub DataCount(ByVal objProgramKeyCollection As CProgramKeyCollection, ByRef intEntryCount As Integer, ByRef intEmptyCount As Integer, ByRef intErrorCount As Integer)
       intEntryCount = 0
@@ -114,7 +114,7 @@ Namespace Utility
       intErrorCount = 0
       For Each objProgramKey As AddressProgramKey In objProgramKeyCollection
         Select Case objProgramKey.EditFlag
-          Case CEnumDefine.EEditFlag.Refer, CEnumDefine.EEditFlag.Entry, CEnumDefine.EEditFlag.Edit
+          Case CEnumDefine.EEditFlag.NoEditData, CEnumDefine.EEditFlag.CreateData, CEnumDefine.EEditFlag.UpdateData, CEnumDefine.EEditFlag.OnError
             intEntryCount += 1
         End Select
       Next
@@ -195,12 +195,12 @@ Namespace Utility
               Dim preEditFlag As CEnumDefine.EEditFlag = .EditFlag
               .SetDefault(False)
               Select Case preEditFlag
-                ' A key whose flag was Entry goes back to Empty. Every other flag, including Empty
-                ' and EntryError, becomes Delete.
-                Case CEnumDefine.EEditFlag.Entry
-                  .EditFlag = CEnumDefine.EEditFlag.Empty
+                ' A key whose flag was CreateData goes back to NonData. Every other flag, including NonData
+                ' and OnError, becomes DeleteData.
+                Case CEnumDefine.EEditFlag.CreateData
+                  .EditFlag = CEnumDefine.EEditFlag.NonData
                 Case Else
-                  .EditFlag = CEnumDefine.EEditFlag.Delete
+                  .EditFlag = CEnumDefine.EEditFlag.DeleteData
               End Select
             End If
           End If
@@ -251,10 +251,10 @@ Namespace Utility
               Dim preEditFlag As CEnumDefine.EEditFlag = .EditFlag
               .SetDefault(False)
               Select Case preEditFlag
-                Case CEnumDefine.EEditFlag.Entry
-                  .EditFlag = CEnumDefine.EEditFlag.Empty
+                Case CEnumDefine.EEditFlag.CreateData
+                  .EditFlag = CEnumDefine.EEditFlag.NonData
                 Case Else
-                  .EditFlag = CEnumDefine.EEditFlag.Delete
+                  .EditFlag = CEnumDefine.EEditFlag.DeleteData
               End Select
             End If
           End If
@@ -316,7 +316,7 @@ Namespace Utility
     End Function
 
     ''' <summary>
-    ''' For Fax, TypeR4 offers only Pdf and Ifax offers only Tiff; other fax modes offer both. Scan
+    ''' For Fax, a Color target offers only Pdf and Ifax offers only Tiff; other fax modes offer both. Scan
     ''' offers four formats. Any other group gets an empty list.
     ''' </summary>
     Public Shared Function GetFileFormatItemList(ByVal objProgramKey As AddressProgramKey) As ArrayList
@@ -325,7 +325,7 @@ Namespace Utility
         Case CEnumDefine.SendGroupType.Fax
           With objRetusnValue
             Select Case objProgramKey.WhatIsMyTargetModel
-              Case CEnumDefine.TargetModelType.TypeR4
+              Case CEnumDefine.TargetModelType.Color
                 .Add(New CComboBoxListItem("Pdf", CResource.GetResource("ScanFaxType_Pdf")))
               Case Else
                 Select Case objProgramKey.WhatIsMySendMode
@@ -377,8 +377,8 @@ Namespace Utility
       With objRetusnValue
         .Add(New CComboBoxListItem("FullColor", CResource.GetResource("Color_FullColor")))
         .Add(New CComboBoxListItem("Grayscale", CResource.GetResource("Color_Grayscale")))
-        ' Black is offered only for TypeR1.
-        If objProgramKey.WhatIsMyTargetModel() = CEnumDefine.TargetModelType.TypeR1 Then
+        ' Black is offered only for a Monochrome target.
+        If objProgramKey.WhatIsMyTargetModel() = CEnumDefine.TargetModelType.Monochrome Then
           .Add(New CComboBoxListItem("Black", CResource.GetResource("Color_Black")))
         End If
       End With
@@ -624,7 +624,7 @@ Namespace Utility
 
     ''' <summary>
     ''' These defaults must stay inside the option lists. Jpeg and TextPrintedPhoto appear only in
-    ''' the Scan lists, Fine and Text in the Fax lists. TypeR4 fax defaults to Pdf and other fax to
+    ''' the Scan lists, Fine and Text in the Fax lists. Color-target fax defaults to Pdf and other fax to
     ''' Tiff, matching GetFileFormatItemList.
     ''' </summary>
     Public Shared Sub SetDefaultValue_ScanFax(ByVal objProgramKey As AddressProgramKey)
@@ -639,7 +639,7 @@ Namespace Utility
           Case CEnumDefine.SendGroupType.Fax
             .ScanConfiguration.Resolution.Type = "Fine"
             Select Case objProgramKey.WhatIsMyTargetModel
-              Case CEnumDefine.TargetModelType.TypeR4
+              Case CEnumDefine.TargetModelType.Color
                 .ScanConfiguration.FileFormat = "Pdf"
               Case Else
                 .ScanConfiguration.FileFormat = "Tiff"
@@ -659,18 +659,18 @@ Namespace Utility
 
 #Region "DeleteProgramKey"
     ''' <summary>
-    ''' Refer and Edit become Delete. Entry, EntryError and Import become Empty. Empty and Delete
+    ''' NoEditData and UpdateData become DeleteData. CreateData, OnError and Duplicate become NonData. NonData and DeleteData
     ''' keep their flag.
     ''' </summary>
     Public Shared Sub DeleteProgramKey(ByVal objProgramKey As AddressProgramKey)
       With objProgramKey
         Select Case .EditFlag
-          Case CEnumDefine.EEditFlag.Refer, CEnumDefine.EEditFlag.Edit
-            .EditFlag = CEnumDefine.EEditFlag.Delete
-          Case CEnumDefine.EEditFlag.Entry
-            .EditFlag = CEnumDefine.EEditFlag.Empty
-          Case CEnumDefine.EEditFlag.EntryError, CEnumDefine.EEditFlag.Import
-            .EditFlag = CEnumDefine.EEditFlag.Empty
+          Case CEnumDefine.EEditFlag.NoEditData, CEnumDefine.EEditFlag.UpdateData
+            .EditFlag = CEnumDefine.EEditFlag.DeleteData
+          Case CEnumDefine.EEditFlag.CreateData
+            .EditFlag = CEnumDefine.EEditFlag.NonData
+          Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.Duplicate
+            .EditFlag = CEnumDefine.EEditFlag.NonData
         End Select
         ' The name is cleared here because SettingDefault keeps the existing name. Without this
         ' line a deleted key would keep its old name.
@@ -685,9 +685,9 @@ Namespace Utility
     Public Shared Function GetCompressionItemList() As ArrayList
       Dim objRetusnValue As New ArrayList
       With objRetusnValue
-        .Add(New CComboBoxListItem("MMR", CResource.GetResource("Ifax_Resolution_Mmr")))
-        .Add(New CComboBoxListItem("MR", CResource.GetResource("Ifax_Resolution_Mr")))
-        .Add(New CComboBoxListItem("MH", CResource.GetResource("Ifax_Resolution_Mh")))
+        .Add(New CComboBoxListItem("MMR", CResource.GetResource("Ifax_Compression_Mmr")))
+        .Add(New CComboBoxListItem("MR", CResource.GetResource("Ifax_Compression_Mr")))
+        .Add(New CComboBoxListItem("MH", CResource.GetResource("Ifax_Compression_Mh")))
       End With
       Return objRetusnValue
     End Function
@@ -727,10 +727,10 @@ Namespace Utility
     Public Shared Function GetResolutionItemList() As ArrayList
       Dim objRetusnValue As New ArrayList
       With objRetusnValue
-        .Add(New CComboBoxListItem("600_600", CResource.GetResource("Ifax_Compression_600_600")))
-        .Add(New CComboBoxListItem("400_400", CResource.GetResource("Ifax_Compression_400_400")))
-        .Add(New CComboBoxListItem("200_200", CResource.GetResource("Ifax_Compression_200_200")))
-        .Add(New CComboBoxListItem("200_100", CResource.GetResource("Ifax_Compression_200_100")))
+        .Add(New CComboBoxListItem("600_600", CResource.GetResource("Ifax_Resolution_600_600")))
+        .Add(New CComboBoxListItem("400_400", CResource.GetResource("Ifax_Resolution_400_400")))
+        .Add(New CComboBoxListItem("200_200", CResource.GetResource("Ifax_Resolution_200_200")))
+        .Add(New CComboBoxListItem("200_100", CResource.GetResource("Ifax_Resolution_200_100")))
       End With
       Return objRetusnValue
     End Function

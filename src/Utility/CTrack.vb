@@ -30,11 +30,11 @@ Namespace Utility
 #Region "Validator"
         ''' <summary>
         ''' Runs three checks in order: field input, password policy, then duplicates. The first
-        ''' failure sets EditFlag (Error, or Duplicate for a clash), puts a resource key in
+        ''' failure sets EditFlag (OnError, or Duplicate for a clash), puts a resource key in
         ''' strErrorResource and returns False. On success it returns True and leaves EditFlag as it
-        ''' was, so callers set Valid, New or Modify themselves.
+        ''' was, so callers set NoEditData, CreateData or UpdateData themselves.
         ''' </summary>
-        Public Shared Function Validator(ByVal objAuthSetting As CAuthSetting, _
+        Public Shared Function Validator(ByVal objAuthSetting As UserAuth.CAuthSetting, _
                 ByVal objSecurity As CSecurity, _
                 ByRef objTrackInfo As CTrackInfo, _
                 ByVal intListIndex As Integer, _
@@ -49,7 +49,7 @@ Namespace Utility
             '-----------------------------------------------------
             If (Not Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting)) Then
                 '入力チェックでエラーが発生した場合無条件でエラー状態とする。
-                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                 strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
                 Return False
             End If
@@ -62,7 +62,7 @@ Namespace Utility
                 ' Records the failing field on the shared validator state, alongside the resource
                 ' key.
                 Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
-                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.Error
+                objTrackInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                 strErrorResource = "Error_PasswordAgreement"
                 Return False
             End If
@@ -90,17 +90,17 @@ Namespace Utility
 
 
         ''' <summary>
-        ''' Checks only entries flagged New. Results land in each entry's EditFlag; the Boolean and
+        ''' Checks only entries flagged CreateData. Results land in each entry's EditFlag; the Boolean and
         ''' message from Validator are discarded.
         ''' </summary>
-        Public Shared Sub ImportDataValidator(ByVal objAuthSetting As CAuthSetting, ByVal objSecurity As CSecurity, ByVal objTrackCollection As CTrackInfoCollection)
+        Public Shared Sub ImportDataValidator(ByVal objAuthSetting As UserAuth.CAuthSetting, ByVal objSecurity As CSecurity, ByVal objTrackCollection As CTrackInfoCollection)
             Dim intItr As Integer
             Dim strErrorResource As String = ""
 
             intItr = 0
             For Each objItem As CTrackInfo In objTrackCollection
                 With objItem
-                    If .EditFlag = CEnumDefine.EEditFlag.New Then
+                    If .EditFlag = CEnumDefine.EEditFlag.CreateData Then
 
                         If (objItem IsNot Nothing) Then
                             With objItem
@@ -125,11 +125,11 @@ Namespace Utility
 
 
         ''' <summary>
-        ''' Revalidates every entry not flagged Delete and, when it passes, reclassifies it against
+        ''' Revalidates every entry not flagged DeleteData and, when it passes, reclassifies it against
         ''' objOriginalTrackCollection. Deleted entries keep their flag, and failed ones keep the
-        ''' Error or Duplicate flag Validator set.
+        ''' OnError or Duplicate flag Validator set.
         ''' </summary>
-        Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting, ByVal objSecurity As CSecurity, ByVal objTrackCollection As CTrackInfoCollection, ByVal objOriginalTrackCollection As CTrackInfoCollection)
+        Public Shared Sub AllValidator(ByVal objAuthSetting As UserAuth.CAuthSetting, ByVal objSecurity As CSecurity, ByVal objTrackCollection As CTrackInfoCollection, ByVal objOriginalTrackCollection As CTrackInfoCollection)
             Dim intItr As Integer
             Dim strErrorResource As String = ""
 
@@ -144,19 +144,19 @@ Namespace Utility
                         End With
                     End If
 
-                    If .Item(intItr).EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                    If .Item(intItr).EditFlag <> CEnumDefine.EEditFlag.DeleteData Then
                         If Validator(objAuthSetting, objSecurity, .Item(intItr), intItr, objTrackCollection, strErrorResource) Then
                             ' Classification is positional. An entry is compared with the original
                             ' at the same index, and any index past the original's end counts as
-                            ' New. With 5 original entries, indexes 5 and up become New even if
+                            ' CreateData. With 5 original entries, indexes 5 and up become CreateData even if
                             ' they match an existing entry, and shifting entries changes which
                             ' original each one is compared with.
                             If intItr > objOriginalTrackCollection.Count - 1 Then
-                                .Item(intItr).EditFlag = CEnumDefine.EEditFlag.New
+                                .Item(intItr).EditFlag = CEnumDefine.EEditFlag.CreateData
                             ElseIf .Item(intItr).Equals(objOriginalTrackCollection.Item(intItr)) Then
-                                .Item(intItr).EditFlag = CEnumDefine.EEditFlag.Valid
+                                .Item(intItr).EditFlag = CEnumDefine.EEditFlag.NoEditData
                             Else
-                                .Item(intItr).EditFlag = CEnumDefine.EEditFlag.Modify
+                                .Item(intItr).EditFlag = CEnumDefine.EEditFlag.UpdateData
                             End If
                         End If
                     End If
@@ -272,7 +272,7 @@ Namespace Utility
         Public Shared Function AuthTrack(ByVal objFromData As DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.CTrackInfoCollection, _
                                             ByVal objToData As CTrackInfoCollection, ByVal blnDoEnableInit As Boolean) As Integer
 
-            ' Converts each older-version entry into a fresh entry flagged New and appends it to
+            ' Converts each older-version entry into a fresh entry flagged CreateData and appends it to
             ' objToData. Every source entry is added, so the returned count always equals
             ' objFromData.Count.
             Dim intCnt As Integer = 0
@@ -280,7 +280,7 @@ Namespace Utility
             For intItr As Integer = 0 To objFromData.Count - 1
                 Dim objNewTrackInfo As New CTrackInfo With
                 {
-                    .EditFlag = CEnumDefine.EEditFlag.New
+                    .EditFlag = CEnumDefine.EEditFlag.CreateData
                     }
                 DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertTrackSetting(objFromData(intItr).TrackSetting, objNewTrackInfo.TrackSetting)
 
@@ -311,7 +311,7 @@ Namespace Utility
 
             For intItr As Integer = 0 To objFromData.Count - 1
                 '' データ作成
-                objFromData(intItr).EditFlag = CEnumDefine.EEditFlag.New
+                objFromData(intItr).EditFlag = CEnumDefine.EEditFlag.CreateData
 
                 If (blnDoEnableInit = True) Then
                     With objFromData(intItr).TrackSetting
@@ -502,7 +502,7 @@ Namespace Utility
                     .TrackType = objClipTrackInfo.TrackCounter.TrackType
                 End With
                 .EditFlag = objClipTrackInfo.EditFlag
-                .ExecuteCounterClear = objClipTrackInfo.ExecuteCounterClear
+                .IsExecuteCounterClear = objClipTrackInfo.IsExecuteCounterClear
 
             End With
 

@@ -30,14 +30,14 @@ Public Class CUser
     ''' duplicates. The first failure sets EditFlag and a resource key in strErrorResource, then
     ''' returns False. On success EditFlag is left as it was, so callers must set it.
     ''' </summary>
-    Public Shared Function Validator(ByRef objUserInfo As CUserInfo, ByVal objSecurity As AdminSetting.Permanent.CSecurity, ByVal objAuthSetting As CAuthSetting, ByVal intListIndex As Integer, ByVal objUserCollection As CUserInfoCollection, ByVal objTrackCollection As Device.UserAuth.CTrackInfoCollection, ByVal blnDoTrackSetting As Boolean, ByRef strErrorResource As String) As Boolean
+    Public Shared Function Validator(ByRef objUserInfo As CUserInfo, ByVal objSecurity As AdminSetting.Permanent.CSecurity, ByVal objAuthSetting As Device.UserAuth.CAuthSetting, ByVal intListIndex As Integer, ByVal objUserCollection As CUserInfoCollection, ByVal objTrackCollection As Device.UserAuth.CTrackInfoCollection, ByVal blnDoTrackSetting As Boolean, ByRef strErrorResource As String) As Boolean
 
         strErrorResource = ""
 
         Dim blnExist As Boolean
 
         If Not Define.Validater.Execute(objUserInfo.AuthUserSetting) Then
-            objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.error
+            objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
             strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
             Return False
         End If
@@ -49,7 +49,7 @@ Public Class CUser
             ' shown against that item.
             Define.Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.Password
 
-            objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.error
+            objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
             strErrorResource = "Error_PasswordAgreement"
             Return False
 
@@ -67,7 +67,7 @@ Public Class CUser
                         End If
                     Next
                     If Not blnExist Then
-                        objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.error
+                        objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.OnError
                         strErrorResource = "ValidateError_TrackNameNoEntry"
                         Return False
                     End If
@@ -96,16 +96,16 @@ Public Class CUser
     End Function
 
     ''' <summary>
-    ''' Only rows flagged add are normalised and validated. intListIndex still counts every row, so
+    ''' Only rows flagged CreateData are normalised and validated. intListIndex still counts every row, so
     ''' it matches the row's position, which IsDuplicate needs to skip the row itself.
     ''' </summary>
-    Public Shared Sub ImportDataValidator(ByVal objUserCollection As CUserInfoCollection, ByVal objSecurity As AdminSetting.Permanent.CSecurity, ByVal objAuthSetting As CAuthSetting, ByVal objTrackCollection As CTrackInfoCollection, ByVal blnDoTrackSetting As Boolean)
+    Public Shared Sub ImportDataValidator(ByVal objUserCollection As CUserInfoCollection, ByVal objSecurity As AdminSetting.Permanent.CSecurity, ByVal objAuthSetting As Device.UserAuth.CAuthSetting, ByVal objTrackCollection As CTrackInfoCollection, ByVal blnDoTrackSetting As Boolean)
         Dim strErrorResource As String = ""
         Dim intListIndex As Integer = 0
 
         For Each objUserInfo As CUserInfo In objUserCollection
             With objUserInfo
-                If (.EditFlag = Common.CEnumDefine.EEditFlag.add) Then
+                If (.EditFlag = Common.CEnumDefine.EEditFlag.CreateData) Then
                     If Not objUserInfo Is Nothing Then
                         InitLimitValue(objUserInfo.AuthUserSetting)
                     End If
@@ -120,7 +120,7 @@ Public Class CUser
 
     End Sub
 
-    Public Shared Sub AllValidators(ByVal objUserCollection As CUserInfoCollection, ByVal objSecurity As AdminSetting.Permanent.CSecurity, ByVal objAuthSetting As CAuthSetting, ByVal objTrackCollection As Device.UserAuth.CTrackInfoCollection, ByVal blnDoTrackSetting As Boolean)
+    Public Shared Sub AllValidators(ByVal objUserCollection As CUserInfoCollection, ByVal objSecurity As AdminSetting.Permanent.CSecurity, ByVal objAuthSetting As Device.UserAuth.CAuthSetting, ByVal objTrackCollection As Device.UserAuth.CTrackInfoCollection, ByVal blnDoTrackSetting As Boolean)
         Dim strErrorResource As String = ""
         Dim intListIndex As Integer = 0
 
@@ -138,11 +138,11 @@ Public Class CUser
 
     ''' <summary>
     ''' After validation the flag is derived by position against objOriginalUserCollection. A row
-    ''' past its end becomes add, a row equal to the original at the same index becomes none, and
-    ''' any other row becomes modify. Example: 3 original rows and 5 current rows make indices 3 and
-    ''' 4 add. This only holds while rows keep their original order.
+    ''' past its end becomes CreateData, a row equal to the original at the same index becomes NoEditData, and
+    ''' any other row becomes UpdateData. Example: 3 original rows and 5 current rows make indices 3 and
+    ''' 4 CreateData. This only holds while rows keep their original order.
     ''' </summary>
-    Public Shared Sub AllValidator(ByVal objAuthSetting As CAuthSetting, ByVal objSecurity As AdminSetting.Permanent.CSecurity, ByVal objTrackCollection As Device.UserAuth.CTrackInfoCollection, ByVal blnDoTrackSetting As Boolean, ByVal objUserCollection As CUserInfoCollection, ByVal objOriginalUserCollection As CUserInfoCollection)
+    Public Shared Sub AllValidator(ByVal objAuthSetting As Device.UserAuth.CAuthSetting, ByVal objSecurity As AdminSetting.Permanent.CSecurity, ByVal objTrackCollection As Device.UserAuth.CTrackInfoCollection, ByVal blnDoTrackSetting As Boolean, ByVal objUserCollection As CUserInfoCollection, ByVal objOriginalUserCollection As CUserInfoCollection)
         Dim strErrorResource As String = ""
         Dim intListIndex As Integer = 0
 
@@ -153,16 +153,16 @@ Public Class CUser
                         InitLimitValue(.AuthUserSetting)
                     End With
                 End If
-                If .Item(intListIndex).EditFlag <> Common.CEnumDefine.EEditFlag.delete Then
-                    ' Rows that fail keep the error or duplicate flag set by Validator. Rows
-                    ' flagged delete are neither validated nor reflagged.
+                If .Item(intListIndex).EditFlag <> Common.CEnumDefine.EEditFlag.DeleteData Then
+                    ' Rows that fail keep the OnError or Duplicate flag set by Validator. Rows
+                    ' flagged DeleteData are neither validated nor reflagged.
                     If Validator(.Item(intListIndex), objSecurity, objAuthSetting, intListIndex, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource) Then
                         If intListIndex > objOriginalUserCollection.Count - 1 Then
-                            .Item(intListIndex).EditFlag = Common.CEnumDefine.EEditFlag.add
+                            .Item(intListIndex).EditFlag = Common.CEnumDefine.EEditFlag.CreateData
                         ElseIf .Item(intListIndex).Equals(objOriginalUserCollection.Item(intListIndex)) Then
-                            .Item(intListIndex).EditFlag = Common.CEnumDefine.EEditFlag.none
+                            .Item(intListIndex).EditFlag = Common.CEnumDefine.EEditFlag.NoEditData
                         Else
-                            .Item(intListIndex).EditFlag = Common.CEnumDefine.EEditFlag.modify
+                            .Item(intListIndex).EditFlag = Common.CEnumDefine.EEditFlag.UpdateData
                         End If
                     End If
                 End If
@@ -242,7 +242,7 @@ Public Class CUser
     End Function
 
     ''' <summary>
-    ''' Each source user is converted into a new object flagged add. With blnDoEnableInit every
+    ''' Each source user is converted into a new object flagged CreateData. With blnDoEnableInit every
     ''' print, send and function permission is turned on and the track fields stay as converted.
     ''' Otherwise TrackID is cleared and TrackName is kept only if the device has that track.
     ''' </summary>
@@ -254,7 +254,7 @@ Public Class CUser
 
         For intListIndex As Integer = 0 To objFromData.Count - 1
             Dim objUserInfo As New DataObjectV23.Device.UserAuth.CUserInfo
-            objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.add
+            objUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.CreateData
             DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertAuthUserSetting(objFromData.Item(intListIndex).AuthUserSetting, objUserInfo.AuthUserSetting)
             If blnDoEnableInit Then
 
@@ -303,7 +303,7 @@ Public Class CUser
         Dim intCount As Integer = 0
 
         For intListIndex As Integer = 0 To objFromData.Count - 1
-            objFromData(intListIndex).EditFlag = Common.CEnumDefine.EEditFlag.add
+            objFromData(intListIndex).EditFlag = Common.CEnumDefine.EEditFlag.CreateData
             If blnDoEnableInit Then
 
                 With objFromData.Item(intListIndex).AuthUserSetting
@@ -506,7 +506,7 @@ Public Class CUser
             End With
             ' The clipboard row's edit flag is carried over unchanged.
             .EditFlag = objClipUserInfo.EditFlag
-            .ExecuteCounterClear = objClipUserInfo.ExecuteCounterClear
+            .IsExecuteCounterClear = objClipUserInfo.IsExecuteCounterClear
         End With
 
         Return objMyUserInfo

@@ -202,7 +202,7 @@ Public Class CMenu
 
                 Case CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType
 
-                    ' For accounts, file import needs an account in error. LDAP import and
+                    ' For accounts, file import needs a free account slot. LDAP import and
                     ' read-from-device share the stricter LDAP flag.
                     EnabledTrackImport(frmDeviceView, objDeviceData, blnFileImportEnabled, _
                                        blnFileExportEnabled, blnFileLDAPImportEnabled)
@@ -220,14 +220,14 @@ Public Class CMenu
                     .mnuFileExportTrack.Enabled = blnFileExportEnabled
                     .mnuFileExportUser.Enabled = False
                     .mnuFileExportAddress.Enabled = False
-                    ' Track export needs at least one edited account. User and address exports
+                    ' Track export needs at least one registered account. User and address exports
                     ' never apply to this node.
                     .mnuFileExportAll.Enabled = True
 
                 Case CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType
 
                     ' For users, LDAP import shares the file-import flag, so both need at least
-                    ' one user in error. Reading from the device is not offered.
+                    ' one free user slot. Reading from the device is not offered.
                     EnabledUserImport(objDeviceData, blnFileImportEnabled, blnFileExportEnabled)
 
                     ' ファイル－インポート
@@ -266,8 +266,8 @@ Public Class CMenu
                 Case CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType
 
                     ' Speed dial is the only address list whose file, LDAP and device imports
-                    ' depend on its data. All three need an entry in error, and address export
-                    ' needs an edited entry.
+                    ' depend on its data. All three need a free slot, and address export
+                    ' needs a registered entry.
                     EnabledAbbrImport(objDeviceData, blnFileImportEnabled, blnFileExportEnabled)
 
                     ' ファイル－インポート
@@ -340,7 +340,7 @@ Public Class CMenu
                     .mnuFileExportAddress.Enabled = False
                     ' This item is on in every branch, so the export flag below is always True.
                     ' The import flag is False only when all four import items are off. That
-                    ' happens for Case Else, and for accounts or users with no entry in error.
+                    ' happens for Case Else, and for accounts or users with no free slot.
                     .mnuFileExportAll.Enabled = True
 
 
@@ -377,13 +377,14 @@ Public Class CMenu
                                           ByRef blnLDAPImport As Boolean)
         ' 未編集個数,編集個数,エラー個数を計算する
         Dim iEmpty As Integer, iEdited As Integer, iError As Integer, iAllCount As Integer
-        ' Import is offered only when some account is in error, and export only when some account
-        ' is edited. For example, 2 in error and 0 edited gives import on and export off.
-        Call Utility.CTrack.DataCount(objDeviceData.Authentication, iAllCount, iEdited, iError, iEmpty)
+        ' Import is offered only when some account slot is free, and export only when some account
+        ' is registered (iEdited holds the registered count). For example, 2 free slots and 0
+        ' registered gives import on and export off.
+        Call Utility.CTrack.DataCount(objDeviceData.Authentication, iAllCount, iEdited, iEmpty, iError)
 
         ' ファイルインポート、及びエクスポートのEnabledのフラグ設定
 
-        If iError > 0 Then
+        If iEmpty > 0 Then
             blnImport = True
         Else
             blnImport = False
@@ -397,7 +398,7 @@ Public Class CMenu
         'ＬＤＡＰインポート
         If blnImport = True Then
             ' LDAP import is decided only after blnImport is set, and only for non-password track
-            ' types. With no errors it stays off.
+            ' types. With no free slot it stays off.
             blnLDAPImport = Not frmDeviceView.IsTrackTypePassword 'パスワードでなければweb認証
         Else
             blnLDAPImport = False
@@ -418,11 +419,11 @@ Public Class CMenu
         Dim iEmpty As Integer, iEdited As Integer, iError As Integer, iAllCount As Integer
         ' Same rule as for accounts, counted over the user entries of the same Authentication
         ' object.
-        Call Utility.CUser.DataCount(objDeviceData.Authentication, iAllCount, iEdited, iError, iEmpty)
+        Call Utility.CUser.DataCount(objDeviceData.Authentication, iAllCount, iEdited, iEmpty, iError)
 
         ' ファイルインポート、及びエクスポートのEnabledのフラグ設定
 
-        If iError > 0 Then
+        If iEmpty > 0 Then
             blnImport = True
         Else
             blnImport = False
@@ -447,13 +448,13 @@ Public Class CMenu
         ' 未編集個数,編集個数,エラー個数を計算する
         Dim intCount As Integer
         Dim iEdited As Integer, iError As Integer
-        ' This DataCount takes edited before error and the total last, unlike the CTrack and CUser
-        ' versions. It counts only the speed-dial collection.
-        Call Utility.CAbbr.DataCount(objDeviceData.Address.AbbrCollection, iEdited, iError, intCount)
+        ' This DataCount has no maximum, unlike the CTrack and CUser versions: iEdited gets the
+        ' registered count and intCount the free slots. It counts only the speed-dial collection.
+        Call Utility.CAbbr.DataCount(objDeviceData.Address.AbbrCollection, iEdited, intCount, iError)
 
         ' ファイルインポート、及びエクスポートのEnabledのフラグ設定
 
-        If iError > 0 Then
+        If intCount > 0 Then
             blnImport = True
         Else
             blnImport = False

@@ -172,6 +172,7 @@ Namespace Define.Valid.Address
                                     ' see is the definition's own setting.
                                     If chkDefineItem(.Password, objDefObject.SendConfiguration.AddressInfo.FtpServerMode.Password) = False Then
                                         Validater.ErrorItem_ABBR = Define.Constant.Fixed.ABBR.SendConfiguration_AddressInfo_FtpServerMode_Password
+                                        objDefObject.SendConfiguration.AddressInfo.FtpServerMode.Password.Necessary = oldPassword
                                         Return (False)
                                     End If
 
@@ -318,7 +319,7 @@ Namespace Define.Valid.Address
                                     Return (False)
                                 End If
 
-                                If chkDefineItem(.Line, objDefObject.FaxConfiguration.FaxCommonMode.CommLine.Line) = False Then
+                                If chkDefineItem(.CommLine, objDefObject.FaxConfiguration.FaxCommonMode.CommLine.Line) = False Then
                                     Validater.ErrorItem_ABBR = Define.Constant.Fixed.ABBR.FaxConfiguration_FaxCommonMode_CommLine_Line
                                     Return (False)
                                 End If

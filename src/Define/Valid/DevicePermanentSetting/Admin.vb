@@ -17,7 +17,7 @@ Namespace Define.Valid.DevicePermanentSetting
             Dim tempCheck As Byte()
             With objCheckObject
                 If Not chkDefineItem(.Name, objDefObject.Name) Then
-                    setErrorItem(ADMIN.Name)
+                    setErrorItem(Fixed.ADMIN.Name)
                 Else
                     ' The length is checked only when the name passes the definition check and is
                     ' not empty.
@@ -30,17 +30,17 @@ Namespace Define.Valid.DevicePermanentSetting
                             ' Marked MaxLength so it differs from a definition mismatch on the
                             ' same item.
                             ErrorStatus = ERR_STATUS.MaxLength
-                            setErrorItem(ADMIN.Name)
+                            setErrorItem(Fixed.ADMIN.Name)
                         End If
                     End If
                 End If
 
                 If Not chkDefineItem(.InternalTelephone, objDefObject.InternalTelephone) Then
-                    setErrorItem(ADMIN.InternalTelephone)
+                    setErrorItem(Fixed.ADMIN.InternalTelephone)
                 End If
 
                 If Not chkDefineItem(.Address, objDefObject.Address) Then
-                    setErrorItem(ADMIN.Address)
+                    setErrorItem(Fixed.ADMIN.Address)
                 End If
             End With
 

@@ -29,7 +29,7 @@ Public Class CFileAccess
     ' ApplicationInfo
     Private myParameterInfo As CParameterInfo
     ' LDAPレジストリの格納先のHKEY
-    Private Const LDAP_REGISTRY_HKEY_PLACE As Library.LDAPImportLib.Constant.Fixed.ERegistryHKEYPlace = Library.LDAPImportLib.Constant.Fixed.ERegistryHKEYPlace.HKEY_LOCAL_MACHINE
+    Private Const LDAP_REGISTRY_HKEY_PLACE As LDAPImportLib.Constant.Fixed.ERegistryHKEYPlace = LDAPImportLib.Constant.Fixed.ERegistryHKEYPlace.HKEY_LOCAL_MACHINE
     ' LDAPレジストリのパス
     Private Const LDAP_REGISTRY_PATH As String = "\SOFTWARE\SYVOZA JALNEVO\PSDAV4\CORE"
 
@@ -57,7 +57,7 @@ Public Class CFileAccess
     '''     Created 2010/02/19
     ''' </history>
     ''' --------------------------------------------------
-    Private Sub setCommonSetting(ByVal objCommonSetting As Library.FileImportLib.Data.Info.Parameter.CCommonSetting, ByVal blnZenkaku As Boolean)
+    Private Sub setCommonSetting(ByVal objCommonSetting As FileImportLib.Data.Info.Parameter.CCommonSetting, ByVal blnZenkaku As Boolean)
         ' The three setCommonSetting overloads fill the same fields for each library's settings
         ' type, so a change to one usually belongs in all three.
         With objCommonSetting
@@ -80,7 +80,7 @@ Public Class CFileAccess
     '''     Created 2012/02/03 
     ''' </history>
     ''' --------------------------------------------------
-    Private Sub setCommonSetting(ByVal objCommonSetting As Library.FileImportLibV23.Data.Info.Parameter.CCommonSetting, ByVal blnZenkaku As Boolean)
+    Private Sub setCommonSetting(ByVal objCommonSetting As FileImportLibV23.Data.Info.Parameter.CCommonSetting, ByVal blnZenkaku As Boolean)
         With objCommonSetting
             .ParentForm = myParentForm
             .MessageBoxTitle = myParameterInfo.MessageBoxTitle
@@ -100,7 +100,7 @@ Public Class CFileAccess
     '''     Created 2010/02/19
     ''' </history>
     ''' --------------------------------------------------
-    Private Sub setCommonSetting(ByVal objCommonSetting As Library.LDAPImportLib.Data.Info.Parameter.CCommonSetting, ByVal blnZenkaku As Boolean)
+    Private Sub setCommonSetting(ByVal objCommonSetting As LDAPImportLib.Data.Info.Parameter.CCommonSetting, ByVal blnZenkaku As Boolean)
         With objCommonSetting
             .ParentForm = myParentForm
             .MessageBoxTitle = myParameterInfo.MessageBoxTitle
@@ -127,12 +127,12 @@ Public Class CFileAccess
         Dim intDataCount As Integer
         Dim lngAdd As Long
 
-        Dim objLibraryInterfaceSet As New Library.FileImportLib.Data.CRequest
-        Dim objResult As Library.FileImportLib.Data.CResult
+        Dim objLibraryInterfaceSet As New FileImportLib.Data.CRequest
+        Dim objResult As FileImportLib.Data.CResult
 
-        Dim objLibraryInterfaceSetV23 As New Library.FileImportLibV23.Data.CRequest
-        Dim objResultV23 As New Library.FileImportLibV23.Data.CResult
-        Dim objFileImportControllerV23 As New Library.FileImportLibV23.CFileImportController
+        Dim objLibraryInterfaceSetV23 As New FileImportLibV23.Data.CRequest
+        Dim objResultV23 As New FileImportLibV23.Data.CResult
+        Dim objFileImportControllerV23 As New FileImportLibV23.CFileImportController
 
         Dim strErrMsg As String = ""
 
@@ -148,13 +148,13 @@ Public Class CFileAccess
             ' -----　ImportLimitSetting　-----
             With .ImportLimitSetting
                 ' List mode: the library uses the start row and row count given by the caller.
-                .Limit = Library.FileImportLib.Constant.Fixed.ELimit.WITH_LIMIT_LIST
+                .Limit = FileImportLib.Constant.Fixed.ELimit.WITH_LIMIT_LIST
                 .ListStartRowCount = intListStartRowCount
                 .ListSelectRowCount = intListSelectRowCount
             End With
 
             ' -----　ImportItem　-----
-            .ImportItem = Library.FileImportLib.Constant.Fixed.EImportItem.ADDRESS
+            .ImportItem = FileImportLib.Constant.Fixed.EImportItem.ADDRESS
 
             ' -----　SendModeOptions　-----
             With .AbbrRequestItems.SendModeOptions
@@ -229,7 +229,7 @@ Public Class CFileAccess
         Select Case objResultV23.Status
 
             ' 正常終了の場合
-            Case Library.FileImportLibV23.Constant.Fixed.EStatus.SUCCESS
+            Case FileImportLibV23.Constant.Fixed.EStatus.SUCCESS
 
                 '読み込むファイルの種類がリストの場合
                 Select Case objResultV23.LimitListSelect
@@ -244,7 +244,7 @@ Public Class CFileAccess
 
                 ' 宛先アドレス帳情報をビュー用にする
                 If Not objDeviceInfo.WhatIsMyMarketArea = DataObjectV23.Device.Common.CEnumDefine.MarketAreaType.Japan Then
-                    CAbbr.ConvertItemData(objResultV23.DataObjectV23.DeviceData.Address.AbbrCollection)
+                    Utility.CAbbr.ConvertItemData(objResultV23.DataObjectV23.DeviceData.Address.AbbrCollection)
                 End If
 
                 ' FaxのOptionSettingのダイアログを出す必要がある場合
@@ -253,10 +253,10 @@ Public Class CFileAccess
                 Dim enumSendMode As DataObjectV23.Device.Common.CEnumDefine.SendModeType
 
                 ' Sipfax搭載機で読み込まれたファイルがバイナリファイルでない場合
-                If Not objResultV23.FileClass = Library.FileImportLibV23.Constant.Fixed.EFileClass.BIN _
+                If Not objResultV23.FileClass = FileImportLibV23.Constant.Fixed.EFileClass.BIN _
                     AndAlso (objDeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.NetworkFaxPermanentInf.NetworkFaxSetting.IsFaxTypeSipFax = True) _
                     AndAlso objResultV23.DataObjectV23.DeviceData.Address.AbbrCollection.Count > 0 _
-                    AndAlso objResultV23.DataObjectV23.DeviceData.Address.AbbrCollection(0).WhatIsMySendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.FaxFolder Then
+                    AndAlso objResultV23.DataObjectV23.DeviceData.Address.AbbrCollection(0).WhatIsMySendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.Fax Then
 
                     dlgFaxOptionSetting = New FFaxOptionSetting(myParameterInfo)
                     If dlgFaxOptionSetting.ShowDialog(myParentForm) = DialogResult.OK Then
@@ -265,7 +265,7 @@ Public Class CFileAccess
                         ' Only a Fax choice converts the send modes; any other choice keeps the
                         ' imported modes as they are.
                         If enumSendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.Fax Then
-                            CAbbr.ConvertSendMode(objResultV23.DataObjectV23.DeviceData.Address.AbbrCollection, enumSendMode, enumTargetModel)
+                            Utility.CAbbr.ConvertSendMode(objResultV23.DataObjectV23.DeviceData.Address.AbbrCollection, enumSendMode, enumTargetModel)
                         End If
                     Else
                         strErrMsg = "Message_CancelDataLoad"
@@ -279,10 +279,10 @@ Public Class CFileAccess
                 End If
 
                 ' インポート処理を実行
-                lngAdd = CAbbr.AddressAbbr(objResultV23.DataObjectV23.DeviceData.Address.AbbrCollection, objDeviceInfo.DeviceData.Address.AbbrCollection, intDataCount)
+                lngAdd = Utility.CAbbr.AddressAbbr(objResultV23.DataObjectV23.DeviceData.Address.AbbrCollection, objDeviceInfo.DeviceData.Address.AbbrCollection, intDataCount)
 
                 ' インポートしたデータのバリデータチェック
-                CAbbr.ImportDataValidator(objDeviceInfo.DeviceData.Address.AbbrCollection, "")
+                Utility.CAbbr.ImportDataValidator(objDeviceInfo.DeviceData.Address.AbbrCollection, "")
 
                 ' 検索件数がゼロの場合
                 If lngAdd > 0 Then
@@ -338,12 +338,12 @@ Public Class CFileAccess
     Public Function LoadTrackFromFile(ByRef objDeviceInfo As CDevice) As String
 
         Dim lngDataCount As Integer
-        Dim objLibraryInterfaceSet As New Library.FileImportLib.Data.CRequest
-        Dim objResult As Library.FileImportLib.Data.CResult
+        Dim objLibraryInterfaceSet As New FileImportLib.Data.CRequest
+        Dim objResult As FileImportLib.Data.CResult
 
-        Dim objLibraryInterfaceSetV23 As New Library.FileImportLibV23.Data.CRequest
-        Dim objResultV23 As New Library.FileImportLibV23.Data.CResult
-        Dim objFileImportControllerV23 As New Library.FileImportLibV23.CFileImportController
+        Dim objLibraryInterfaceSetV23 As New FileImportLibV23.Data.CRequest
+        Dim objResultV23 As New FileImportLibV23.Data.CResult
+        Dim objFileImportControllerV23 As New FileImportLibV23.CFileImportController
 
         Dim objTrackInfo As CTrackInfo
         Dim objTrackLoadInfo As CTrackInfo
@@ -359,13 +359,13 @@ Public Class CFileAccess
 
             ' -----　ImportLimitSetting　-----
             With .ImportLimitSetting
-                .Limit = Library.FileImportLib.Constant.Fixed.ELimit.WITH_LIMIT_MAX_ROW_COUNT
+                .Limit = FileImportLib.Constant.Fixed.ELimit.WITH_LIMIT_MAX_ROW_COUNT
                 ' The library may read at most as many rows as the device has empty track slots.
                 .LimitMaxRowCount = CTrack.GetEmptyCount(objDeviceInfo.DeviceData.Authentication)
             End With
 
             ' -----　ImportItem　-----
-            .ImportItem = Library.FileImportLib.Constant.Fixed.EImportItem.TRACK
+            .ImportItem = FileImportLib.Constant.Fixed.EImportItem.TRACK
 
             ' -----　TrackRequestItems　-----
             With .TrackRequestItems
@@ -436,7 +436,7 @@ Public Class CFileAccess
         Select Case objResultV23.Status
 
             ' 正常終了の場合
-            Case Library.FileImportLibV23.Constant.Fixed.EStatus.SUCCESS
+            Case FileImportLibV23.Constant.Fixed.EStatus.SUCCESS
 
                 ' インポート処理を実行
                 lngDataCount = CTrack.AuthTrack(objResultV23.DataObjectV23.DeviceData.Authentication.TrackCollection, objDeviceInfo.DeviceData.Authentication.TrackCollection, Not IsLoadedBinFile(objResultV23.FileClass))
@@ -496,12 +496,12 @@ Public Class CFileAccess
     Public Function LoadUserFromFile(ByRef objDeviceInfo As CDevice) As String
 
         Dim lngDataCount As Integer
-        Dim objLibraryInterfaceSet As New Library.FileImportLib.Data.CRequest
-        Dim objResult As Library.FileImportLib.Data.CResult
+        Dim objLibraryInterfaceSet As New FileImportLib.Data.CRequest
+        Dim objResult As FileImportLib.Data.CResult
 
-        Dim objLibraryInterfaceSetV23 As New Library.FileImportLibV23.Data.CRequest
-        Dim objResultV23 As New Library.FileImportLibV23.Data.CResult
-        Dim objFileImportControllerV23 As New Library.FileImportLibV23.CFileImportController
+        Dim objLibraryInterfaceSetV23 As New FileImportLibV23.Data.CRequest
+        Dim objResultV23 As New FileImportLibV23.Data.CResult
+        Dim objFileImportControllerV23 As New FileImportLibV23.CFileImportController
 
         ' 読み込み中のユーザーデータ
         Dim objUserInfo As CUserInfo
@@ -517,13 +517,13 @@ Public Class CFileAccess
 
             ' -----　ImportLimitSetting　-----
             With .ImportLimitSetting
-                .Limit = Library.FileImportLib.Constant.Fixed.ELimit.WITH_LIMIT_MAX_ROW_COUNT
+                .Limit = FileImportLib.Constant.Fixed.ELimit.WITH_LIMIT_MAX_ROW_COUNT
                 ' The row limit is the device's empty user-slot count.
                 .LimitMaxRowCount = CUser.GetEmptyCount(objDeviceInfo.DeviceData.Authentication)
             End With
 
             ' -----　ImportItem　-----
-            .ImportItem = Library.FileImportLib.Constant.Fixed.EImportItem.USER
+            .ImportItem = FileImportLib.Constant.Fixed.EImportItem.USER
 
             ' -----　UserRequestItems　-----
             With .UserRequestItems
@@ -582,7 +582,7 @@ Public Class CFileAccess
         Select Case objResultV23.Status
 
             ' 正常終了の場合
-            Case Library.FileImportLibV23.Constant.Fixed.EStatus.SUCCESS
+            Case FileImportLibV23.Constant.Fixed.EStatus.SUCCESS
 
                 ' インポート処理を実行
                 lngDataCount = CUser.AuthUser(objResultV23.DataObjectV23.DeviceData.Authentication.UserCollection, objDeviceInfo.DeviceData.Authentication.UserCollection, _
@@ -651,12 +651,12 @@ Public Class CFileAccess
     '''     Created 2010/04/08
     ''' </history>
     ''' --------------------------------------------------
-    Private Function IsLoadedBinFile(ByVal enmFileClass As Library.FileImportLibV23.Constant.Fixed.EFileClass) As Boolean
+    Private Function IsLoadedBinFile(ByVal enmFileClass As FileImportLibV23.Constant.Fixed.EFileClass) As Boolean
 
         ' Only BIN counts as binary; any other file class, including ones added later, is treated
         ' as text.
         Select Case enmFileClass
-            Case Library.FileImportLibV23.Constant.Fixed.EFileClass.BIN
+            Case FileImportLibV23.Constant.Fixed.EFileClass.BIN
                 Return True
             Case Else
                 Return False
@@ -685,13 +685,13 @@ Public Class CFileAccess
 
             ' -----　ImportLimitSetting　-----
             With .Request.ImportLimitSetting
-                .Limit = Library.LDAPImportLib.Constant.Fixed.ELimit.WITH_LIMIT_LIST
+                .Limit = LDAPImportLib.Constant.Fixed.ELimit.WITH_LIMIT_LIST
                 .ListStartRowCount = intListStartRowCount
                 .ListSelectRowCount = intListSelectRowCount
             End With
 
             ' -----　ImportItem　-----
-            .Request.ImportItem = Library.LDAPImportLib.Constant.Fixed.EImportItem.ADDRESS
+            .Request.ImportItem = LDAPImportLib.Constant.Fixed.EImportItem.ADDRESS
 
             ' -----　SendModeOptions　-----
             With .Request.AbbrRequestItems.SendModeOptions
@@ -709,24 +709,24 @@ Public Class CFileAccess
             Select Case .Result.Status
 
                 ' 正常終了の場合
-                Case Library.LDAPImportLib.Constant.Fixed.EStatus.SUCCESS
+                Case LDAPImportLib.Constant.Fixed.EStatus.SUCCESS
 
                     ' 読み込むファイルの種類がリストの場合
                     Select Case .Result.LimitListSelect
 
                         '行を選択されたとき
-                        Case Library.LDAPImportLib.Constant.Fixed.ELimitListSelect.SELECT_START_ROW_OFF
+                        Case LDAPImportLib.Constant.Fixed.ELimitListSelect.SELECT_START_ROW_OFF
                             ' lngAdd first holds the start row and is then overwritten by the
                             ' count from AddressAbbr.
                             lngAdd = 0
-                        Case Library.LDAPImportLib.Constant.Fixed.ELimitListSelect.SELECT_START_ROW_ON
+                        Case LDAPImportLib.Constant.Fixed.ELimitListSelect.SELECT_START_ROW_ON
                             lngAdd = intSelectRow
                     End Select
 
                     Dim objOutputCollection As New DataObjectV23.Device.Address.CAbbrCollection
 
                     ' All later work uses this converted V23 copy, never the LDAP result itself.
-                    CAbbr.ConvertCollection(.Result.DataObject.DeviceData.Address.AbbrCollection, objOutputCollection)
+                    Utility.CAbbr.ConvertCollection(.Result.DataObject.DeviceData.Address.AbbrCollection, objOutputCollection)
 
                     Dim dlgFaxOptionSetting As FFaxOptionSetting
                     Dim enumTargetModel As DataObjectV23.Device.Common.CEnumDefine.TargetModelType
@@ -743,7 +743,7 @@ Public Class CFileAccess
                             enumSendMode = dlgFaxOptionSetting.SendMode
                             enumTargetModel = dlgFaxOptionSetting.DeviceType
                             If enumSendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.Fax Then
-                                CAbbr.ConvertSendMode(objOutputCollection, enumSendMode, enumTargetModel)
+                                Utility.CAbbr.ConvertSendMode(objOutputCollection, enumSendMode, enumTargetModel)
                             End If
                         Else
 
@@ -757,10 +757,10 @@ Public Class CFileAccess
                     End If
 
                     ' インポート処理を実行
-                    lngAdd = CAbbr.AddressAbbr(objOutputCollection, objDeviceInfo.DeviceData.Address.AbbrCollection, lngAdd)
+                    lngAdd = Utility.CAbbr.AddressAbbr(objOutputCollection, objDeviceInfo.DeviceData.Address.AbbrCollection, lngAdd)
 
                     ' インポートしたデータのバリデータチェック
-                    CAbbr.ImportDataValidator(objDeviceInfo.DeviceData.Address.AbbrCollection, "")
+                    Utility.CAbbr.ImportDataValidator(objDeviceInfo.DeviceData.Address.AbbrCollection, "")
 
                     ' 検索件数がゼロの場合
                     If lngAdd > 0 Then
@@ -770,11 +770,11 @@ Public Class CFileAccess
                     End If
 
                     ' エラーが発生した場合
-                Case Library.LDAPImportLib.Constant.Fixed.EStatus.FAILED
+                Case LDAPImportLib.Constant.Fixed.EStatus.FAILED
                     strErrMsg = "Message_FailedDataLoad"
 
                     ' キャンセルが押下された場合
-                Case Library.LDAPImportLib.Constant.Fixed.EStatus.CANCEL
+                Case LDAPImportLib.Constant.Fixed.EStatus.CANCEL
                     strErrMsg = "Message_CancelDataLoad"
             End Select
         End With
@@ -807,12 +807,12 @@ Public Class CFileAccess
 
             ' -----　ImportLimitSetting　-----
             With .Request.ImportLimitSetting
-                .Limit = Library.LDAPImportLib.Constant.Fixed.ELimit.WITH_LIMIT_MAX_ROW_COUNT
+                .Limit = LDAPImportLib.Constant.Fixed.ELimit.WITH_LIMIT_MAX_ROW_COUNT
                 .LimitMaxRowCount = CUser.GetEmptyCount(objDeviceInfo.DeviceData.Authentication)
             End With
 
             ' -----　ImportItem　-----
-            .Request.ImportItem = Library.LDAPImportLib.Constant.Fixed.EImportItem.USER
+            .Request.ImportItem = LDAPImportLib.Constant.Fixed.EImportItem.USER
 
             ' -----　UserRequestItems　-----
             With .Request.UserRequestItems
@@ -833,7 +833,7 @@ Public Class CFileAccess
             Select Case .Result.Status
 
                 ' 正常終了の場合
-                Case Library.LDAPImportLib.Constant.Fixed.EStatus.SUCCESS
+                Case LDAPImportLib.Constant.Fixed.EStatus.SUCCESS
 
                     ' インポート処理を実行
                     lngAdd = CUser.AuthUser(.Result.DataObject.DeviceData.Authentication.UserCollection, _
@@ -856,11 +856,11 @@ Public Class CFileAccess
                     End If
 
                     ' エラーが発生した場合
-                Case Library.LDAPImportLib.Constant.Fixed.EStatus.FAILED
+                Case LDAPImportLib.Constant.Fixed.EStatus.FAILED
                     strErrMsg = "Message_FailedDataLoad"
 
                     ' キャンセルが押下された場合
-                Case Library.LDAPImportLib.Constant.Fixed.EStatus.CANCEL
+                Case LDAPImportLib.Constant.Fixed.EStatus.CANCEL
                     strErrMsg = "Message_CancelDataLoad"
             End Select
         End With
@@ -892,12 +892,12 @@ Public Class CFileAccess
 
             ' -----　ImportLimitSetting　-----
             With .Request.ImportLimitSetting
-                .Limit = Library.LDAPImportLib.Constant.Fixed.ELimit.WITH_LIMIT_MAX_ROW_COUNT
+                .Limit = LDAPImportLib.Constant.Fixed.ELimit.WITH_LIMIT_MAX_ROW_COUNT
                 .LimitMaxRowCount = CTrack.GetEmptyCount(objDeviceInfo.DeviceData.Authentication)
             End With
 
             ' -----　ImportItem　-----
-            .Request.ImportItem = Library.LDAPImportLib.Constant.Fixed.EImportItem.TRACK
+            .Request.ImportItem = LDAPImportLib.Constant.Fixed.EImportItem.TRACK
 
             ' -----　TrackRequestItems　-----
             With .Request.TrackRequestItems
@@ -919,7 +919,7 @@ Public Class CFileAccess
             Select Case .Result.Status
 
                 ' 正常終了の場合
-                Case Library.LDAPImportLib.Constant.Fixed.EStatus.SUCCESS
+                Case LDAPImportLib.Constant.Fixed.EStatus.SUCCESS
 
                     ' インポート処理を実行
                     lngAdd = CTrack.AuthTrack(.Result.DataObject.DeviceData.Authentication.TrackCollection, _
@@ -937,11 +937,11 @@ Public Class CFileAccess
                     End If
 
                     ' エラーが発生した場合
-                Case Library.LDAPImportLib.Constant.Fixed.EStatus.FAILED
+                Case LDAPImportLib.Constant.Fixed.EStatus.FAILED
                     strErrMsg = "Message_FailedDataLoad"
 
                     ' キャンセルが押下された場合
-                Case Library.LDAPImportLib.Constant.Fixed.EStatus.CANCEL
+                Case LDAPImportLib.Constant.Fixed.EStatus.CANCEL
                     strErrMsg = "Message_CancelDataLoad"
             End Select
         End With

@@ -13,7 +13,7 @@ Public Class FFaxOptionSetting
     Private myParameterInfo As CParameterInfo
 
     Private mySendMode As SendModeType = SendModeType.FAX
-    Private myDeviceType As TargetModelType = TargetModelType.MONO
+    Private myDeviceType As TargetModelType = TargetModelType.Monochrome
 
     Sub New(ByVal _ParameterInfo As CParameterInfo)
         MyBase.New()
@@ -101,7 +101,7 @@ Public Class FFaxOptionSetting
 
         ' Setting Checked here raises the CheckedChanged handlers, which call updateData and
         ' rewrite both fields from the radios; no device radio is checked yet, so myDeviceType
-        ' becomes MONO before the test below reads it.
+        ' becomes Monochrome before the test below reads it.
         If mySendMode = SendModeType.FAX Then
             rdoFax_Acs.Checked = True
         Else
@@ -159,19 +159,19 @@ Public Class FFaxOptionSetting
     End Sub
 
     ''' <summary>
-    ''' Any state other than Fax checked maps to SIP, and anything other than Color maps to MONO.
+    ''' Any state other than Fax checked maps to SipFax, and anything other than Color maps to Monochrome.
     ''' </summary>
     Private Sub updateData()
         If rdoFax_Acs.Checked Then
             mySendMode = SendModeType.FAX
         Else
-            mySendMode = SendModeType.SIP
+            mySendMode = SendModeType.SipFax
         End If
 
         If rdoDeviceTypeColor_Acs.Checked Then
             myDeviceType = TargetModelType.COLOR
         Else
-            myDeviceType = TargetModelType.MONO
+            myDeviceType = TargetModelType.Monochrome
         End If
 
     End Sub

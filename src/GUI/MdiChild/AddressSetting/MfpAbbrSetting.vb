@@ -396,16 +396,16 @@ Partial Public Class MfpAbbrSetting
 
             ' The flag is recomputed against the snapshot in DeviceDataB02. If the edit brings an
             ' entry back to equal its snapshot, the snapshot's flag is restored. Otherwise
-            ' Uploaded becomes Edited and NotEntry becomes Entry. Other flags stay unchanged.
+            ' NoEditData becomes UpdateData and NonData becomes CreateData. Other flags stay unchanged.
             enmEditFlag = Me.GetOriginalInfo(intObjectIndex).EditFlag
             If obj.Equals(Me.GetOriginalInfo(intObjectIndex)) Then
                 obj.EditFlag = enmEditFlag
             Else
                 Select Case enmEditFlag
-                    Case CEnumDefine.EEditFlag.Uploaded
-                        obj.EditFlag = CEnumDefine.EEditFlag.Edited
-                    Case CEnumDefine.EEditFlag.NotEntry
-                        obj.EditFlag = CEnumDefine.EEditFlag.Entry
+                    Case CEnumDefine.EEditFlag.NoEditData
+                        obj.EditFlag = CEnumDefine.EEditFlag.UpdateData
+                    Case CEnumDefine.EEditFlag.NonData
+                        obj.EditFlag = CEnumDefine.EEditFlag.CreateData
                 End Select
             End If
             Call Me.DispListViewItem(Me.lstDial.SelectedItems(intSelectedIndex))
@@ -456,10 +456,10 @@ Partial Public Class MfpAbbrSetting
                             .EditAbbr.EditFlag = enmEditFlag
                         Else
                             Select Case enmEditFlag
-                                Case CEnumDefine.EEditFlag.Uploaded
-                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.Edited
-                                Case CEnumDefine.EEditFlag.NotEntry
-                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.Entry
+                                Case CEnumDefine.EEditFlag.NoEditData
+                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.UpdateData
+                                Case CEnumDefine.EEditFlag.NonData
+                                    .EditAbbr.EditFlag = CEnumDefine.EEditFlag.CreateData
                             End Select
                         End If
 
@@ -754,17 +754,17 @@ Partial Public Class MfpAbbrSetting
             For intSelectedIndex As Integer = 0 To Me.lstDial.SelectedItems.Count - 1
                 objAbbr = Me.SelectedObject(intSelectedIndex)
                 With objAbbr
-                    ' Edited and Uploaded rows become Deleted. Entry, Invalid and InvalidUploaded
-                    ' rows go back to NotEntry. Rows with any other flag keep it.
+                    ' UpdateData and NoEditData rows become DeleteData. CreateData, OnError and Duplicate
+                    ' rows go back to NonData. Rows with any other flag keep it.
                     Select Case .EditFlag
-                        Case CEnumDefine.EEditFlag.Edited, CEnumDefine.EEditFlag.Uploaded
-                            .EditFlag = CEnumDefine.EEditFlag.Deleted
-                        Case CEnumDefine.EEditFlag.Entry
+                        Case CEnumDefine.EEditFlag.UpdateData, CEnumDefine.EEditFlag.NoEditData
+                            .EditFlag = CEnumDefine.EEditFlag.DeleteData
+                        Case CEnumDefine.EEditFlag.CreateData
                             '登録済みを削除した場合は、未登録となる
-                            .EditFlag = CEnumDefine.EEditFlag.NotEntry
-                        Case CEnumDefine.EEditFlag.Invalid, CEnumDefine.EEditFlag.InvalidUploaded
+                            .EditFlag = CEnumDefine.EEditFlag.NonData
+                        Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.Duplicate
                             'ミーニング不正データを削除する前の状態にする
-                            .EditFlag = CEnumDefine.EEditFlag.NotEntry
+                            .EditFlag = CEnumDefine.EEditFlag.NonData
                     End Select
                     .SetDefault(False)
                     ' Group links are removed before program-key links. The group removal also
@@ -837,7 +837,7 @@ Partial Public Class MfpAbbrSetting
 
                 .Item(intObjectIndex) = FromAbbrList(intSelectedIndex).Copy()
                 With .Item(intObjectIndex)
-                    .EditFlag = CEnumDefine.EEditFlag.Entry
+                    .EditFlag = CEnumDefine.EEditFlag.CreateData
                     .AbbrNo = AbbrNo 'ドラッグ元のAbbrNoをドラッグ先にセット
                     ' When a FAX entry is pasted onto a device without second-fax support, its
                     ' comm line is reset to "None". From a V31 clipboard, this happens only for
@@ -854,10 +854,10 @@ Partial Public Class MfpAbbrSetting
                     End If
                 End With
 
-                ' An entry that fails validation is still pasted, but it is flagged Invalid
-                ' instead of Entry.
+                ' An entry that fails validation is still pasted, but it is flagged OnError
+                ' instead of CreateData.
                 If Not Utility.CAbbr.Validator(.Item(intObjectIndex), strValidatorResult, "") Then
-                    .Item(intObjectIndex).EditFlag = CEnumDefine.EEditFlag.Invalid
+                    .Item(intObjectIndex).EditFlag = CEnumDefine.EEditFlag.OnError
                 End If
             End With
 

@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AddressSetting
 Partial Class MfpGroupSetting
-    Inherits DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.MdiChild.AddressSetting.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.MdiChild.AbstractMfpView
 
     'Form は Dispose をオーバーライドしてコンポーネント一覧をクリーンアップします。
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -288,17 +288,17 @@ Public Class MfpGroupSetting
                 If .ShowDialog() = DialogResult.OK Then
                     ' If the edited group equals the baseline in DeviceDataB02, the baseline's
                     ' flag is restored, so editing back to the original clears the pending change.
-                    ' Otherwise Modify_Code becomes Add_Bango and Add_Cancel becomes Add_Code; any
+                    ' Otherwise NoEditData becomes UpdateData and NonData becomes CreateData; any
                     ' other flag stays as the editor left it.
                     Dim intEditFlag As EEditFlag = Me.GetOriginalInfo(intIndex).EditFlag
                     If .EditGroupAbbr.Equals(Me.GetOriginalInfo(intIndex)) Then
                         .EditGroupAbbr.EditFlag = intEditFlag
                     Else
                         Select Case intEditFlag
-                            Case EEditFlag.Modify_Code
-                                .EditGroupAbbr.EditFlag = EEditFlag.Add_Bango
-                            Case EEditFlag.Add_Cancel
-                                .EditGroupAbbr.EditFlag = EEditFlag.Add_Code
+                            Case EEditFlag.NoEditData
+                                .EditGroupAbbr.EditFlag = EEditFlag.UpdateData
+                            Case EEditFlag.NonData
+                                .EditGroupAbbr.EditFlag = EEditFlag.CreateData
                         End Select
                     End If
                     Me.GetObject(intIndex) = .EditGroupAbbr
@@ -503,8 +503,8 @@ Public Class MfpGroupSetting
 
     ''' <summary>
     ''' Only groups whose SendGroup is "Fax" are checked; every other value returns True. A
-    ''' Common-model group checks Ifax, IP address fax and SIP fax members. A Fax-model group checks
-    ''' only its Fax-model members, and only for IP address fax and SIP fax.
+    ''' Monochrome-model group checks Ifax, IP address fax and SIP fax members. A Color-model group checks
+    ''' only its Color-model members, and only for IP address fax and SIP fax.
     ''' </summary>
     Private Function isAbbrView(ByVal objAbbr As DataObjectV23.Device.Address.CAbbr) As Boolean
         Dim bolResult As Boolean
@@ -515,7 +515,7 @@ Public Class MfpGroupSetting
         '任意に処理する
         Select Case Me.GetObject(SelectedObjectIndex(0)).SendGroup
             Case "Fax"
-                If Me.GetObject(SelectedObjectIndex(0)).WhatIsMyTargetModel = TargetModelType.Common Then
+                If Me.GetObject(SelectedObjectIndex(0)).WhatIsMyTargetModel = TargetModelType.Monochrome Then
                     Select Case objSendMode
                         Case SendModeType.Ifax
                             If Not m_ParameterInfo.IsSupportIfax(m_DeviceInfo) Then
@@ -530,9 +530,9 @@ Public Class MfpGroupSetting
                                 bolResult = False
                             End If
                     End Select
-                ElseIf Me.GetObject(SelectedObjectIndex(0)).WhatIsMyTargetModel = TargetModelType.Fax Then
+                ElseIf Me.GetObject(SelectedObjectIndex(0)).WhatIsMyTargetModel = TargetModelType.Color Then
                     Select Case objAbbr.WhatIsMyTargetModel
-                        Case TargetModelType.Fax
+                        Case TargetModelType.Color
                             Select Case objSendMode
                                 Case SendModeType.IPAddressFax
                                     If Not m_ParameterInfo.IsSupportIPAddressFax(m_DeviceInfo) Then
@@ -652,16 +652,16 @@ Public Class MfpGroupSetting
             For num = 0 To lstGroup.SelectedItems.Count - 1
                 objGroupAbbr = SelectedObject(num)
                 With objGroupAbbr
-                    ' Delete transitions: Add_Bango and Modify_Code become Delete_Bango; Add_Code,
-                    ' Modify_Bango and Delete_Code become Add_Cancel; any other flag is left as it
+                    ' Delete transitions: UpdateData and NoEditData become DeleteData; CreateData,
+                    ' OnError and Duplicate become NonData; any other flag is left as it
                     ' is. SetDefault then clears the slot's content.
                     Select Case .EditFlag
-                        Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add_Bango, DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify_Code
-                            .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete_Bango
-                        Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add_Code
-                            .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add_Cancel
-                        Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify_Bango, DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete_Code
-                            .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add_Cancel
+                        Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData, DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
+                            .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DeleteData
+                        Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CreateData
+                            .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
+                        Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Duplicate
+                            .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
                     End Select
 
                     .SetDefault(False)
@@ -758,7 +758,7 @@ Public Class MfpGroupSetting
                 firstAbbrNo = .Item(pasteObjectIndex).GroupAbbrNo
                 .Item(pasteObjectIndex) = myGroupAbbrCopyCollection.Item(num).Copy()
                 With .Item(pasteObjectIndex)
-                    .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add_Code
+                    .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CreateData
                     .GroupAbbrNo = firstAbbrNo
                 End With
             End With

@@ -113,27 +113,27 @@ Public Class MfpPrefixSuffixSetting
             prefixEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
             suffixEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
 
-            ' Prefix and suffix share one index but each has its own flag. Both NoEntry gives
-            ' NoEntry. One Refreshed with the other NoEntry gives Refreshed. Any other pair falls
+            ' Prefix and suffix share one index but each has its own flag. Both NonData gives
+            ' NonData. One NoEditData with the other NonData gives NoEditData. Any other pair falls
             ' through to the prefix flag, so the suffix flag is ignored there. SuffixSettingList
             ' must have an entry at every index that PrefixSettingList has.
-            If prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNoEntry And _
-               suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNoEntry Then
+            If prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData And _
+               suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData Then
 
                 ' prefix/suffixの両方が未登録ならば、未登録を返す。
-                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNoEntry
+                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
 
-            ElseIf prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagRefreshed And _
-                   suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNoEntry Then
+            ElseIf prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData And _
+                   suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData Then
 
                 ' prefixが登録済で、suffixが未登録ならば、登録済を返す。
-                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagRefreshed
+                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
 
-            ElseIf prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNoEntry And _
-                   suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagRefreshed Then
+            ElseIf prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData And _
+                   suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData Then
 
                 ' prefixが未登録で、suffixが登録済ならば、登録済を返す。
-                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagRefreshed
+                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
 
             End If
 
@@ -253,18 +253,18 @@ Public Class MfpPrefixSuffixSetting
     ''' <remarks></remarks>
     Private Function GetImageIndex(ByVal intIndex As Integer) As Integer
 
-        ' Remove shows the no-entry image like NoEntry. Every flag not listed, including New,
-        ' Update, Refreshed and Cancel, shows the registered image.
+        ' OnError shows the no-entry image like NonData. Every flag not listed, including CreateData,
+        ' UpdateData, NoEditData and Duplicate, shows the registered image.
         Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
 
         Select Case EditFlagData(intIndex)
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNoEntry
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
                 ' 未登録
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagDelete
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DeleteData
                 ' 削除
                 intImageIndex = IMAGE_INDEX_DELETE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagRemove
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
                 intImageIndex = IMAGE_INDEX_NO_ENTRY
             Case Else
                 intImageIndex = IMAGE_INDEX_REGISTED
@@ -413,10 +413,10 @@ Public Class MfpPrefixSuffixSetting
                 Me.SetEnabledDeleteButton(False)
             Case 1 ' 1つアイテムが選択されているとき
                 Me.SetEnabledEditButton(True)
-                ' One row is selected here. Delete is disabled for Delete and NoEntry, but still
-                ' allowed for Remove and Cancel, which the delete handler turns into NoEntry.
+                ' One row is selected here. Delete is disabled for DeleteData and NonData, but still
+                ' allowed for OnError and Duplicate, which the delete handler turns into NonData.
                 Select Case Me.EditFlagData(CType(lstData.SelectedItems(0).Tag, Integer))
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagDelete, v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNoEntry
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DeleteData, v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
                         ' 削除、未登録状態の場合
                         Me.SetEnabledDeleteButton(False)
                     Case Else
@@ -530,18 +530,18 @@ Public Class MfpPrefixSuffixSetting
                 intIndex = CType(Me.lstData.SelectedItems(intListIndex).Tag, Integer)
                 ' EditFlagの設定
                 Select Case EditFlagData(intIndex)
-                    ' An existing entry (Update or Refreshed) is marked Delete. New, Remove and
-                    ' Cancel become NoEntry. Delete and NoEntry are left unchanged, and the delete
+                    ' An existing entry (UpdateData or NoEditData) is marked DeleteData. CreateData, OnError and
+                    ' Duplicate become NonData. DeleteData and NonData are left unchanged, and the delete
                     ' button is disabled for those anyway.
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagUpdate, v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagRefreshed
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData, v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
                         ' 更新から削除
-                        EditFlagData(intIndex) = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagDelete
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNew
+                        EditFlagData(intIndex) = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DeleteData
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CreateData
                         ' 新規から削除(消去) → 未登録に変更
-                        EditFlagData(intIndex) = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNoEntry
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagRemove, v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagCancel
+                        EditFlagData(intIndex) = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError, v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Duplicate
                         ' 未登録に変更
-                        EditFlagData(intIndex) = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNoEntry
+                        EditFlagData(intIndex) = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
                 End Select
 
                 ' データの消去
@@ -590,7 +590,7 @@ Public Class MfpPrefixSuffixSetting
             If .ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 ' The flag is taken from the pre-edit data, not the current one. If an entry is
                 ' edited back to its original values, it therefore regains its original flag, for
-                ' example Refreshed rather than Update.
+                ' example NoEditData rather than UpdateData.
                 EditFlag = Me.OriginalEditFlagData(intIndex)
                 ' OKボタン押下時処理
 
@@ -603,14 +603,14 @@ Public Class MfpPrefixSuffixSetting
                     ' データに変更が生じた場合
                     ' EditFlagの設定
                     Select Case EditFlag
-                        ' Only an original Refreshed or NoEntry flag is changed here. For any
+                        ' Only an original NoEditData or NonData flag is changed here. For any
                         ' other original flag the current flag is left as it is.
-                        Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagRefreshed
+                        Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
                             ' 登録済から更新
-                            Me.EditFlagData(intIndex) = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagUpdate
-                        Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNoEntry
+                            Me.EditFlagData(intIndex) = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData
+                        Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
                             ' 未登録から新規
-                            Me.EditFlagData(intIndex) = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditFlagNew
+                            Me.EditFlagData(intIndex) = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CreateData
                     End Select
                 End If
 

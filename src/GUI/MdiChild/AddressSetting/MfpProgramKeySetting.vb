@@ -948,21 +948,21 @@ Public Class MfpProgramKeySetting
                                         ByVal objEditProgramKey As CProgramKey) As CProgramKey
 
         ' This builds the baseline the edit result is compared with. A slot whose DeviceDataB02
-        ' entry is Delete gets a default-settings copy of the edited key flagged Delete. A NoData
-        ' entry whose edited key is still NoEdit gets a default-settings copy flagged NoData.
+        ' entry is NonData gets a default-settings copy of the edited key flagged NonData. A NoEditData
+        ' entry whose edited key is DeleteData gets a default-settings copy flagged NoEditData.
         ' Everything else gets a copy of the DeviceDataB02 entry.
         Select Case GetOriginalInfo(intIndex).EditFlag
-            Case EEditFlag.Delete
+            Case EEditFlag.NonData
                 Dim objOriginal As CProgramKey = objEditProgramKey.Copy
                 Utility.CProgramKey.SettingDefault(objOriginal)
-                objOriginal.EditFlag = EEditFlag.Delete
+                objOriginal.EditFlag = EEditFlag.NonData
                 Return objOriginal
-            Case EEditFlag.NoData
+            Case EEditFlag.NoEditData
                 Select Case objEditProgramKey.EditFlag
-                    Case EEditFlag.NoEdit
+                    Case EEditFlag.DeleteData
                         Dim objOriginal As CProgramKey = objEditProgramKey.Copy
                         Utility.CProgramKey.SettingDefault(objOriginal)
-                        objOriginal.EditFlag = EEditFlag.NoData
+                        objOriginal.EditFlag = EEditFlag.NoEditData
                         Return objOriginal
                 End Select
                 Return GetOriginalInfo(intIndex).Copy
@@ -1032,16 +1032,16 @@ Public Class MfpProgramKeySetting
                     '編集結果の格納
                     Dim objOriginalFlag As EEditFlag = objOriginal.EditFlag
                     ' If the result equals the baseline, the slot returns to the baseline's flag.
-                    ' Otherwise a NoData baseline becomes Insert and a Delete baseline becomes
-                    ' Update. Other flags keep whatever the dialog set.
+                    ' Otherwise a NoEditData baseline becomes UpdateData and a NonData baseline becomes
+                    ' CreateData. Other flags keep whatever the dialog set.
                     If .EditProgramKey.Equals(objOriginal) Then
                         .EditProgramKey.EditFlag = objOriginalFlag
                     Else
                         Select Case objOriginalFlag
-                            Case EEditFlag.NoData
-                                .EditProgramKey.EditFlag = EEditFlag.Insert
-                            Case EEditFlag.Delete
-                                .EditProgramKey.EditFlag = EEditFlag.Update
+                            Case EEditFlag.NoEditData
+                                .EditProgramKey.EditFlag = EEditFlag.UpdateData
+                            Case EEditFlag.NonData
+                                .EditProgramKey.EditFlag = EEditFlag.CreateData
                         End Select
                     End If
 
@@ -1096,13 +1096,13 @@ Public Class MfpProgramKeySetting
 
             Dim objProgramKey As CProgramKey = SelectedObject(i)
             With objProgramKey
-                ' EditFlag is mapped by its numeric value. 0 and 3 become 2, while 1, 5 and 6
+                ' EditFlag is mapped by its numeric value. 2 becomes 0, while 1, 3, 5 and 6
                 ' become 4. Any other value is left as it is.
                 Select Case .EditFlag
-                    Case 0, 3
+                    Case 2
                         '新規登録→変更→削除　新規登録→削除→EditFlag TESTV2(新規で変更して削除）
-                        .EditFlag = 2
-                    Case 1
+                        .EditFlag = 0
+                    Case 1, 3
                         '取得データ(既存データの削除)　取得データ→編集→EditFlag
                         .EditFlag = 4
                     Case 5, 6
@@ -1229,11 +1229,11 @@ Public Class MfpProgramKeySetting
                 ' The copied entry carries the KeyNo of the slot it came from. The target slot's
                 ' KeyNo is saved first and put back here, because each row's Tag and object index
                 ' come from KeyNo minus one. Keeping the source KeyNo would point the row at a
-                ' different slot. EditFlag is forced to Update whatever the copied entry held.
+                ' different slot. EditFlag is forced to CreateData whatever the copied entry held.
                 .Item(intTargetIndex) = objProgramKeyPasteCollection.Item(i).Copy
 
                 With .Item(intTargetIndex)
-                    .EditFlag = EEditFlag.Update
+                    .EditFlag = EEditFlag.CreateData
                     .KeyNo = strKeyNo
                 End With
             End With

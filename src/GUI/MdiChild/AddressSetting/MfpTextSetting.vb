@@ -101,12 +101,12 @@ Public Class MfpTextSetting
 
     Private Function GetImageIndex(ByVal objContentSetting As CContentSetting) As Integer
         With objContentSetting
-            ' Delete and NoEntry decide the icon whatever IsEntry says. For other flags, IsEntry
+            ' DeleteData and NonData decide the icon whatever IsEntry says. For other flags, IsEntry
             ' chooses between the registered and empty icons.
             Select Case .EditFlag
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NonData
                     Return (IMAGE_INDEX_NO_ENTRY)
-                Case EEditFlag.Delete
+                Case EEditFlag.DeleteData
                     Return (IMAGE_INDEX_DELETE)
                 Case Else
                     Select Case .IsEntry
@@ -192,7 +192,7 @@ Public Class MfpTextSetting
     ''' <summary>
     ''' オブジェクトのインデックスに対応する CContentSetting オブジェクトを返します。
     ''' </summary>
-    Default Private Property [GetObject](ByVal intObjectIndex As Integer) As CContentSetting
+    Default Friend Property [GetObject](ByVal intObjectIndex As Integer) As CContentSetting
         Get
             Return m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList(intObjectIndex)
         End Get
@@ -337,15 +337,15 @@ Public Class MfpTextSetting
         If myMessageBox.ShowYesNoMsg("Message_DeleteAddressItem") = DialogResult.Yes Then
             For intLoopIndex As Integer = 0 To Me.lstTitle.SelectedItems.Count - 1
                 With Me.SelectedObject(intLoopIndex)
-                    ' An entry that exists on the device is marked Delete. An entry that was only
-                    ' added locally goes back to NoEntry. Delete and NoEntry stay as they are.
+                    ' An entry that exists on the device is marked DeleteData. An entry that was only
+                    ' added locally goes back to NonData. DeleteData and NonData stay as they are.
                     Select Case .EditFlag
-                        Case EEditFlag.Modify, EEditFlag.NoChange
-                            .EditFlag = EEditFlag.Delete
-                        Case EEditFlag.Entry
-                            .EditFlag = EEditFlag.NoEntry
-                        Case EEditFlag.Deleted, EEditFlag.Error
-                            .EditFlag = EEditFlag.NoEntry
+                        Case EEditFlag.UpdateData, EEditFlag.NoEditData
+                            .EditFlag = EEditFlag.DeleteData
+                        Case EEditFlag.CreateData
+                            .EditFlag = EEditFlag.NonData
+                        Case EEditFlag.Duplicate, EEditFlag.OnError
+                            .EditFlag = EEditFlag.NonData
                     End Select
                     ' A cleared text cannot stay the default.
                     .SetDefault(False)
@@ -424,18 +424,18 @@ Public Class MfpTextSetting
                 Dim blnOriginalEditFlag As EEditFlag = GetOriginalInfo(intOjectIndex).EditFlag
                 ' If the edited text matches the copy in DeviceDataB02, the original flag comes
                 ' back, so undoing an edit returns the entry to its unchanged state. Otherwise
-                ' NoChange becomes Modify and NoEntry becomes Entry, and other flags stay as they
+                ' NoEditData becomes UpdateData and NonData becomes CreateData, and other flags stay as they
                 ' are.
                 If obj.EditScan.ContentSettingList(intOjectIndex).Content.Equals(GetOriginalInfo(intOjectIndex).Content) = True Then
                     .EditFlag = blnOriginalEditFlag
                 Else
                     Select Case blnOriginalEditFlag
-                        Case EEditFlag.NoChange
+                        Case EEditFlag.NoEditData
                             'No.14
-                            .EditFlag = EEditFlag.Modify
-                        Case EEditFlag.NoEntry
+                            .EditFlag = EEditFlag.UpdateData
+                        Case EEditFlag.NonData
                             'No.18
-                            .EditFlag = EEditFlag.Entry
+                            .EditFlag = EEditFlag.CreateData
                         Case Else
                     End Select
                 End If

@@ -103,15 +103,15 @@ Namespace GUI.MdiChild.AddressSetting
         End Function
 
         ''' <summary>
-        ''' NoEntry and Delete flags override IsEntry. Other flags follow IsEntry.
+        ''' NonData and DeleteData flags override IsEntry. Other flags follow IsEntry.
         ''' </summary>
         Private Function GetImageIndex(ByVal objSubjectSetting As CSubjectSetting) As Integer
             Dim intImageIndex As Integer = IMAGE_INDEX_NO_ENTRY
 
             Select Case objSubjectSetting.EditFlag
-                Case EEditFlag._NoEntry
+                Case EEditFlag.NonData
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag._Delete
+                Case EEditFlag.DeleteData
                     intImageIndex = IMAGE_INDEX_DELETE
                 Case Else
                     With objSubjectSetting
@@ -209,7 +209,7 @@ Namespace GUI.MdiChild.AddressSetting
         ''' <summary>
         ''' This is the default indexer over the live device list. Index values come from row Tags.
         ''' </summary>
-        Default Private Property [GetObject](ByVal intObjectIndex As Integer) As CSubjectSetting
+        Default Friend Property [GetObject](ByVal intObjectIndex As Integer) As CSubjectSetting
             Get
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(intObjectIndex)
             End Get
@@ -339,15 +339,15 @@ Namespace GUI.MdiChild.AddressSetting
                 For intLoopNo As Integer = 0 To Me.lstTitle.SelectedItems.Count - 1
                     Dim objSubjectSetting As CSubjectSetting = SelectedObject(intLoopNo)
 
-                    ' Entries read from or updated on the device become Delete. Entries that were
-                    ' only added here fall back to NoEntry. Any other flag is left as it is.
+                    ' Entries read from or updated on the device become DeleteData. Entries that were
+                    ' only added here fall back to NonData. Any other flag is left as it is.
                     Select Case objSubjectSetting.EditFlag
-                        Case EEditFlag._Update, EEditFlag._Read
-                            objSubjectSetting.EditFlag = EEditFlag._Delete
-                        Case EEditFlag._Add
-                            objSubjectSetting.EditFlag = EEditFlag._NoEntry
-                        Case EEditFlag._ReadUpdate, EEditFlag._ReadAdd
-                            objSubjectSetting.EditFlag = EEditFlag._NoEntry
+                        Case EEditFlag.UpdateData, EEditFlag.NoEditData
+                            objSubjectSetting.EditFlag = EEditFlag.DeleteData
+                        Case EEditFlag.CreateData
+                            objSubjectSetting.EditFlag = EEditFlag.NonData
+                        Case EEditFlag.OnError, EEditFlag.Duplicate
+                            objSubjectSetting.EditFlag = EEditFlag.NonData
                     End Select
                     ' A cleared entry must not stay the default.
                     objSubjectSetting.SetDefault(False)
@@ -415,16 +415,16 @@ Namespace GUI.MdiChild.AddressSetting
                     Dim OriginalType As EEditFlag = GetOriginalInfo(intIndex).EditFlag
 
                     ' A title edited back to its original text gets the original flag again, so it
-                    ' no longer counts as a change. Otherwise Read becomes Update and NoEntry
-                    ' becomes Add, and any other original flag leaves the current flag as it is.
+                    ' no longer counts as a change. Otherwise NoEditData becomes UpdateData and NonData
+                    ' becomes CreateData, and any other original flag leaves the current flag as it is.
                     If fmSubject.EditScan.SubjectSettingList(intIndex).SubjectTitle.Equals(GetOriginalInfo(intIndex).SubjectTitle) Then
                         objSubjectSetting.EditFlag = OriginalType
                     Else
                         Select Case OriginalType
-                            Case EEditFlag._Read
-                                objSubjectSetting.EditFlag = EEditFlag._Update
-                            Case EEditFlag._NoEntry
-                                objSubjectSetting.EditFlag = EEditFlag._Add
+                            Case EEditFlag.NoEditData
+                                objSubjectSetting.EditFlag = EEditFlag.UpdateData
+                            Case EEditFlag.NonData
+                                objSubjectSetting.EditFlag = EEditFlag.CreateData
                         End Select
                     End If
 

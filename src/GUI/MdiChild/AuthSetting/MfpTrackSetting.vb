@@ -133,17 +133,17 @@ Public Class MfpTrackSetting
     End Function
 
     ''' <summary>
-    ''' Indices into imgAccountTrack: 0 for Empty, 2 for Deleted, and 1 for every other flag.
+    ''' Indices into imgAccountTrack: 0 for NonData, 2 for DeleteData, and 1 for every other flag.
     ''' </summary>
     Private Function GetImageIndex(ByVal objTrackInfo As Device.UserAuth.CTrackInfo) As Integer
         Dim intResult As Integer = 0
         With objTrackInfo
             Select Case .EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Empty
+                Case Device.Common.CEnumDefine.EEditFlag.NonData
                     intResult = 0
-                Case Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case Device.Common.CEnumDefine.EEditFlag.DeleteData
                     intResult = 2
-                Case Device.Common.CEnumDefine.EEditFlag.Normal
+                Case Device.Common.CEnumDefine.EEditFlag.NoEditData
                     intResult = 1
                 Case Else
                     intResult = 1
@@ -296,7 +296,7 @@ Public Class MfpTrackSetting
                 .IsSingleEdit = True
                 '---------- Add End
                 If (.ShowDialog() = DialogResult.OK) Then
-                    .EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Added
+                    .EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.CreateData
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
 
                     ' The new row is selected at the entry count returned here, minus one.
@@ -399,19 +399,19 @@ Public Class MfpTrackSetting
                 m_DeviceInfo.DeviceData.Authentication.TrackCollection, _
                 strErrorItem _
                 )) Then
-                objOriginalInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Errored
+                objOriginalInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
             Else
                 ' A row past the end of the original collection did not exist on the device, so it
-                ' is Added. For example, with 10 original rows, index 10 is Added. Otherwise an
-                ' item that equals its original goes back to Normal, and one that differs is
-                ' Edited. A validation failure above takes precedence over all of these.
+                ' is CreateData. For example, with 10 original rows, index 10 is CreateData. Otherwise an
+                ' item that equals its original goes back to NoEditData, and one that differs is
+                ' UpdateData. A validation failure above takes precedence over all of these.
                 If (intListIndex + 1 > GetOriginalCollection().Count) Then
-                    objOriginalInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Added
+                    objOriginalInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.CreateData
                 Else
                     If (objOriginalInfo.Equals(GetOriginalInfo(intListIndex))) Then
-                        objOriginalInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Normal
+                        objOriginalInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoEditData
                     Else
-                        objOriginalInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edited
+                        objOriginalInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.UpdateData
                     End If
                 End If
             End If
@@ -485,7 +485,7 @@ Public Class MfpTrackSetting
             If (GetObject(intListIndex).IsError) Then
                 objOriginalInfo = New Device.UserAuth.CTrackInfo
                 objOriginalInfo.SetDefault()
-            ElseIf (GetObject(intListIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Added) Then
+            ElseIf (GetObject(intListIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.CreateData) Then
                 objOriginalInfo = New Device.UserAuth.CTrackInfo
                 objOriginalInfo.SetDefault()
             Else
@@ -496,12 +496,12 @@ Public Class MfpTrackSetting
 
             If (.ShowDialog() = DialogResult.OK) Then
                 If ((intListIndex + 1) > GetOriginalCollection.Count) Then
-                    .EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Added
+                    .EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.CreateData
                 Else
                     If (.EditTrackInfo.Equals(GetOriginalInfo(intListIndex))) Then
-                        .EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Normal
+                        .EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoEditData
                     Else
-                        .EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edited
+                        .EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.UpdateData
                     End If
                 End If
                 ' The default property setter replaces the collection entry with the dialog's
@@ -560,7 +560,7 @@ Public Class MfpTrackSetting
             With objTrackInfo
                 strTrackID = .TrackSetting.TrackID
                 ' A row with no original in DeviceDataB02 is new, so it is removed outright. A row
-                ' that has an original is only flagged Deleted and stays in the list.
+                ' that has an original is only flagged DeleteData and stays in the list.
                 If (objOriginalInfo Is Nothing) Then
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection.Remove(objTrackInfo)
                     intListIndex = lstTrack.SelectedIndices(intIndex)
@@ -569,7 +569,7 @@ Public Class MfpTrackSetting
                         .Remove()
                     End With
                 Else
-                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
+                    .EditFlag = Device.Common.CEnumDefine.EEditFlag.DeleteData
                     ' The TrackID read before the flag change is written back after it.
                     .TrackSetting.TrackID = strTrackID
                     DispListViewItem(lstTrack.SelectedItems(intIndex))
@@ -604,7 +604,7 @@ Public Class MfpTrackSetting
     ''' This is the default property: GetObject(i) reads and writes TrackCollection directly by
     ''' index.
     ''' </summary>
-    Default Private Property GetObject(ByVal intObjectIndex As Integer) As Device.UserAuth.CTrackInfo
+    Default Friend Property GetObject(ByVal intObjectIndex As Integer) As Device.UserAuth.CTrackInfo
         Get
             Return m_DeviceInfo.DeviceData.Authentication.TrackCollection.Item(intObjectIndex)
         End Get
@@ -691,7 +691,7 @@ Public Class MfpTrackSetting
         SetEnabledPasteButton(IsExistCopyData(objDataEmpty))
 
         SetEnabledSetDispItemButton(True)
-        ' Any Errored or ParseError row in the selection disables Copy, whatever the selection
+        ' Any OnError or Duplicate row in the selection disables Copy, whatever the selection
         ' case set above.
         If (isSelectedErrorData()) Then
             SetEnabledCopyButton(False)
@@ -703,9 +703,9 @@ Public Class MfpTrackSetting
         Dim objListViewItem As ListViewItem
         For Each objListViewItem In lstTrack.SelectedItems
             Select Case GetObject(GetObjectIndex(objListViewItem)).EditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Errored
+                Case Device.Common.CEnumDefine.EEditFlag.OnError
                     Return True
-                Case Device.Common.CEnumDefine.EEditFlag.ParseError
+                Case Device.Common.CEnumDefine.EEditFlag.Duplicate
                     Return True
             End Select
         Next
@@ -1116,13 +1116,13 @@ Public Class MfpTrackSetting
                         ' An appended item gets the new collection count as its TrackID. For
                         ' example, if the collection grows to 8, the TrackID is "8".
                         strTrackID = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Count.ToString
-                        objEditflag = Device.Common.CEnumDefine.EEditFlag.Added
+                        objEditflag = Device.Common.CEnumDefine.EEditFlag.CreateData
                     Else
                         intCurrentIndex = intListIndex
-                        ' A filled empty slot keeps its own TrackID and is flagged Edited rather
-                        ' than Added.
+                        ' A filled empty slot keeps its own TrackID and is flagged UpdateData rather
+                        ' than CreateData.
                         strTrackID = .Item(intCurrentIndex).TrackSetting.TrackID
-                        objEditflag = Device.Common.CEnumDefine.EEditFlag.Edited
+                        objEditflag = Device.Common.CEnumDefine.EEditFlag.UpdateData
                         .Item(intCurrentIndex) = objCollection(intIndex).Copy
                     End If
                 End With
@@ -1143,9 +1143,9 @@ Public Class MfpTrackSetting
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection, _
                     strErrorParamName _
                     )) Then
-                    ' An item that fails validation is still pasted, but it is flagged Errored.
-                    ' Errored rows disable Copy in SetButtonsEnabled.
-                    .TrackCollection.Item(intCurrentIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.Errored
+                    ' An item that fails validation is still pasted, but it is flagged OnError.
+                    ' OnError rows disable Copy in SetButtonsEnabled.
+                    .TrackCollection.Item(intCurrentIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
             End With
             ' After slot n is filled, the next search starts at n+1. The list rows are not rebuilt

@@ -225,11 +225,11 @@ Public Class MfpUserSetting
             '編集状態によるイメージ データ取り出し
             '===============================
             Select Case .EditFlag
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Empty
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
                     intIconIndex = 0
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DeleteData
                     intIconIndex = 2
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
                     intIconIndex = 1
                 Case Else
                     intIconIndex = 1
@@ -485,7 +485,7 @@ Public Class MfpUserSetting
 
                 If .ShowDialog = DialogResult.OK Then
                     '独立性検討必要 BCC?
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Register
+                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.CreateData
 
                     m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
 
@@ -633,18 +633,18 @@ Public Class MfpUserSetting
                                        m_DeviceInfo.DeviceData.Authentication.TrackCollection, _
                                        Utility.CUser.IsVisibleTrackSetting(m_DeviceInfo), _
                                        strMsgText) = False Then
-                ' Validation runs first, so a failing row is marked Errors even when it is new.
-                ' Only a passing row is classed as Register, Edit or DUMMY by its position against
+                ' Validation runs first, so a failing row is marked OnError even when it is new.
+                ' Only a passing row is classed as CreateData, NoEditData or UpdateData by its position against
                 ' the original snapshot.
-                objDataItem.EditFlag = CEnumDefine.EEditFlag.Errors
+                objDataItem.EditFlag = CEnumDefine.EEditFlag.OnError
             ElseIf (intListItemIndex + 1) > GetOriginalCollection().Count Then
                 '新規追加行ならば編集フラグをErrorから一括追加に戻す
-                objDataItem.EditFlag = CEnumDefine.EEditFlag.Register
+                objDataItem.EditFlag = CEnumDefine.EEditFlag.CreateData
             Else
                 If objDataItem.Equals(GetOriginalInfo(intListItemIndex)) Then
-                    objDataItem.EditFlag = CEnumDefine.EEditFlag.Edit
+                    objDataItem.EditFlag = CEnumDefine.EEditFlag.NoEditData
                 Else
-                    objDataItem.EditFlag = CEnumDefine.EEditFlag.DUMMY
+                    objDataItem.EditFlag = CEnumDefine.EEditFlag.UpdateData
                 End If
             End If
 
@@ -765,7 +765,7 @@ Public Class MfpUserSetting
                 ' device original.
                 tmpInfo = New CUserInfo
                 tmpInfo.SetDefault()
-            ElseIf Me.GetObject(intItemIndex).EditFlag = CEnumDefine.EEditFlag.Register Then
+            ElseIf Me.GetObject(intItemIndex).EditFlag = CEnumDefine.EEditFlag.CreateData Then
                 tmpInfo = New CUserInfo
                 tmpInfo.SetDefault()
             Else
@@ -778,16 +778,16 @@ Public Class MfpUserSetting
             .IsSingleEdit = True
             If .ShowDialog = DialogResult.OK Then
                 ' A row at or past the end of the original snapshot is new. With 5 original users,
-                ' row index 5 gives 6 > 5. A new row keeps Register whatever was edited. A device
-                ' row gets Edit when it equals its original and DUMMY otherwise.
+                ' row index 5 gives 6 > 5. A new row keeps CreateData whatever was edited. A device
+                ' row gets NoEditData when it equals its original and UpdateData otherwise.
                 If (intItemIndex + 1) > GetOriginalCollection().Count Then
                     '新規追加行ならば編集フラグをErrorから一括追加に戻す
-                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Register
+                    .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.CreateData
                 Else
                     If .EditUserInfo.Equals(GetOriginalInfo(intItemIndex)) Then
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit
+                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.NoEditData
                     Else
-                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.DUMMY
+                        .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.UpdateData
                     End If
 
                 End If
@@ -866,7 +866,7 @@ Public Class MfpUserSetting
                 If objCollectionData Is Nothing Then
                     ' A row with no counterpart in the original snapshot exists only in this
                     ' session, so it is dropped from both the collection and the list. A row that
-                    ' came from the device is kept and only marked Delete.
+                    ' came from the device is kept and only marked DeleteData.
                     m_DeviceInfo.DeviceData.Authentication.UserCollection.Remove(objParentUserInfo)
                     ' SelectedIndices(ii) names the same row as SelectedItems(ii), since both list
                     ' the selection in row order.
@@ -878,7 +878,7 @@ Public Class MfpUserSetting
                     '-------------------
                     '登録されている場合
                     '-------------------
-                    .EditFlag = CEnumDefine.EEditFlag.Delete
+                    .EditFlag = CEnumDefine.EEditFlag.DeleteData
                     .AuthUserSetting.AuthNo = tmpAuthNo
                     DispListViewItem(Me.lstUser.SelectedItems(ii))
                 End If
@@ -1031,7 +1031,7 @@ Public Class MfpUserSetting
 
         '削除マーク有り、エラー有り場合、問答無用でCOPYボタン禁止 clm 20130403
         If isSelectedErrorData() Then
-            ' Any selected row flagged Errors or Deleted disables copy, overriding the cases
+            ' Any selected row flagged OnError or DeleteData disables copy, overriding the cases
             ' above.
             SetEnabledCopyButton(False)
         End If
@@ -1051,9 +1051,9 @@ Public Class MfpUserSetting
             '20130327
             '削除項目+エラー有り場合、問答無用
             Select Case eFlag
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Errors
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
                     Return True
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DeleteData
                     Return True
                 Case Else
             End Select
@@ -1583,7 +1583,7 @@ Public Class MfpUserSetting
                         strNoData = m_DeviceInfo.DeviceData.Authentication.UserCollection.Count.ToString
                         ' An appended user is numbered by the collection count after Add. With 7
                         ' users before the paste, the count becomes 8 and AuthNo is "8".
-                        intTempEditFlag = CEnumDefine.EEditFlag.Register
+                        intTempEditFlag = CEnumDefine.EEditFlag.CreateData
 
                     End If
                 Else
@@ -1592,7 +1592,7 @@ Public Class MfpUserSetting
                     ' A reused empty row keeps its own AuthNo, which is read before the pasted
                     ' copy replaces the item.
                     strNoData = .Item(intIndex).AuthUserSetting.AuthNo
-                    intTempEditFlag = CEnumDefine.EEditFlag.DUMMY
+                    intTempEditFlag = CEnumDefine.EEditFlag.UpdateData
                     .Item(intIndex) = objList(intTargetIndex).Copy
 
                 End If
@@ -1619,7 +1619,7 @@ Public Class MfpUserSetting
                                          Utility.CUser.IsVisibleTrackSetting(m_DeviceInfo), _
                                          strMsgText) = False Then
                     ' The flag set above is replaced only when validation fails.
-                    .Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Errors
+                    .Item(intIndex).EditFlag = CEnumDefine.EEditFlag.OnError
                 End If
             End With
             '次の行を指すように変更する

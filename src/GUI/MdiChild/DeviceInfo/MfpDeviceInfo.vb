@@ -83,13 +83,13 @@ Public Class MfpDeviceInfo
 
         '各読み込み項目ごとに最終アクセス日時を設定する
         With Me.m_DeviceManagementInfo
-            ' Rows follow the order of LoadConfigList. Only AuthSetting and
-            ' AddressSettingForSearch entries produce rows, and all other functions are skipped.
+            ' Rows follow the order of LoadConfigList. Only UserAuth and
+            ' Address entries produce rows, and all other functions are skipped.
             ' DoLoad is read from entry i, but the time comes from ItemByFunction, so duplicate
             ' entries for one function each add their own row.
             For i As Integer = 0 To .LoadConfigList.Count - 1
                 Select Case .LoadConfigList.Item(i).FunctionKind
-                    Case InterfaceDefine.CEnumDefine.EFunction.AuthSetting
+                    Case InterfaceDefine.CEnumDefine.EFunction.UserAuth
 
                         If .LoadConfigList.Item(i).DoLoad = False Then
                             '読み込み項目ではない場合、次の項目へ処理を移す
@@ -98,9 +98,9 @@ Public Class MfpDeviceInfo
 
                         '認証設定
                         tmpItem = Me.lstLastAccess.Items.Add(CResource.GetResource("Message_LastAccess_AuthSetting", "", ""))
-                        SetAccessTime(tmpItem, m_DeviceManagementInfo.LoadConfigList.ItemByFunction(InterfaceDefine.CEnumDefine.EFunction.AuthSetting))
+                        SetAccessTime(tmpItem, m_DeviceManagementInfo.LoadConfigList.ItemByFunction(InterfaceDefine.CEnumDefine.EFunction.UserAuth))
 
-                    Case InterfaceDefine.CEnumDefine.EFunction.AddressSettingForSearch
+                    Case InterfaceDefine.CEnumDefine.EFunction.Address
 
                         If .LoadConfigList.Item(i).DoLoad = False Then
                             '読み込み項目ではない場合、次の項目へ処理を移す
@@ -109,7 +109,7 @@ Public Class MfpDeviceInfo
 
                         '電子アドレス帳設定
                         tmpItem = Me.lstLastAccess.Items.Add(CResource.GetResource("Message_LastAccess_AddressSetting", "", ""))
-                        SetAccessTime(tmpItem, m_DeviceManagementInfo.LoadConfigList.ItemByFunction(InterfaceDefine.CEnumDefine.EFunction.AddressSettingForSearch))
+                        SetAccessTime(tmpItem, m_DeviceManagementInfo.LoadConfigList.ItemByFunction(InterfaceDefine.CEnumDefine.EFunction.Address))
 
                 End Select
             Next

@@ -371,10 +371,10 @@ Public Class CResultCounterLimitSetting
                 End If
             End With
 
-            ' An Update flag becomes None when any limit was written; other flags are kept.
+            ' A NoEditData flag becomes UpdateData when any limit was written; other flags are kept.
             If (blnTotalUpdated Or blnColorUpdated Or blnBwUpdated) Then
-                If (.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update) Then
-                    .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
+                If (.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData) Then
+                    .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData
                 End If
             End If
 
@@ -423,8 +423,8 @@ Public Class CResultCounterLimitSetting
             End With
 
             If (blnTotalUpdated Or blnColorUpdated Or blnBwUpdated) Then
-                If (.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update) Then
-                    .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
+                If (.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData) Then
+                    .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData
                 End If
             End If
 
@@ -479,11 +479,11 @@ Public Class CResultCounterLimitSetting
                 Exit Sub
             End If
 
-            ' Only marks the clear; the counters themselves are not touched here. An Update flag
-            ' becomes None, as with limit changes.
+            ' Only marks the clear; the counters themselves are not touched here. A NoEditData flag
+            ' becomes UpdateData, as with limit changes.
             .IsExecuteCounterClear = True
-            If .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update Then
-                .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
+            If .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData Then
+                .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData
             End If
         End With
     End Sub
@@ -497,8 +497,8 @@ Public Class CResultCounterLimitSetting
 
             ' Same as the track version, applied to a user entry.
             .IsExecuteCounterClear = True
-            If .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update Then
-                .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
+            If .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData Then
+                .EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateData
             End If
         End With
     End Sub

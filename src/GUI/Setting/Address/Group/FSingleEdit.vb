@@ -255,34 +255,34 @@ Public Class FSingleEdit
                     '-- Scan(Send)System
                     Select Case objSendModeType
                         Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.Box, _
-                             DataObjectV23.Device.Common.CEnumDefine.SendModeType.Ftl, _
+                             DataObjectV23.Device.Common.CEnumDefine.SendModeType.Ftp, _
                              DataObjectV23.Device.Common.CEnumDefine.SendModeType.Email, _
-                             DataObjectV23.Device.Common.CEnumDefine.SendModeType.NetworkFolder
+                             DataObjectV23.Device.Common.CEnumDefine.SendModeType.Smb
                             Return True
                         Case Else : Return False
                     End Select
                 Case "Fax"
-                    ' Model A fax groups always accept email, fax and network folder entries.
+                    ' Monochrome fax groups always accept email, fax and box entries.
                     ' IFax, IP and SIP entries appear only when the device supports them.
-                    If .WhatIsMyTargetModel = DataObjectV23.Device.Common.CEnumDefine.TargetModelType.A Then
+                    If .WhatIsMyTargetModel = DataObjectV23.Device.Common.CEnumDefine.TargetModelType.Monochrome Then
 
                         '-- Fax System
                         Select Case objSendModeType
                             Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.Email, _
                                  DataObjectV23.Device.Common.CEnumDefine.SendModeType.Fax, _
-                                 DataObjectV23.Device.Common.CEnumDefine.SendModeType.NetworkFolder
+                                 DataObjectV23.Device.Common.CEnumDefine.SendModeType.Box
                                 Return True
                             Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.IFax
                                 If myParameterInfo.IsSupportIfax(myDeviceInfo) Then
                                     blnRet = True
                                 End If
                                 Return blnRet
-                            Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.FaxByIpAddress
+                            Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                                 If myParameterInfo.IsSupportIPAddressFax(myDeviceInfo) Then
                                     blnRet = True
                                 End If
                                 Return blnRet
-                            Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.FaxBySipAddress
+                            Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.SipFax
                                 If myParameterInfo.IsSupportSipFax(myDeviceInfo) Then
                                     blnRet = True
                                 End If
@@ -290,17 +290,17 @@ Public Class FSingleEdit
                             Case Else : Return False
                         End Select
 
-                    ' Both the group and the entry must be model B, and only IP and SIP fax
+                    ' Both the group and the entry must be Color models, and only IP and SIP fax
                     ' entries qualify. Other model combinations fall through to False.
-                    ElseIf .WhatIsMyTargetModel = DataObjectV23.Device.Common.CEnumDefine.TargetModelType.B AndAlso _
-                           objAbbr.WhatIsMyTargetModel = DataObjectV23.Device.Common.CEnumDefine.TargetModelType.B Then
+                    ElseIf .WhatIsMyTargetModel = DataObjectV23.Device.Common.CEnumDefine.TargetModelType.Color AndAlso _
+                           objAbbr.WhatIsMyTargetModel = DataObjectV23.Device.Common.CEnumDefine.TargetModelType.Color Then
                         Select Case objSendModeType
-                            Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.FaxByIpAddress
+                            Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                                 If myParameterInfo.IsSupportIPAddressFax(myDeviceInfo) Then
                                     blnRet = True
                                 End If
                                 Return blnRet
-                            Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.FaxBySipAddress
+                            Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.SipFax
                                 If myParameterInfo.IsSupportSipFax(myDeviceInfo) Then
                                     blnRet = True
                                 End If

@@ -104,7 +104,7 @@ Public Class FSelectMode
 
         ' The dialog always starts in the scan group, so every fax mode begins disabled.
         Me.ctlSendGroup.rdoScanGroup_Acs.Checked = True
-        ctlSendGroup_SetEnable(CEnumDefine.SendGroupType.ScanGroup)
+        ctlSendGroup_SetEnable(CEnumDefine.SendGroupType.Scan)
     End Sub
 
 #End Region
@@ -166,11 +166,11 @@ Public Class FSelectMode
     ''' <param name="sendGroupType">宛先系統種別</param>
     ''' <remarks></remarks>
     Private Sub ctlSendGroup_SetEnable(ByVal sendGroupType As CEnumDefine.SendGroupType)
-        Dim sendMode As CEnumDefine.SendModeType = CEnumDefine.SendModeType.Initialize
+        Dim sendMode As CEnumDefine.SendModeType = CEnumDefine.SendModeType.None
 
         ' Scan group offers FTP and SMB alongside email. All fax modes are off, and the target
         ' model is fixed to mono and locked.
-        If sendGroupType = CEnumDefine.SendGroupType.ScanGroup Then
+        If sendGroupType = CEnumDefine.SendGroupType.Scan Then
             Me.ctlSendMode.FtpEnabled = True
             Me.ctlSendMode.SmbEnabled = True
 
@@ -189,7 +189,7 @@ Public Class FSelectMode
 
             ' Only fax modes the device supports are enabled. Unsupported ones keep the disabled
             ' state from the scan-group setup that InitControl always applies first.
-            If sendGroupType = CEnumDefine.SendGroupType.FaxGroup AndAlso (Me.myParameterInfo.IsSupportFax(Me.myDeviceInfo, "") = True Or Me.myParameterInfo.IsSupportIfax(Me.myDeviceInfo) = True) Then
+            If sendGroupType = CEnumDefine.SendGroupType.Fax AndAlso (Me.myParameterInfo.IsSupportFax(Me.myDeviceInfo, "") = True Or Me.myParameterInfo.IsSupportIfax(Me.myDeviceInfo) = True) Then
 
                 Me.ctlSendMode.FtpEnabled = False
                 Me.ctlSendMode.SmbEnabled = False
@@ -225,11 +225,11 @@ Public Class FSelectMode
         If Me.ctlSendGroup.rdoFaxGroup_Acs.Checked Then
 
             Select Case sendMode
-                Case CEnumDefine.SendModeType.EFax, _
-                    CEnumDefine.SendModeType.IpAddress, _
+                Case CEnumDefine.SendModeType.SipFax, _
+                    CEnumDefine.SendModeType.IPAddressFax, _
                     CEnumDefine.SendModeType.IpAddressFax, _
-                    CEnumDefine.SendModeType.Internet, _
-                    CEnumDefine.SendModeType.Sip
+                    CEnumDefine.SendModeType.IPAddressFax, _
+                    CEnumDefine.SendModeType.SipFax
                     ' Colour and mono are offered only if the device supports IP address fax or
                     ' SIP fax. Otherwise the locked mono choice stays.
                     If Me.myParameterInfo.IsSupportIPAddressFax(Me.myDeviceInfo) = True Or Me.myParameterInfo.IsSupportSipFax(Me.myDeviceInfo) = True Then

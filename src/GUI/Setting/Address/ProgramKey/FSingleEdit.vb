@@ -109,7 +109,7 @@ Namespace GUI.Setting.Address.ProgramKey
         Private Sub InitControl()
 
             txtName.InitControl(DefAddress_ProgramKey.Name, _
-                UserComponent.PsaInputText.ControlType.ControlType_NameLabel, _
+                UserComponent.PsaInputText.ControlType.InputText, _
                 lblName_Acs, _
                 lblNecessary, _
                 ToolTip1)
@@ -253,10 +253,10 @@ Namespace GUI.Setting.Address.ProgramKey
 
                 '▼宛先の種類がファックスの場合で
                 ''▼Koraが選択されている場合
-                If .SendConfiguration.SendGroup = "Fax" And .WhatIsMyTargetModel = CEnumDefine.TargetModelType.Kora Then
+                If .SendConfiguration.SendGroup = "Fax" And .WhatIsMyTargetModel = CEnumDefine.TargetModelType.Monochrome Then
                     ''▼を規定値に
                     .JobCommonConfiguration.ColorInfo.AutoInfo = "False"
-                    ' A Fax key for the Kora model is held to black with auto colour off. This is
+                    ' A Fax key for the Monochrome model is held to black with auto colour off. This is
                     ' rewritten on every load.
                     .JobCommonConfiguration.ColorInfo.Mode = "Black"
                 End If
@@ -288,7 +288,7 @@ Namespace GUI.Setting.Address.ProgramKey
 
                 ' 自動解像度(A4)・A4に移動(固定値対応)
                 Select Case .WhatIsMyTargetModel
-                    Case CEnumDefine.TargetModelType.KM
+                    Case CEnumDefine.TargetModelType.Color
                         .EnableScanSetting = CStr(True)
                 End Select
 
@@ -543,7 +543,7 @@ Namespace GUI.Setting.Address.ProgramKey
         ''' <summary>
         ''' This acts only on a key that is not an entry and whose send group differs from the
         ''' original's. Scan gets 200x200 dpi, Jpeg and text/printed-photo. Fax gets Fine and Tiff,
-        ''' except IPAddressFax on the KM model, which gets Pdf.
+        ''' except IPAddressFax on the Color model, which gets Pdf.
         ''' </summary>
         Private Sub DefaultSetting(ByVal objEditProgramKey As CProgramKey, ByVal objOriginalProgramKey As CProgramKey)
             With objEditProgramKey
@@ -560,7 +560,7 @@ Namespace GUI.Setting.Address.ProgramKey
                             Case CEnumDefine.SendGroupType.Fax
                                 .ScanConfiguration.Resolution.Type = "Fine"
                                 If .WhatIsMySendMode = CEnumDefine.SendModeType.IPAddressFax Then
-                                    If .WhatIsMyTargetModel = CEnumDefine.TargetModelType.KM Then
+                                    If .WhatIsMyTargetModel = CEnumDefine.TargetModelType.Color Then
                                         .ScanConfiguration.FileFormat = "Pdf"
                                     Else
                                         .ScanConfiguration.FileFormat = "Tiff"

@@ -215,7 +215,7 @@ Public Class FSelectMode
         Select Case sendModeType
             ' Only IP-address and SIP fax use the remote fax model. Every other send type disables
             ' the control.
-            Case Device.Common.CEnumDefine.SendModeType.IPAddress, Device.Common.CEnumDefine.SendModeType.SIPFax
+            Case Device.Common.CEnumDefine.SendModeType.IPAddressFax, Device.Common.CEnumDefine.SendModeType.SIPFax
                 Me.ctlTargetModel.Enabled = True
             Case Else
                 Me.ctlTargetModel.Enabled = False

@@ -148,8 +148,8 @@ Partial Public Class FSingleEdit
     'セントモードの値の取り出し表示するパネルの設定
     Private Sub ChangePanel(ByVal strSendMode As String)
 
-        ' On the first call mySendMode is still Nothing. VB compares Nothing equal to "", so an
-        ' empty initial mode skips the edit check.
+        ' ObjectToGUI sets mySendMode to the loaded mode, so the first call (from Load) skips the
+        ' edit check and only shows the panel.
         If mySendMode <> strSendMode Then
             ' Only a real mode change with edited address values asks the user. An unedited entry
             ' switches panels silently and keeps its current values.
@@ -276,6 +276,14 @@ Partial Public Class FSingleEdit
             SetFocusErrorControl(invalidControl)
             ' DialogResult stays unset, so the dialog stays open. By this point myEditAbbr already
             ' holds the GUI values.
+            Exit Sub
+        End If
+
+        ' A device entry whose send mode no longer fits a group or program key using it asks
+        ' first; Yes unlinks it there, No keeps the dialog open.
+        If myOriginalAbbr.IsExist() AndAlso Utility.CAbbr.LinkCancelToGroupAndProgram(myOriginalAbbr, myEditAbbr, _
+                myDeviceInfo.DeviceData.Address.GroupAbbrCollection, myDeviceInfo.DeviceData.Address.ProgramKeyCollection, _
+                myParameterInfo) = System.Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
 

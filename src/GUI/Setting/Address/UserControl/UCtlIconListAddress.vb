@@ -81,13 +81,13 @@ Public Class UCtlIconListAddress
         ' objAbbr must not be Nothing, since reading EditFlag would throw NullReferenceException.
         With objAbbr
             ' Edit state is checked before send mode, so a deleted entry gets the delete icon
-            ' whatever its send mode, and an NAL entry gets the blank icon.
+            ' whatever its send mode, and a NonData entry gets the blank icon.
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.NAL
+                Case CEnumDefine.EEditFlag.NonData
 
                     nReturn = IMAGE_INDEX_NO_ENTRY
 
-                Case CEnumDefine.EEditFlag.DeletedAddress
+                Case CEnumDefine.EEditFlag.DeleteData
 
                     nReturn = IMAGE_INDEX_DELETE
 
@@ -120,13 +120,13 @@ Public Class UCtlIconListAddress
 
                             nReturn = IMAGE_INDEX_Ifax
 
-                        Case CEnumDefine.SendModeType.GroupFax
+                        Case CEnumDefine.SendModeType.GroupAbbr
                             nReturn = IMAGE_INDEX_NO_ENTRY
-                        Case CEnumDefine.SendModeType.GroupScan
+                        Case CEnumDefine.SendModeType.GroupAbbr
                             nReturn = IMAGE_INDEX_NO_ENTRY
-                        Case CEnumDefine.SendModeType.AbbrSipFax
+                        Case CEnumDefine.SendModeType.SipFax
                             nReturn = IMAGE_INDEX_AbbrSipFax
-                        Case CEnumDefine.SendModeType.AbbrIPAddressFax
+                        Case CEnumDefine.SendModeType.IPAddressFax
                             nReturn = IMAGE_INDEX_AbbrIPAddressFax
                         Case Else
                             nReturn = IMAGE_INDEX_NO_ENTRY
@@ -154,11 +154,11 @@ Public Class UCtlIconListAddress
 
         With objGroupAbbr
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.NAL
+                Case CEnumDefine.EEditFlag.NonData
 
                     nReturn = IMAGE_INDEX_NO_ENTRY
 
-                Case CEnumDefine.EEditFlag.DeletedAddress
+                Case CEnumDefine.EEditFlag.DeleteData
 
                     nReturn = IMAGE_INDEX_DELETE
 
@@ -167,11 +167,11 @@ Public Class UCtlIconListAddress
                     ' Groups and program keys share SendGroupType; the same type maps to the group
                     ' icon here and to the program icon in the CProgramKey overload.
                     Select Case .WhatIsMySendGroup
-                        Case CEnumDefine.SendGroupType.GroupFax
+                        Case CEnumDefine.SendGroupType.Fax
 
                             nReturn = IMAGE_INDEX_GroupFax
 
-                        Case CEnumDefine.SendGroupType.GroupScan
+                        Case CEnumDefine.SendGroupType.Scan
 
                             nReturn = IMAGE_INDEX_GroupScan
 
@@ -201,24 +201,24 @@ Public Class UCtlIconListAddress
         Dim nReturn As Integer = 0
         With objProgramKey
             Select Case .EditFlag
-                Case CEnumDefine.EEditFlag.NAL
+                Case CEnumDefine.EEditFlag.NonData
 
                     nReturn = IMAGE_INDEX_NO_ENTRY
 
-                Case CEnumDefine.EEditFlag.DeletedAddress
+                Case CEnumDefine.EEditFlag.DeleteData
 
                     nReturn = IMAGE_INDEX_DELETE
 
                 Case Else
 
-                    ' GroupScan and GroupFax map to program icons here, unlike the group icons in
+                    ' Scan and Fax map to program icons here, unlike the group icons in
                     ' the CGroupAbbr overload.
                     Select Case .WhatIsMySendGroup
-                        Case CEnumDefine.SendGroupType.GroupScan
+                        Case CEnumDefine.SendGroupType.Scan
 
                             nReturn = IMAGE_INDEX_ProgramScan
 
-                        Case CEnumDefine.SendGroupType.GroupFax
+                        Case CEnumDefine.SendGroupType.Fax
 
                             nReturn = IMAGE_INDEX_ProgramFax
 

@@ -104,9 +104,9 @@ Public Class UCtlIfax
     End Sub
 
     Public Sub InitControl(ByVal objDefine As Define.Objects.Address.Parameter.Abbr.CIfaxMode, ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip)
-        ' The address field is limited to alphanumeric input, and its caption label is passed with
-        ' it.
-        Me.txtAddress.InitControl(objDefine.ToInfo, UserComponent.PsaInputText.ControlType.AlphaNumeric, Me.lblIfaxAddress_Acs, objLabelNecessary, objToolTip)
+        ' The address field is limited to single-byte letters, digits and symbols, and its caption
+        ' label is passed with it.
+        Me.txtAddress.InitControl(objDefine.ToInfo, UserComponent.PsaInputText.ControlType.Number_Alphabet_Symbol, Me.lblIfaxAddress_Acs, objLabelNecessary, objToolTip)
 
         UserComponent.CCheckBox.InitControl(chkCompressionMMR, objToolTip)
         UserComponent.CCheckBox.InitControl(chkCompressionMR, objToolTip)
@@ -121,6 +121,15 @@ Public Class UCtlIfax
         UserComponent.CCheckBox.InitControl(chkResolution_200_200, objToolTip)
         UserComponent.CCheckBox.InitControl(chkResolution_200_100, objToolTip)
 
+    End Sub
+
+    ''' <summary>
+    ''' Enables or disables the capability check boxes (compression, paper width, resolution).
+    ''' </summary>
+    Private Sub controlEnabled(ByVal blnEnabled As Boolean)
+        grpCompression.Enabled = blnEnabled
+        grpPaper.Enabled = blnEnabled
+        grpResolution.Enabled = blnEnabled
     End Sub
 
 #End Region

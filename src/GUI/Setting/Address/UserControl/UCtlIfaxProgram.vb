@@ -199,7 +199,7 @@ Public Class UCtlIfaxProgram
     Public Sub InitControl(ByVal objDefine As DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.Define.Objects.Address.Parameter.Abbr.CIfaxMode, _
                 ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip)
 
-        txtAddress.InitControl(objDefine.ToInfo, PsaInputText.ControlType.Input, lblIfaxAddress_Acs, objLabelNecessary, objToolTip)
+        txtAddress.InitControl(objDefine.ToInfo, PsaInputText.ControlType.Number_Alphabet_Symbol, lblIfaxAddress_Acs, objLabelNecessary, objToolTip)
 
         CCheckBox.InitControl(chkIfaxSetting, objToolTip)
 

@@ -196,19 +196,19 @@ Public Class  UCtlSelectDial
 
         With objAbbr
 
-            ' Group types other than NORMAL and GROUP reach the final Return False and list
+            ' Group types other than Scan and Fax reach the final Return False and list
             ' nothing.
             Select Case enmSendGroupType
 
-                Case SendGroupType.NORMAL
+                Case SendGroupType.Scan
                     Select Case objAbbr.WhatIsMySendMode
 
-                        Case SendModeType.SCAN_TO_EMAIL, _
-                                SendModeType.SCAN_TO_FTP, _
-                                SendModeType.SCAN_TO_PC, _
-                                SendModeType.PUB_FACSIMILE, _
-                                SendModeType.PUB_INTERNET_FAX, _
-                                SendModeType.PUB_IP_FAX
+                        Case SendModeType.Email, _
+                                SendModeType.Ftp, _
+                                SendModeType.Smb, _
+                                SendModeType.Fax, _
+                                SendModeType.Ifax, _
+                                SendModeType.IPAddressFax
 
                             Return True
                         Case Else
@@ -216,28 +216,28 @@ Public Class  UCtlSelectDial
 
                     End Select
 
-                Case SendGroupType.GROUP
-                    ' PRODUCTION filters on send mode alone. PPC also requires the entry's own
-                    ' target model to be PPC. Any other model type lists nothing.
-                    If enmTargetModelType = TargetModelType.PRODUCTION Then
+                Case SendGroupType.Fax
+                    ' Monochrome filters on send mode alone. Color also requires the entry's own
+                    ' target model to be Color. Any other model type lists nothing.
+                    If enmTargetModelType = TargetModelType.Monochrome Then
                         Select Case objAbbr.WhatIsMySendMode
-                            Case SendModeType.SCAN_TO_EMAIL, _
-                                    SendModeType.SCAN_TO_HDD, _
-                                    SendModeType.PUB_FACSIMILE, _
-                                    SendModeType.PUB_IP_FAX_F2F, _
-                                    SendModeType.PUB_INTERNET_FAX, _
-                                    SendModeType.PUB_IP_FAX, _
-                                    SendModeType.PPC_AUDIO, _
-                                    SendModeType.PPC_TEXT
+                            Case SendModeType.Email, _
+                                    SendModeType.Box, _
+                                    SendModeType.Fax, _
+                                    SendModeType.SipFax, _
+                                    SendModeType.Ifax, _
+                                    SendModeType.IPAddressFax, _
+                                    SendModeType.SipFax, _
+                                    SendModeType.IPAddressFax
                                 Return True
                             Case Else
                                 Return False
                         End Select
-                    ElseIf enmTargetModelType = TargetModelType.PPC Then
-                        If objAbbr.WhatIsMyTargetModel = TargetModelType.PPC Then
+                    ElseIf enmTargetModelType = TargetModelType.Color Then
+                        If objAbbr.WhatIsMyTargetModel = TargetModelType.Color Then
                             Select Case objAbbr.WhatIsMySendMode
-                                Case SendModeType.PPC_AUDIO, _
-                                        SendModeType.PPC_TEXT
+                                Case SendModeType.SipFax, _
+                                        SendModeType.IPAddressFax
                                     Return True
                                 Case Else
                                     Return False

@@ -214,17 +214,17 @@ Public Class UCtlSelectGroup
                     End If
                 Case DataObjectV23.Device.Common.CEnumDefine.SendGroupType.Fax
                     Select Case enmTargetModelType
-                        ' For fax on OneBox, any fax group qualifies, whatever its model.
-                        Case DataObjectV23.Device.Common.CEnumDefine.TargetModelType.OneBox
+                        ' For fax on Monochrome, any fax group qualifies, whatever its model.
+                        Case DataObjectV23.Device.Common.CEnumDefine.TargetModelType.Monochrome
                             If objGroupAbbr.WhatIsMySendGroup() = DataObjectV23.Device.Common.CEnumDefine.SendGroupType.Fax Then
                                 Return True
                             Else
                                 Return False
                             End If
-                        ' For fax on MCS, the entry must be a fax group and also target MCS.
-                        Case DataObjectV23.Device.Common.CEnumDefine.TargetModelType.MCS
+                        ' For fax on Color, the entry must be a fax group and also target Color.
+                        Case DataObjectV23.Device.Common.CEnumDefine.TargetModelType.Color
                             If objGroupAbbr.WhatIsMySendGroup() = DataObjectV23.Device.Common.CEnumDefine.SendGroupType.Fax _
-                                AndAlso objGroupAbbr.WhatIsMyTargetModel() = DataObjectV23.Device.Common.CEnumDefine.TargetModelType.MCS _
+                                AndAlso objGroupAbbr.WhatIsMyTargetModel() = DataObjectV23.Device.Common.CEnumDefine.TargetModelType.Color _
                              Then
 
                                 Return True

@@ -106,52 +106,50 @@ Public Class UCtlSelectSendModeProgram
 #Region "Event handlers"
 
     Private Sub rdoBox_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoBox_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoBox_Acs.Checked, CEnumDefine.SendModeType.SMT_BOX)
+        DoCheckChangedEvent(rdoBox_Acs.Checked, CEnumDefine.SendModeType.Box)
     End Sub
 
     Private Sub rdoBoxFax_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoBoxFax_Acs.CheckedChanged
     End Sub
 
     Private Sub rdoEmail_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoEmail_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoEmail_Acs.Checked, CEnumDefine.SendModeType.SMT_EMAIL)
+        DoCheckChangedEvent(rdoEmail_Acs.Checked, CEnumDefine.SendModeType.Email)
     End Sub
 
     Private Sub rdoFax_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoFax_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoFax_Acs.Checked, CEnumDefine.SendModeType.SMT_FAX)
+        DoCheckChangedEvent(rdoFax_Acs.Checked, CEnumDefine.SendModeType.Fax)
     End Sub
 
     Private Sub rdoFtp_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoFtp_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoFtp_Acs.Checked, CEnumDefine.SendModeType.SMT_FTP)
+        DoCheckChangedEvent(rdoFtp_Acs.Checked, CEnumDefine.SendModeType.Ftp)
     End Sub
 
     Private Sub rdoGroup_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoGroup_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoGroup_Acs.Checked, CEnumDefine.SendModeType.SMT_SCAN_GROUP)
+        DoCheckChangedEvent(rdoGroup_Acs.Checked, CEnumDefine.SendModeType.GroupAbbr)
     End Sub
 
     Private Sub rdoIfax_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoIfax_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoIfax_Acs.Checked, CEnumDefine.SendModeType.SMT_IFAX)
+        DoCheckChangedEvent(rdoIfax_Acs.Checked, CEnumDefine.SendModeType.Ifax)
     End Sub
 
     Private Sub rdoIPAddressFax_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoIPAddressFax_Acs.CheckedChanged
-        ' IP-address fax reports SMT_INTERNET, while group and speed dial report the SMT_SCAN_
-        ' types.
-        DoCheckChangedEvent(rdoIPAddressFax_Acs.Checked, CEnumDefine.SendModeType.SMT_INTERNET)
+        DoCheckChangedEvent(rdoIPAddressFax_Acs.Checked, CEnumDefine.SendModeType.IPAddressFax)
     End Sub
 
     Private Sub rdoNone_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoNone_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoNone_Acs.Checked, CEnumDefine.SendModeType.SMT_NONE)
+        DoCheckChangedEvent(rdoNone_Acs.Checked, CEnumDefine.SendModeType.None)
     End Sub
 
     Private Sub rdoSipFax_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoSipFax_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoSipFax_Acs.Checked, CEnumDefine.SendModeType.SMT_SIP)
+        DoCheckChangedEvent(rdoSipFax_Acs.Checked, CEnumDefine.SendModeType.SipFax)
     End Sub
 
     Private Sub rdoSmb_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoSmb_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoSmb_Acs.Checked, CEnumDefine.SendModeType.SMT_SMB)
+        DoCheckChangedEvent(rdoSmb_Acs.Checked, CEnumDefine.SendModeType.Smb)
     End Sub
 
     Private Sub rdoSpeedDial_Acs_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoSpeedDial_Acs.CheckedChanged
-        DoCheckChangedEvent(rdoSpeedDial_Acs.Checked, CEnumDefine.SendModeType.SMT_SCAN_ADDR)
+        DoCheckChangedEvent(rdoSpeedDial_Acs.Checked, CEnumDefine.SendModeType.Abbr)
     End Sub
 
 #End Region

@@ -42,7 +42,7 @@ Public Class UCtlSipFax
     End Sub
 
     Public Sub InitControl(ByVal objDefine As Parameter.Abbr.CSipFaxMode, ByRef objLabelNecessary As Label, ByRef objToolTip As ToolTip)
-        txtPhoneNumber.InitControl(objDefine.PhoneNumber, PsaInputText.ControlType.NotMaybeString, lblPhoneNumber_Acs, objLabelNecessary, objToolTip)
+        txtPhoneNumber.InitControl(objDefine.PhoneNumber, PsaInputText.ControlType.Number_Alphabet_Symbol, lblPhoneNumber_Acs, objLabelNecessary, objToolTip)
     End Sub
 
 End Class

@@ -3,8 +3,12 @@ Imports DRADEVIO.bt.psa.v2.Standin
 
 Namespace DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminInfo
 
+    ''' <summary>What the device reports about itself: its current status and its counters.</summary>
     Partial Public Class CAdminDeviceInfo
         Inherits CDataObject(Of CAdminDeviceInfo)
+
+        Public StatusInfo As New Status.CStatusInfo
+        Public CounterInfo As New Counter.CCounterInfo
 
     End Class
 

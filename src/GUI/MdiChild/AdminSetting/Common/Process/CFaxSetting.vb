@@ -296,19 +296,19 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                                                          objPrinterFax.ToolTip1, objParameterInfo, False, True)
             'U3 TtiInfo
             objPrinterFax.ctlTtiInfo.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlTtiInfo), _
-                                                 CAdmin.GetTtiInfoItemList(), _
+                                                 Utility.CAdmin.GetTtiInfoItemList(), _
                                                  objPrinterFax.ToolTip1, objParameterInfo, True)
             'U4 Rti_Info
             objPrinterFax.ctlRtiInfo.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlRtiInfo), _
-                                                 CAdmin.GetRtiInfoItemList(), _
+                                                 Utility.CAdmin.GetRtiInfoItemList(), _
                                                  objPrinterFax.ToolTip1, objParameterInfo, True)
             'U5 DialType
             objPrinterFax.ctlDialType.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlDialType), _
-                                                 CAdmin.GetDialTypeItemList(), _
+                                                 Utility.CAdmin.GetDialTypeItemList(), _
                                                  objPrinterFax.ToolTip1, objParameterInfo, True)
             'U6 ReceiveType
             objPrinterFax.ctlReceiveType.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlReceiveType), _
-                                                 CAdmin.GetReceiveTypeItemList(), _
+                                                 Utility.CAdmin.GetReceiveTypeItemList(), _
                                                  objPrinterFax.ToolTip1, objParameterInfo, True)
             'U8 NumberOfReceive
             objPrinterFax.ctlNumberOfReceive.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlNumberOfReceive), _

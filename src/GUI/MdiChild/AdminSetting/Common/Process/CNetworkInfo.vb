@@ -27,7 +27,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
         ''' <param name="enmType">Type.</param>
         ''' <returns>Data from GUI.</returns>
         ''' <remarks></remarks>
-        Public Shared Function GetDisplayData(ByVal objControl As Control, ByVal enmType As CConst.TypeAdminSetting) As String
+        Public Shared Function GetDisplayData(ByVal objControl As Control, ByVal enmType As Utility.CConst.TypeAdminSetting) As String
             Dim strData As String = ""
             Dim objNetwork As MfpNetworkInfo = GetControlType(objControl)
             ' With no cases the result is always an empty string.
@@ -43,7 +43,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
         ''' <param name="enmType">Type.t.</param>
         ''' <returns>Data from GUI.</returns>
         ''' <remarks></remarks>
-        Public Shared Function GetDisplayValue(ByVal objControl As Control, ByVal enmType As CConst.TypeAdminSetting) As String
+        Public Shared Function GetDisplayValue(ByVal objControl As Control, ByVal enmType As Utility.CConst.TypeAdminSetting) As String
             Dim strData As String = ""
             Dim objNetwork As MfpNetworkInfo = GetControlType(objControl)
             Select Case enmType
@@ -58,7 +58,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
         ''' <param name="enmType">Type.</param>
         ''' <returns>Control Detail.</returns>
         ''' <remarks></remarks>
-        Public Shared Function GetControl(ByVal objControl As Control, ByVal enmType As CConst.TypeAdminSetting) As Control
+        Public Shared Function GetControl(ByVal objControl As Control, ByVal enmType As Utility.CConst.TypeAdminSetting) As Control
             Dim objNetwork As MfpNetworkInfo = GetControlType(objControl)
             ' With no cases this always returns Nothing.
             Select Case enmType
@@ -75,7 +75,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
         ''' <returns>Default Data</returns>
         ''' <remarks></remarks>
         Public Shared Function GetDefaultData(ByVal objOriginalDeviceAdminSetting As CDeviceAdminSetting, _
-                                              ByVal enmType As CConst.TypeAdminSetting, _
+                                              ByVal enmType As Utility.CConst.TypeAdminSetting, _
                                               ByVal objControl As Control) As String
 
             Dim strData As String = ""
@@ -94,7 +94,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
         ''' <param name="objControl">Control</param>
         ''' <param name="enmType">Type</param>
         ''' <remarks></remarks>
-        Public Shared Sub VisibleTargetPanel(ByVal objControl As Control, ByVal enmType As CConst.TypeAdminSetting)
+        Public Shared Sub VisibleTargetPanel(ByVal objControl As Control, ByVal enmType As Utility.CConst.TypeAdminSetting)
             Dim objNetwork As MfpNetworkInfo = GetControlType(objControl)
             Select Case enmType
             End Select
@@ -126,7 +126,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
         ''' <param name="enmType">Type</param>
         ''' <returns>Define Item</returns>
         ''' <remarks></remarks>
-        Private Shared Function GetDefineItem(ByVal enmType As CConst.TypeAdminSetting) As Define.Objects.Defines.Parameter.CDefineItem
+        Private Shared Function GetDefineItem(ByVal enmType As Utility.CConst.TypeAdminSetting) As Define.Objects.Defines.Parameter.CDefineItem
             ' With no cases this always returns Nothing.
             Select Case enmType
             End Select

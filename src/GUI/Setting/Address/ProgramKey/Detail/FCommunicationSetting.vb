@@ -156,14 +156,14 @@ Public Class FCommunicationSetting
         ' only.
         If myEditProgramKey.WhatIsMySendGroup = CEnumDefine.SendGroupType.Fax Then
 
-            ' F-code and password rows are listed only when the target model is EachModel.
-            If myEditProgramKey.WhatIsMyTargetModel = CEnumDefine.TargetModelType.EachModel Then
+            ' F-code and password rows are listed only when the target model is Monochrome.
+            If myEditProgramKey.WhatIsMyTargetModel = CEnumDefine.TargetModelType.Monochrome Then
                 Me.CreateViewSubItem(strTitle, GetResource("ColumnName_FCode"), CConst.TypeProgramKey.ctlFCode)
                 Me.CreateViewSubItem(strTitle, GetResource("ColumnName_FCodePassWord"), CConst.TypeProgramKey.ctlPassWordSend)
             End If
 
             Select Case myEditProgramKey.WhatIsMySendMode
-                Case CEnumDefine.SendModeType.Fax, CEnumDefine.SendModeType.NetFax
+                Case CEnumDefine.SendModeType.Fax, CEnumDefine.SendModeType.IPAddressFax
                     Me.CreateViewSubItem(strTitle, GetResource("ColumnName_TimeSend"), CConst.TypeProgramKey.ctlTime)
                 Case CEnumDefine.SendModeType.Abbr
                     ' AbbrNo is 1-based, so "1" selects AbbrCollection(0). It must be numeric and

@@ -227,22 +227,22 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
 
             CreateViewSubItem(strTitle, GetResource("ColumnName_OriginalImage"), CConst.TypeProgramKey.ctlOriginalImage)
 
-            ' The color row is added for the FTPServer send group, or for the Advance model with
+            ' The color row is added for the Scan send group, or for the Color model with
             ' any other send group. Either way it is added once.
-            If myEditProgramKey.WhatIsMySendGroup = Device.Common.CEnumDefine.SendGroupType.FTPServer = True Then
+            If myEditProgramKey.WhatIsMySendGroup = Device.Common.CEnumDefine.SendGroupType.Scan = True Then
 
                 CreateViewSubItem(strTitle, GetResource("ColumnName_AutoColor"), CConst.TypeProgramKey.ctlAutoColor)
 
-            ElseIf myEditProgramKey.WhatIsMyTargetModel = Device.Common.CEnumDefine.TargetModelType.Advance = True Then
+            ElseIf myEditProgramKey.WhatIsMyTargetModel = Device.Common.CEnumDefine.TargetModelType.Color = True Then
 
                 CreateViewSubItem(strTitle, GetResource("ColumnName_AutoColor"), CConst.TypeProgramKey.ctlAutoColor)
 
             End If
 
-            ' The density row is added only for the PCLocalPDF send group with the Standard model.
-            If myEditProgramKey.WhatIsMySendGroup = Device.Common.CEnumDefine.SendGroupType.PCLocalPDF = True Then
+            ' The density row is added only for the Fax send group with the Monochrome model.
+            If myEditProgramKey.WhatIsMySendGroup = Device.Common.CEnumDefine.SendGroupType.Fax = True Then
 
-                If myEditProgramKey.WhatIsMyTargetModel = Device.Common.CEnumDefine.TargetModelType.Standard = True Then
+                If myEditProgramKey.WhatIsMyTargetModel = Device.Common.CEnumDefine.TargetModelType.Monochrome = True Then
                     CreateViewSubItem(strTitle, GetResource("ColumnName_Density"), CConst.TypeProgramKey.ctlDensity)
                 End If
 
@@ -264,9 +264,9 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
 
             strTitle = GetResource("ColumnTitleName_Original")
 
-            ' The orientation, thick original and book copy rows exist only for the FTPServer send
+            ' The orientation, thick original and book copy rows exist only for the Scan send
             ' group. Binding direction and special original are always listed.
-            If myEditProgramKey.WhatIsMySendGroup = Device.Common.CEnumDefine.SendGroupType.FTPServer = True Then
+            If myEditProgramKey.WhatIsMySendGroup = Device.Common.CEnumDefine.SendGroupType.Scan = True Then
 
                 CreateViewSubItem(strTitle, GetResource("ColumnName_Direction"), CConst.TypeProgramKey.ctlOrientation)
 
@@ -276,7 +276,7 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
 
             CreateViewSubItem(strTitle, GetResource("ColumnName_Supecial"), CConst.TypeProgramKey.ctlSpecial)
 
-            If myEditProgramKey.WhatIsMySendGroup = Device.Common.CEnumDefine.SendGroupType.FTPServer Then
+            If myEditProgramKey.WhatIsMySendGroup = Device.Common.CEnumDefine.SendGroupType.Scan Then
 
                 CreateViewSubItem(strTitle, GetResource("ColumnName_ADF"), CConst.TypeProgramKey.ctlThick)
 
@@ -441,9 +441,9 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
 
                 'ADVANCE モデルはここでは設定変更不可
                 Select Case myEditProgramKey.WhatIsMyTargetModel
-                    ' For the Advance model the enabled or disabled choice cannot be changed in
+                    ' For the Color model the enabled or disabled choice cannot be changed in
                     ' this dialog until OK is pressed.
-                    Case Device.Common.CEnumDefine.TargetModelType.Advance
+                    Case Device.Common.CEnumDefine.TargetModelType.Color
                         rdoEntryOn_Acs.Enabled = False
                         rdoEntryFalse_Acs.Enabled = False
                 End Select
@@ -470,8 +470,8 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
                 With .JobCommonConfiguration
                     With .ColorInfo
                         ' Color and image-adjust values are reset for every send group. The scan
-                        ' fields below are reset only for FTPServer and PCLocalPDF, and resolution
-                        ' only for PCLocalPDF.
+                        ' fields below are reset only for Scan and Fax, and resolution
+                        ' only for Fax.
                         .IsAutoInfo = myOriginalProgramKey.JobCommonConfiguration.ColorInfo.IsAutoInfo
                         .Mode = myOriginalProgramKey.JobCommonConfiguration.ColorInfo.Mode
                     End With
@@ -484,15 +484,15 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
                 End With
 
                 Select Case .WhatIsMySendGroup
-                    Case DataObjectV23.Device.Common.CEnumDefine.SendGroupType.FTPServer
+                    Case DataObjectV23.Device.Common.CEnumDefine.SendGroupType.Scan
                         .ScanConfiguration.FileFormat = myOriginalProgramKey.ScanConfiguration.FileFormat
                         .ScanConfiguration.OriginalImage.Type = myOriginalProgramKey.ScanConfiguration.OriginalImage.Type
                         .ScanConfiguration.OriginalSize.Dimension.X = myOriginalProgramKey.ScanConfiguration.OriginalSize.Dimension.X
                         .ScanConfiguration.OriginalSize.Dimension.Y = myOriginalProgramKey.ScanConfiguration.OriginalSize.Dimension.Y
-                    Case DataObjectV23.Device.Common.CEnumDefine.SendGroupType.PCLocalPDF
+                    Case DataObjectV23.Device.Common.CEnumDefine.SendGroupType.Fax
                         .ScanConfiguration.Resolution.Type = myOriginalProgramKey.ScanConfiguration.Resolution.Type
                         Select Case .WhatIsMyTargetModel
-                            Case DataObjectV23.Device.Common.CEnumDefine.TargetModelType.Advance
+                            Case DataObjectV23.Device.Common.CEnumDefine.TargetModelType.Color
                                 .ScanConfiguration.FileFormat = myOriginalProgramKey.ScanConfiguration.FileFormat
                             Case Else
                                 .ScanConfiguration.FileFormat = myOriginalProgramKey.ScanConfiguration.FileFormat
@@ -517,10 +517,10 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
 
             'ADVANCE は設定変更する
             Select Case myEditProgramKey.WhatIsMyTargetModel
-                ' For the Advance model the radio buttons were disabled in ObjectToGUI. Enabling
+                ' For the Color model the radio buttons were disabled in ObjectToGUI. Enabling
                 ' them here leaves them usable if a check in btnOK_Click fails and the dialog
                 ' stays open.
-                Case Device.Common.CEnumDefine.TargetModelType.Advance
+                Case Device.Common.CEnumDefine.TargetModelType.Color
                     rdoEntryOn_Acs.Enabled = True
                     rdoEntryFalse_Acs.Enabled = True
             End Select
@@ -837,7 +837,7 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
                         Return CStr(.ScanConfiguration.IsNoImageAreaErase)
 
                     Case CConst.TypeProgramKey.ctlErase
-                        Return ctlErase.CreateValueList(.ScanConfiguration.OriginalErase.IsFrameErase, .ScanConfiguration.OriginalErase.Top, .ScanConfiguration.OriginalErase.Bottom, .ScanConfiguration.OriginalErase.Left, .ScanConfiguration.OriginalErase.Right, .ScanConfiguration.OriginalErase.Top)
+                        Return ctlErase.CreateValueList(.ScanConfiguration.OriginalErase.IsFrameErase, .ScanConfiguration.OriginalErase.Top, .ScanConfiguration.OriginalErase.Bottom, .ScanConfiguration.OriginalErase.Left, .ScanConfiguration.OriginalErase.Right, .ScanConfiguration.OriginalErase.Center)
 
                     Case CConst.TypeProgramKey.ctlStamp
                         Return CStr(.ScanConfiguration.IsDoneStamp)
