@@ -47,6 +47,14 @@ Namespace Define
         Public DefAuth_AuthSetting As New Objects.Auth.CAuthSetting
         Public DefAuth_TrackSetting As New Objects.Auth.CTrackSetting
         Public DefAuth_AuthUserSetting As New Objects.Auth.CAuthUserSetting
+        Public DefDevicePermanentSetting_Admin As New Objects.DevicePermanentSetting.CAdmin
+        Public DefDevicePermanentSetting_DateTime As New Objects.DevicePermanentSetting.CDateTime
+        Public DefDevicePermanentSetting_Power As New Objects.DevicePermanentSetting.CPower
+        Public DefDevicePermanentSetting_WeeklyTimer As New Objects.DevicePermanentSetting.CWeeklyTimer
+        Public DefDevicePermanentSetting_WorkingDayInf As New Objects.DevicePermanentSetting.CWorkingDayInf
+        Public DefDeviceInfoDetail_TcpipGeneral As New Objects.DeviceInfoDetail.CTcpipGeneral
+        Public DefDeviceInfoDetail_TcpSocket As New Objects.DeviceInfoDetail.CTcpSocket
+        Public DefDeviceInfoDetail_WindowsNetwork As New Objects.DeviceInfoDetail.CWindowsNetwork
 #End Region
 
 #Region "初期化"
@@ -72,6 +80,14 @@ Namespace Define
             DefAuth_AuthSetting = New Objects.Auth.CAuthSetting
             DefAuth_TrackSetting = New Objects.Auth.CTrackSetting
             DefAuth_AuthUserSetting = New Objects.Auth.CAuthUserSetting
+            DefDevicePermanentSetting_Admin = New Objects.DevicePermanentSetting.CAdmin
+            DefDevicePermanentSetting_DateTime = New Objects.DevicePermanentSetting.CDateTime
+            DefDevicePermanentSetting_Power = New Objects.DevicePermanentSetting.CPower
+            DefDevicePermanentSetting_WeeklyTimer = New Objects.DevicePermanentSetting.CWeeklyTimer
+            DefDevicePermanentSetting_WorkingDayInf = New Objects.DevicePermanentSetting.CWorkingDayInf
+            DefDeviceInfoDetail_TcpipGeneral = New Objects.DeviceInfoDetail.CTcpipGeneral
+            DefDeviceInfoDetail_TcpSocket = New Objects.DeviceInfoDetail.CTcpSocket
+            DefDeviceInfoDetail_WindowsNetwork = New Objects.DeviceInfoDetail.CWindowsNetwork
             ErrorLists.Clear()
 
             Dim strFileName As String = Path.Combine(strDataFolderPath, DEFINE_FILE_NAME)
@@ -164,6 +180,56 @@ Namespace Define
         ''' <summary>Checks a user; on failure see ErrorItem_AUTH_USER_SETTING, ErrorStatus.</summary>
         Public Function Execute(ByVal objAuthUserSetting As DataObjectV23.Device.UserAuth.Parameter.CAuthUserSetting) As Boolean
             Return Valid.UserAuth.AuthUserSetting.Valid(objAuthUserSetting, DefAuth_AuthUserSetting)
+        End Function
+
+        ''' <summary>Checks the administrator details; on failure ErrorLists holds every failed item.</summary>
+        Public Function Execute(ByVal objAdmin As DataObjectV23.Device.AdminSetting.Permanent.CAdmin) As Boolean
+            Return Valid.DevicePermanentSetting.Admin.Valids(objAdmin, DefDevicePermanentSetting_Admin)
+        End Function
+
+        ''' <summary>Checks the date and time settings; on failure ErrorLists holds every failed item.</summary>
+        Public Function Execute(ByVal objDateTime As DataObjectV23.Device.AdminSetting.Permanent.CDateTimeSetting) As Boolean
+            Return Valid.DevicePermanentSetting.DateTime.Valids(objDateTime, DefDevicePermanentSetting_DateTime)
+        End Function
+
+        ''' <summary>Checks the fax settings (both lines); on failure ErrorLists holds every failed item.</summary>
+        Public Function Execute(ByVal objFax As DataObjectV23.Device.AdminSetting.Permanent.CPermanentFax) As Boolean
+            Return Valid.DevicePermanentSetting.Fax.Valids(objFax, DefDevicePermanentSetting_Fax)
+        End Function
+
+        ''' <summary>Checks the power settings; on failure ErrorLists holds every failed item.</summary>
+        Public Function Execute(ByVal objPower As DataObjectV23.Device.AdminSetting.Permanent.CPower) As Boolean
+            Return Valid.DevicePermanentSetting.Power.Valids(objPower, DefDevicePermanentSetting_Power)
+        End Function
+
+        ''' <summary>Checks the weekly timer; on failure ErrorLists holds every failed item (list entries with ErrorArrayPoint).</summary>
+        Public Function Execute(ByVal objWeeklyTimer As DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer) As Boolean
+            ErrorArrayPoint = 0
+            Return Valid.DevicePermanentSetting.WeeklyTimer.Valids(objWeeklyTimer, DefDevicePermanentSetting_WeeklyTimer)
+        End Function
+
+        ''' <summary>Checks the working-day calendar; on failure ErrorLists holds every failed item.</summary>
+        Public Function Execute(ByVal objWorkingDay As DataObjectV23.Device.AdminSetting.Permanent.CWorkingDaySetting) As Boolean
+            ErrorArrayPoint = 0
+            Return Valid.DevicePermanentSetting.WorkingDayInf.Valids(objWorkingDay, DefDevicePermanentSetting_WorkingDayInf)
+        End Function
+
+        ''' <summary>Checks the TCP/IP settings (address and DNS); on failure ErrorLists holds every failed item.</summary>
+        Public Function Execute(ByVal objTcpipGeneral As DataObjectV23.Device.AdminSetting.Network.CTcpipGeneral) As Boolean
+            ErrorArrayPoint = 0
+            Return Valid.DeviceInfoDetail.TcpipGeneral.Valids(objTcpipGeneral, DefDeviceInfoDetail_TcpipGeneral)
+        End Function
+
+        ''' <summary>Checks the TCP socket settings of a device; on failure ErrorLists holds every failed item.</summary>
+        Public Function Execute(ByVal objTcpSocket As DataObjectV23.Device.AdminSetting.Network.CTcpSocket, _
+                                ByVal objDeviceInfo As DataObjectV23.CDevice) As Boolean
+            Return Valid.DeviceInfoDetail.TcpSocket.Valids(objTcpSocket, DefDeviceInfoDetail_TcpSocket, objDeviceInfo)
+        End Function
+
+        ''' <summary>Checks the Windows network settings; on failure ErrorLists holds every failed item.</summary>
+        Public Function Execute(ByVal objWindowsNetwork As DataObjectV23.Device.AdminSetting.Network.CWindowsNetwork) As Boolean
+            ErrorArrayPoint = 0
+            Return Valid.DeviceInfoDetail.WindowsNetwork.Valids(objWindowsNetwork, DefDeviceInfoDetail_WindowsNetwork)
         End Function
 #End Region
 

@@ -239,8 +239,8 @@ Public Class CParameterInfo
 #End Region
 
     ''' <summary>
-    ''' _DeviceInfo is used only to build the list columns. Its authentication data must be present,
-    ''' because the track columns depend on its track mode.
+    ''' _DeviceInfo builds the list columns and is the device the admin error list asks about. Its
+    ''' authentication data must be present, because the track columns depend on its track mode.
     ''' </summary>
     Public Sub New(ByVal _DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, _
                    ByVal _MessageBoxTitle As String, ByVal _DataFolderPath As String, ByVal _HelpFolderPath As String, _
@@ -387,7 +387,7 @@ Public Class CParameterInfo
         'アドレス帳設定
         Call CreateListColumn(_DeviceInfo)
         '管理者設定
-        myAdminErrorList = New MdiChild.AdminSetting.Common.ErrorList.CErrorItemCollection()
+        myAdminErrorList = New MdiChild.AdminSetting.Common.ErrorList.CErrorItemCollection(_DeviceInfo)
 #End Region
 
 #Region "Add 2016/02/02"

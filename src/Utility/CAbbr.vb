@@ -298,7 +298,7 @@ Namespace Utility
                 End If
               End If
 
-            Case CEnumDefine.SendModeType.Print
+            Case CEnumDefine.SendModeType.Email
               If .IsSupportPrint Then
                 objMyAbbr = objClipAbbr.Copy
               End If

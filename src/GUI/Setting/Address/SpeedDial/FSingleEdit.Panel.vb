@@ -65,7 +65,8 @@ Partial Public Class FSingleEdit
             Me.txtAbbrNo.Text = .DispAbbrNo
             Me.txtName.Text = .Name
             Me.chkWellUse_Acs.Checked = (String.Compare(.WellUse, Boolean.TrueString, True) = 0)
-            Me.cmbSearchKey.SelectedValue = .SearchKey
+            ' An entry without a search key (Nothing once saved from an empty combo) shows none.
+            Me.cmbSearchKey.SelectedValue = .SearchKey & ""
 
             Me.lblSendModeName.Text = myParameterInfo.GetSendModeNameSpeedDial(.SendConfiguration.AddressInfo.SendMode)
             Me.lblSendModeName.Tag = .SendConfiguration.AddressInfo.SendMode

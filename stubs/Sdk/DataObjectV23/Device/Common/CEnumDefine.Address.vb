@@ -23,7 +23,6 @@ Namespace DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common
             Abbr
             ''' <summary>A program key that sends to a group.</summary>
             GroupAbbr
-            Print
         End Enum
 
         ''' <summary>

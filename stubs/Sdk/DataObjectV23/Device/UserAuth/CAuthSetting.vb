@@ -98,6 +98,8 @@ Namespace DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter
     Public Class CServerSetting
         Inherits CDataObject(Of CServerSetting)
 
+        ''' <summary>"ActiveDirectory", "Ntlm", "Ntlmv2" or "Nds".</summary>
+        Public ServerType As String = ""
         Public NtlmDomain As String = ""
         ''' <summary>Index of the default entry of ActiveDirectoryDomainInfoList.</summary>
         Public DefaultActiveDirectoryDomain As String = ""
@@ -132,6 +134,8 @@ Namespace DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter
 
         ''' <summary>Print jobs without authentication are accepted.</summary>
         Public IsNoAuthPrintOn As Boolean = False
+        ''' <summary>What a job does when a limit is reached: "Passing" or "NoPassing".</summary>
+        Public LimitAction As String = ""
 
     End Class
 

@@ -7,15 +7,20 @@ Namespace GUI.MdiChild.AdminSetting.Common.ErrorList
 ''' </summary>
 Public Class CErrorItemCollection
 
-    Public Sub New()
+    ''' <summary>The device whose administrator settings are asked about.</summary>
+    Private myDeviceInfo As DataObjectV23.CDevice
+
+    Public Sub New(ByVal _DeviceInfo As DataObjectV23.CDevice)
+        myDeviceInfo = _DeviceInfo
     End Sub
 
     ''' <summary>
-    ''' The edit state of one administrator tree item. An item whose screen was never opened has
-    ''' not been edited.
+    ''' The edit state of one administrator tree item, as its screen would give it: its section
+    ''' compared with the data as loaded (DeviceDataB02) and, when changed, checked against its
+    ''' definition (see CAdminSection.GetEditFlag).
     ''' </summary>
     Public Function GetEditFlag(ByVal enmFunctionItem As CR1Ph30PluginTypes.FunctionTreeNodeType) As CEnumDefine.EEditFlag
-        Return CEnumDefine.EEditFlag.NoEditData
+        Return CAdminSection.GetEditFlag(enmFunctionItem, myDeviceInfo)
     End Function
 
 End Class

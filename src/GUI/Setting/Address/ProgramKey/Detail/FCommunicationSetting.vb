@@ -818,7 +818,7 @@ Public Class FCommunicationSetting
         With Me.lstSetting
             Dim strErrorMessage As String = CValidateError.ToResource(objErrorListItem.ErrorStatus, _
                                                                       objErrorListItem.ErrorFormatPatternValue)
-            With .Items(strListIndex)
+            With .Items(CInt(strListIndex))
                 ' Several errors on the same row are joined with ", ". The status column shows the
                 ' error mark either way.
                 If .SubItems(4).Text = "" Then
@@ -884,7 +884,7 @@ Public Class FCommunicationSetting
     Private Sub SelectListRow(ByVal strListIndex As String)
         With Me.lstSetting
             .SelectedItems.Clear()
-            .Items(strListIndex).Selected = True
+            .Items(CInt(strListIndex)).Selected = True
             .EnsureVisible(strListIndex)
         End With
     End Sub

@@ -1,0 +1,15 @@
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+
+Namespace GUI.MdiChild.AdminSetting.Network
+''' <summary>
+''' The FTP client node's screen.
+''' </summary>
+Public Class MfpFtpSetting
+    Inherits AbstractAdminSettingView
+
+    Public Sub New(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _DeviceInfo As DataObjectV23.CDevice, ByVal _ParameterInfo As CParameterInfo)
+        MyBase.New(_DeviceManagementInfo, _DeviceInfo, _ParameterInfo, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFtpType)
+    End Sub
+
+End Class
+End Namespace
