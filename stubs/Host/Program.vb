@@ -20,18 +20,7 @@ Public Module Program
     ''' <summary>Runs one command; the exit code is 0 on success, 1 on failure, 2 on a wrong command line.</summary>
     <STAThread()> _
     Public Function Main(ByVal args() As String) As Integer
-        For i As Integer = 0 To args.Length - 1
-            If args(i).StartsWith("--") Then
-                If i + 1 < args.Length AndAlso Not args(i + 1).StartsWith("--") AndAlso args(i) <> "--local-pc" Then
-                    myOptions(args(i).Substring(2)) = args(i + 1)
-                    i += 1
-                Else
-                    myOptions(args(i).Substring(2)) = ""
-                End If
-            Else
-                myArguments.Add(args(i))
-            End If
-        Next
+        parseArguments(args)
         If myArguments.Count = 0 Then
             Console.WriteLine("Host <command> [arguments] [options]; see stubs/Host/README.md")
             Return 2
@@ -96,6 +85,30 @@ Public Module Program
         Return If(blnResult, 0, 1)
     End Function
 
+    ''' <summary>The plug-in as a command line sets it up (the command itself is not run).</summary>
+    Public Function PluginFor(ByVal args() As String) As CR1Ph30Plugin
+        parseArguments(args)
+        Return createPlugin()
+    End Function
+
+    ''' <summary>Splits the command line into the options (--name value, or --name alone) and the other arguments.</summary>
+    Private Sub parseArguments(ByVal args() As String)
+        myOptions.Clear()
+        myArguments.Clear()
+        For i As Integer = 0 To args.Length - 1
+            If args(i).StartsWith("--") Then
+                If i + 1 < args.Length AndAlso Not args(i + 1).StartsWith("--") AndAlso args(i) <> "--local-pc" Then
+                    myOptions(args(i).Substring(2)) = args(i + 1)
+                    i += 1
+                Else
+                    myOptions(args(i).Substring(2)) = ""
+                End If
+            Else
+                myArguments.Add(args(i))
+            End If
+        Next
+    End Sub
+
     ''' <summary>The plug-in, set up as the host does it, on the device the command line names.</summary>
     Private Function createPlugin() As CR1Ph30Plugin
         Dim strExeFolder As String = AppDomain.CurrentDomain.BaseDirectory
@@ -103,11 +116,24 @@ Public Module Program
         objPlugin.DataFolderPath = folderOption("data", Path.Combine(strExeFolder, "Data"))
         objPlugin.LogFolderPath = folderOption("log", Path.Combine(strExeFolder, "Log"))
         objPlugin.HelpFolderPath = folderOption("help-folder", Path.Combine(strExeFolder, "Help"))
+        ' The stand-in devices: <data folder>/Devices unless PSA_DEVICE_FOLDER names another folder.
+        If Environment.GetEnvironmentVariable(CDeviceFile.FolderVariable) Is Nothing Then
+            Environment.SetEnvironmentVariable(CDeviceFile.FolderVariable, CDeviceFile.FolderOf(objPlugin.DataFolderPath))
+        End If
         objPlugin.CryptoKey = getOption("key", "standin")
         objPlugin.MessageBoxTitle = getOption("title", "Device Setting")
         objPlugin.Receiver = New CReceiver
+        objPlugin.Template = createTemplate()
         objPlugin.TargetDeviceManagementInfo = createDeviceManagementInfo(objPlugin, getOption("host", ""), getOption("password", ""))
         Return objPlugin
+    End Function
+
+    ''' <summary>The host's templates: one standard account and one standard user, the default of each list.</summary>
+    Private Function createTemplate() As Template.CTemplate
+        Dim objTemplate As New Template.CTemplate
+        objTemplate.TrackTemplateList.Add(New Template.CTrackTemplate With {.Name = "Standard"})
+        objTemplate.UserTemplateList.Add(New Template.CUserTemplate With {.Name = "Standard"})
+        Return objTemplate
     End Function
 
     ''' <summary>The managed device: address or local file, password, market area, model, load settings, restore file.</summary>

@@ -59,8 +59,6 @@ Public Class FDeviceView
     Private Shared myClipBoardUser As New CUserInfoCollection
     Private Shared myClipBoardDeviceManagementInfo As CDeviceManagementInfo
     Private Shared myClipBoardDeviceType As CDragData.ETransferDeviceType = CDragData.ETransferDeviceType.V23
-    ''' <summary>The host's account and user templates, one for all windows.</summary>
-    Private Shared myTemplate As InterfaceDefine.Template.CTemplate
 #End Region
 
 #Region "Constructor"
@@ -223,10 +221,7 @@ Public Class FDeviceView
 
     ''' <summary>The host's account and user templates.</summary>
     Public Function GetTemplate() As InterfaceDefine.Template.CTemplate
-        If myTemplate Is Nothing Then
-            myTemplate = New InterfaceDefine.Template.CTemplate
-        End If
-        Return myTemplate
+        Return myPlugin.Template
     End Function
 #End Region
 

@@ -18,6 +18,7 @@ Namespace DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
         Private m_HelpFolderPath As String = ""
         Private m_CryptoKey As String = ""
         Private m_MessageBoxTitle As String = ""
+        Private m_Template As New Template.CTemplate
         Private m_Receiver As ResultReceiver.IDeviceManagementReceiver
 #End Region
 
@@ -76,6 +77,16 @@ Namespace DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
             End Get
             Set(ByVal value As String)
                 m_MessageBoxTitle = value
+            End Set
+        End Property
+
+        ''' <summary>The host's templates for new accounts and users.</summary>
+        Public Property Template() As Template.CTemplate
+            Get
+                Return m_Template
+            End Get
+            Set(ByVal value As Template.CTemplate)
+                m_Template = value
             End Set
         End Property
 

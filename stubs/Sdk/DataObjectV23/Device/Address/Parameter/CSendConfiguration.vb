@@ -20,13 +20,13 @@ Namespace DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address.Parameter
 
     ''' <summary>
     ''' The destination: the send mode ("Email", "Fax", "Ftp", "Smb", "Box", "Ifax", "SipFax",
-    ''' "IPAddressFax", "Abbr", "GroupAbbr", "None"; "" in an empty slot) and the address of each
+    ''' "IPAddressFax", "Abbr", "GroupAbbr"; "None" in an empty slot) and the address of each
     ''' mode. Abbr and GroupAbbr (program keys) point at a speed dial or a group by number.
     ''' </summary>
     Public Class CAddressInfo
         Inherits CDataObject(Of CAddressInfo)
 
-        Public SendMode As String = ""
+        Public SendMode As String = "None"
         Public AbbrNo As String = ""
         Public GroupAbbrNo As String = ""
         Public EmailMode As New CEmailMode
