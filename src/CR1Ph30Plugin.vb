@@ -190,6 +190,7 @@ Public Class CR1Ph30Plugin
         If objLoadConfigAddress.DoLoad Then
             If objLoadConfigAddress.LoadOption = ELoadOption.Device OrElse objDeviceManagementInfo.IsLocalFileManagement = True Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Address).LastAccessDate = current
+                bolIsChanged = True
             End If
         End If
 
@@ -197,6 +198,7 @@ Public Class CR1Ph30Plugin
         If objLoadConfigAbbr.DoLoad Then
             If objLoadConfigAbbr.LoadOption = ELoadOption.Device OrElse objDeviceManagementInfo.IsLocalFileManagement = True Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Admin).LastAccessDate = current
+                bolIsChanged = True
             End If
         End If
 

@@ -599,7 +599,8 @@ Public Class FDeviceView
 
     ''' <summary>
     ''' Takes the address book of a backup file (as Export all writes it) as the window's edits:
-    ''' each slot is marked against the device's own data.
+    ''' each slot is marked against the device's own data, and the speed dials and program keys
+    ''' are checked as the other imports check theirs.
     ''' </summary>
     Private Sub mnuFileImportFromFileAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileImportFromFileAll.Click
         Dim objImported As CDevice
@@ -619,6 +620,8 @@ Public Class FDeviceView
             MergeList(.DeviceData.Address.AbbrCollection, .DeviceDataB02.Address.AbbrCollection, objImported.DeviceDataB02.Address.AbbrCollection)
             MergeList(.DeviceData.Address.GroupAbbrCollection, .DeviceDataB02.Address.GroupAbbrCollection, objImported.DeviceDataB02.Address.GroupAbbrCollection)
             MergeList(.DeviceData.Address.ProgramKeyCollection, .DeviceDataB02.Address.ProgramKeyCollection, objImported.DeviceDataB02.Address.ProgramKeyCollection)
+            Utility.CAbbr.ImportDataValidator(.DeviceData.Address.AbbrCollection, "")
+            Utility.CProgramKey.ImportDataValidator(.DeviceData.Address.ProgramKeyCollection, "")
         End With
         UpdateLists()
     End Sub

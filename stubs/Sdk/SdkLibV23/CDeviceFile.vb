@@ -72,7 +72,8 @@ Namespace DRADEVIO.bt.psa.v2.Standin
         ''' Stores the data written to the device: for each function that is loaded and written
         ''' (Address, UserAuth, Admin) its part, and the boxes. Entries to delete are emptied (speed
         ''' dials, groups, program keys, scan texts keep their slot) or removed (users, accounts);
-        ''' users and accounts are numbered again; with objCreateUserBox a new user of a device that
+        ''' users and accounts are numbered again, and those marked for it have their counters
+        ''' cleared; with objCreateUserBox a new user of a device that
         ''' authenticates itself gets a private box; every stored entry is then "as loaded".
         ''' </summary>
         Public Sub Store(ByVal objData As Device.CDeviceData, ByVal objDeviceManagementInfo As CDeviceManagementInfo, ByVal blnCreateUserBoxAuto As Boolean)
@@ -120,6 +121,16 @@ Namespace DRADEVIO.bt.psa.v2.Standin
                 For i As Integer = 0 To .UserCollection.Count - 1
                     .UserCollection(i).AuthUserSetting.AuthNo = CStr(i + 1)
                     .UserCollection(i).AuthCounter.AuthNo = CStr(i + 1)
+                    If .UserCollection(i).IsExecuteCounterClear Then
+                        With .UserCollection(i).AuthCounter
+                            .TotalCounterList.Clear()
+                            .CopyCounterList.Clear()
+                            .PrintCounterList.Clear()
+                            .ScanFaxCounterList.Clear()
+                            .TotalSizeCounterList.Clear()
+                        End With
+                        .UserCollection(i).IsExecuteCounterClear = False
+                    End If
                     If blnCreateUserBoxAuto AndAlso .UserCollection(i).EditFlag = EEditFlag.CreateData _
                             AndAlso Not .AuthSetting.AuthMode.IsAuthTypeServer() Then
                         Dim objBox As New Device.Box.CBoxInfo
@@ -136,6 +147,10 @@ Namespace DRADEVIO.bt.psa.v2.Standin
                 For i As Integer = 0 To .TrackCollection.Count - 1
                     .TrackCollection(i).TrackSetting.TrackID = CStr(i + 1)
                     .TrackCollection(i).TrackCounter.TrackID = CStr(i + 1)
+                    If .TrackCollection(i).IsExecuteCounterClear Then
+                        .TrackCollection(i).TrackCounter.TotalCounterList.Clear()
+                        .TrackCollection(i).IsExecuteCounterClear = False
+                    End If
                 Next
             End With
 
@@ -145,6 +160,17 @@ Namespace DRADEVIO.bt.psa.v2.Standin
                 If isWritten(objDeviceManagementInfo, EFunction.Address) Then .Address = objNew.Address
                 If isWritten(objDeviceManagementInfo, EFunction.UserAuth) Then .Authentication = objNew.Authentication
                 If isWritten(objDeviceManagementInfo, EFunction.Admin) Then .DeviceAdminSetting = objNew.DeviceAdminSetting
+                If isWritten(objDeviceManagementInfo, EFunction.Address) Then
+                    ' The scan titles, texts, prefixes and suffixes (and the default title and text)
+                    ' belong to the address book: they are written with it.
+                    With .DeviceAdminSetting.PermanentSetting.Scan
+                        .SubjectSettingList = objNew.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList
+                        .ContentSettingList = objNew.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList
+                        .PrefixSettingList = objNew.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList
+                        .SuffixSettingList = objNew.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList
+                        .ScanDefault.SendDetailMode.Email = objNew.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email
+                    End With
+                End If
                 .DeviceBox = objNew.DeviceBox
             End With
         End Sub

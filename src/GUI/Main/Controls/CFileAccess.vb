@@ -262,9 +262,9 @@ Public Class CFileAccess
                     If dlgFaxOptionSetting.ShowDialog(myParentForm) = DialogResult.OK Then
                         enumSendMode = dlgFaxOptionSetting.SendMode
                         enumTargetModel = dlgFaxOptionSetting.DeviceType
-                        ' Only a Fax choice converts the send modes; any other choice keeps the
+                        ' Only a SIP fax choice converts the send modes; a Fax choice keeps the
                         ' imported modes as they are.
-                        If enumSendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.Fax Then
+                        If enumSendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.SipFax Then
                             Utility.CAbbr.ConvertSendMode(objResultV23.DataObjectV23.DeviceData.Address.AbbrCollection, enumSendMode, enumTargetModel)
                         End If
                     Else
@@ -742,7 +742,7 @@ Public Class CFileAccess
                         If dlgFaxOptionSetting.ShowDialog(myParentForm) = DialogResult.OK Then
                             enumSendMode = dlgFaxOptionSetting.SendMode
                             enumTargetModel = dlgFaxOptionSetting.DeviceType
-                            If enumSendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.Fax Then
+                            If enumSendMode = DataObjectV23.Device.Common.CEnumDefine.SendModeType.SipFax Then
                                 Utility.CAbbr.ConvertSendMode(objOutputCollection, enumSendMode, enumTargetModel)
                             End If
                         Else

@@ -299,12 +299,13 @@ Public Class MfpTrackSetting
                     .EditTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.CreateData
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
 
-                    ' The new row is selected at the entry count returned here, minus one.
+                    ' The appended account is the last row (rows marked to delete or in error are
+                    ' rows too, so the entry count would miss it).
                     Dim intLastIndex As Integer = GetDataCount()
                     DispListView()
                     ClearSelectedRow()
 
-                    lstTrack.Items(intLastIndex - 1).Selected = True
+                    lstTrack.Items(lstTrack.Items.Count - 1).Selected = True
 
                     SetButtonsEnabled()
                     m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)

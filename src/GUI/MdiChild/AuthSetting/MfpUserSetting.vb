@@ -496,9 +496,9 @@ Public Class MfpUserSetting
                     DispListView()
                     ClearSelectedRow()
 
-                    ' Entry count minus one is the appended row only while the entries fill the
-                    ' list from the top, with no empty row before them.
-                    Me.lstUser.Items(intCount - 1).Selected = True
+                    ' The appended user is the last row (rows marked to delete or in error are
+                    ' rows too, so the entry count would miss it).
+                    Me.lstUser.Items(Me.lstUser.Items.Count - 1).Selected = True
 
                     'ボタンのEnabled設定
                     SetButtonsEnabled()

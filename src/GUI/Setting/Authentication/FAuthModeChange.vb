@@ -127,8 +127,13 @@ Public Class FAuthModeChange
                         .TrackMode.TrackType = "OnWithUserAuthentication"
                     End If
             End Select
-            .AuthMode.ServerSetting.ServerType = CStr(cmbServerType.SelectedValue)
-            .CommonMode.LimitAction = CStr(cmbLimitAction.SelectedValue)
+            ' A setting none of the list's items stands for (e.g. none yet) stays as it is.
+            If cmbServerType.SelectedIndex >= 0 Then
+                .AuthMode.ServerSetting.ServerType = CStr(cmbServerType.SelectedValue)
+            End If
+            If cmbLimitAction.SelectedIndex >= 0 Then
+                .CommonMode.LimitAction = CStr(cmbLimitAction.SelectedValue)
+            End If
             .AuthMode.IsListOn = chkListOn_Acs.Checked
             .AuthMode.IsPublicUser = chkPublicUser_Acs.Checked
             .CommonMode.IsNoAuthPrintOn = chkNoAuthPrint_Acs.Checked

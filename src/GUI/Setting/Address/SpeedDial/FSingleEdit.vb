@@ -279,13 +279,14 @@ Partial Public Class FSingleEdit
             Exit Sub
         End If
 
-        ' A device entry whose send mode no longer fits a group or program key using it asks
-        ' first; Yes unlinks it there, No keeps the dialog open.
-        If myOriginalAbbr.IsExist() AndAlso Utility.CAbbr.LinkCancelToGroupAndProgram(myOriginalAbbr, myEditAbbr, _
-                myDeviceInfo.DeviceData.Address.GroupAbbrCollection, myDeviceInfo.DeviceData.Address.ProgramKeyCollection, _
-                myParameterInfo) = System.Windows.Forms.DialogResult.No Then
-            Exit Sub
-        End If
+        ' An entry that a group or program key uses asks first when its send mode no longer fits
+        ' them; Yes unlinks it there, No keeps the dialog open.
+        With myDeviceInfo.DeviceData.Address
+            If (Utility.CGroupAbbr.IsFoundLinkAbbrData(.GroupAbbrCollection, myEditAbbr.AbbrNo) OrElse Utility.CProgramKey.IsFoundLinkAbbrData(.ProgramKeyCollection, myEditAbbr.AbbrNo)) _
+                    AndAlso Utility.CAbbr.LinkCancelToGroupAndProgram(myOriginalAbbr, myEditAbbr, .GroupAbbrCollection, .ProgramKeyCollection, myParameterInfo) = System.Windows.Forms.DialogResult.No Then
+                Exit Sub
+            End If
+        End With
 
         'ダイアログの戻り値を設定する
         Me.DialogResult = System.Windows.Forms.DialogResult.OK

@@ -77,9 +77,10 @@ Public Class UCtlIfax
 
         With objCapability
 
-            ' Saving always marks the entry as i-fax capable, even when every check box is
-            ' cleared.
-            .IsIfaxCapability = True
+            ' Saving from the shown panel (an i-fax entry) marks the entry as i-fax capable, even
+            ' when every check box is cleared. The dialog saves its hidden panels too; they leave
+            ' the mark as it was.
+            If Me.Visible Then .IsIfaxCapability = True
 
             With .Compression
                 .IsMmr = Me.chkCompressionMMR.Checked
