@@ -208,6 +208,11 @@ Public Module Program
         objFile.AdminPassword = getOption("password", "")
         objFile.Device = objContainer.MfpDataList(0).IntegratedMfpData.Device
         objFile.Device.DeviceData = objFile.Device.DeviceDataB02.Copy()
+        ' A stand-in device has a MAC address of its own (locally administered, random).
+        Dim bytMac(5) As Byte
+        Call New Random().NextBytes(bytMac)
+        bytMac(0) = CByte((bytMac(0) Or 2) And &HFE)
+        objFile.Device.MacAddress = BitConverter.ToString(bytMac).Replace("-", ":")
         With objPlugin.TargetDeviceManagementInfo
             objFile.Device.SysName = argument(1)
             objFile.Device.ModelName = .ModelName

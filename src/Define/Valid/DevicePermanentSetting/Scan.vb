@@ -13,7 +13,7 @@ Namespace Define.Valid.DevicePermanentSetting
 
         ''' <summary>
         ''' Each list's size is checked first, then its entries in order: subjects and texts in
-        ''' the slots that hold one (IsEntry), prefixes and suffixes in every slot.
+        ''' the slots that hold one (IsEntry, or given a text being entered), prefixes and suffixes in every slot.
         ''' </summary>
         Public Overloads Shared Function Valid(ByVal objCheckObject As CScan, _
                                                ByVal objDefObject As Define.Objects.DevicePermanentSetting.CScan) As Boolean
@@ -25,7 +25,7 @@ Namespace Define.Valid.DevicePermanentSetting
                     Return False
                 End If
                 For i As Integer = 0 To .SubjectSettingList.Count - 1
-                    If .SubjectSettingList(i).IsEntry AndAlso _
+                    If (.SubjectSettingList(i).IsEntry OrElse .SubjectSettingList(i).SubjectTitle <> "") AndAlso _
                        Not chkDefineItem(.SubjectSettingList(i).SubjectTitle, objDefObject.SubjectInfoList.SubjectInfo.SubjectTitle) Then
                         ErrorItem_SCAN = Constant.Fixed.SCAN.SubjectInfoList_SubjectInfo_SubjectTitle
                         ErrorArrayPoint = i
@@ -39,7 +39,7 @@ Namespace Define.Valid.DevicePermanentSetting
                     Return False
                 End If
                 For i As Integer = 0 To .ContentSettingList.Count - 1
-                    If .ContentSettingList(i).IsEntry AndAlso _
+                    If (.ContentSettingList(i).IsEntry OrElse .ContentSettingList(i).Content <> "") AndAlso _
                        Not chkDefineItem(.ContentSettingList(i).Content, objDefObject.ContentInfoList.ContentInfo.Content) Then
                         ErrorItem_SCAN = Constant.Fixed.SCAN.ContentInfoList_ContentInfo_Content
                         ErrorArrayPoint = i

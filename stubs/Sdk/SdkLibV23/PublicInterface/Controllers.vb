@@ -11,7 +11,8 @@ Namespace DRADEVIO.bt.psa.v2.SdkLibV23.PublicInterface
     ''' <summary>
     ''' Loads the device at the management info's address. On success Device holds its data
     ''' (DeviceData, DeviceDataB01 and DeviceDataB02 alike) and DeviceManagementInfo a copy of the
-    ''' info in which the functions set to load are marked as loaded from the device.
+    ''' info in which the functions set to load are marked as loaded from the device, with the
+    ''' device's MAC address.
     ''' </summary>
     Public Class CLoadController
         Inherits CDeviceController
@@ -30,6 +31,8 @@ Namespace DRADEVIO.bt.psa.v2.SdkLibV23.PublicInterface
             Dim objFile As CDeviceFile = openDevice(False)
             If objFile Is Nothing Then Exit Sub
             succeed(objFile)
+            ' The device reports its own MAC address.
+            If objFile.Device.MacAddress <> "" Then m_DeviceManagementInfo.MacAddress = objFile.Device.MacAddress
             For Each objLoadConfig As CLoadConfig In m_DeviceManagementInfo.LoadConfigList
                 If objLoadConfig.DoLoad Then objLoadConfig.LoadOption = ELoadOption.Device
             Next

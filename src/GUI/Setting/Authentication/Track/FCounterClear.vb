@@ -1,7 +1,8 @@
 Namespace GUI.Setting.Authentication.Track
 ''' <summary>
 ''' Asks whether to clear the counters of the selected accounts or of all; the choice goes back in
-''' the shared CResultCounterLimitSetting (Target).
+''' the shared CResultCounterLimitSetting (Target). The users' dialog (User.FCounterClear) is this one
+''' with the users' words.
 ''' </summary>
 Public Class FCounterClear
 
@@ -14,7 +15,21 @@ Public Class FCounterClear
 #Region "Constructor"
     Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV23.CDevice, _
                    ByVal _ResultCounterLimitSetting As CResultCounterLimitSetting)
+        Me.New(_ParameterInfo, _DeviceInfo, _ResultCounterLimitSetting, "Account", "accounts")
+    End Sub
+
+    ''' <summary>
+    ''' The users' dialog (User.FCounterClear) passes its words for the entries ("User", "users"),
+    ''' which take the place of "Account" and "accounts" in the texts.
+    ''' </summary>
+    Protected Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV23.CDevice, _
+                      ByVal _ResultCounterLimitSetting As CResultCounterLimitSetting, _
+                      ByVal strEntry As String, ByVal strEntries As String)
         InitializeComponent()
+        Me.Text = Me.Text.Replace("Account", strEntry)
+        lblMessage.Text = lblMessage.Text.Replace("accounts", strEntries)
+        rdoSelectedItem_Acs.Text = rdoSelectedItem_Acs.Text.Replace("accounts", strEntries)
+        rdoAllItem_Acs.Text = rdoAllItem_Acs.Text.Replace("accounts", strEntries)
         myInit(_ParameterInfo, _DeviceInfo, _ResultCounterLimitSetting)
     End Sub
 #End Region

@@ -2,7 +2,8 @@ Namespace GUI.Setting.Authentication.Track
 ''' <summary>
 ''' Sets the page limits of the selected accounts or of all: each ticked limit becomes the counter
 ''' value (or the limit as it was) plus the value entered, kept within 1 and the maximum. The
-''' choices go back in the shared CResultCounterLimitSetting, which checks the input.
+''' choices go back in the shared CResultCounterLimitSetting, which checks the input. The users'
+''' dialog (User.FCounterLimit) is this one with the users' words and definitions.
 ''' </summary>
 Public Class FCounterLimit
 
@@ -16,7 +17,21 @@ Public Class FCounterLimit
 #Region "Constructor"
     Public Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV23.CDevice, _
                    ByVal _ResultCounterLimitSetting As CResultCounterLimitSetting)
+        Me.New(_ParameterInfo, _DeviceInfo, _ResultCounterLimitSetting, "Account", "accounts")
+    End Sub
+
+    ''' <summary>
+    ''' The users' dialog (User.FCounterLimit) passes its words for the entries ("User", "users"),
+    ''' which take the place of "Account" and "accounts" in the texts.
+    ''' </summary>
+    Protected Sub New(ByVal _ParameterInfo As CParameterInfo, ByVal _DeviceInfo As DataObjectV23.CDevice, _
+                      ByVal _ResultCounterLimitSetting As CResultCounterLimitSetting, _
+                      ByVal strEntry As String, ByVal strEntries As String)
         InitializeComponent()
+        Me.Text = Me.Text.Replace("Account", strEntry)
+        rdoSelectedItem_Acs.Text = rdoSelectedItem_Acs.Text.Replace("accounts", strEntries)
+        rdoAllItem_Acs.Text = rdoAllItem_Acs.Text.Replace("accounts", strEntries)
+        chkSettingOffToOn_Acs.Text = chkSettingOffToOn_Acs.Text.Replace("accounts", strEntries)
         myInit(_ParameterInfo, _DeviceInfo, _ResultCounterLimitSetting)
     End Sub
 #End Region
@@ -31,9 +46,7 @@ Public Class FCounterLimit
         Library.CFormUtility.SetFormStyle(Me, Library.CFormUtility.FormSizeType.Size_480_360, btnOK, btnCancel, Nothing, ToolTip1, HelpProvider1, _
                                           myParameterInfo.HelpFolderPath, True, False, True)
         With myResultCounterLimitSetting
-            ' The ranges and input lengths come from the limits' definitions.
-            .SetControls(cmbTotal, chkTotal_Acs, lblTotalRange, cmbColor, chkColor_Acs, lblColorRange, cmbBw, chkBw_Acs, lblBwRange, _
-                         Define.Validater.DefAuth_TrackSetting)
+            SetLimitControls(myResultCounterLimitSetting)
 
             ' The selected entries can be the target only when some are selected.
             rdoSelectedItem_Acs.Enabled = (.SelectedItemCount > 0)
@@ -57,6 +70,15 @@ Public Class FCounterLimit
             chkSettingOffToOn_Acs.Checked = .SettingOffToOn
         End With
         SetEnabled()
+    End Sub
+
+    ''' <summary>
+    ''' The ranges and input lengths come from the limits' definitions: the accounts' here, the
+    ''' users' in User.FCounterLimit, which overrides this.
+    ''' </summary>
+    Protected Overridable Sub SetLimitControls(ByVal objResultCounterLimitSetting As CResultCounterLimitSetting)
+        objResultCounterLimitSetting.SetControls(cmbTotal, chkTotal_Acs, lblTotalRange, cmbColor, chkColor_Acs, lblColorRange, _
+                                                 cmbBw, chkBw_Acs, lblBwRange, Define.Validater.DefAuth_TrackSetting)
     End Sub
 
     ''' <summary>A value above 0 is set; -1 (none) leaves the limit unticked.</summary>

@@ -1,6 +1,6 @@
-Namespace GUI.Setting.Authentication.User
+Namespace GUI.Setting.Authentication
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FCounterClear
+Partial Class FTemplateList(Of TTemplate)
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -21,10 +21,8 @@ Partial Class FCounterClear
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents lnkHelp As System.Windows.Forms.LinkLabel
     Friend WithEvents btnCancel As System.Windows.Forms.Button
-    Friend WithEvents lblMessage As System.Windows.Forms.Label
-    Friend WithEvents grpTarget As System.Windows.Forms.GroupBox
-    Friend WithEvents rdoSelectedItem_Acs As System.Windows.Forms.RadioButton
-    Friend WithEvents rdoAllItem_Acs As System.Windows.Forms.RadioButton
+    Friend WithEvents lblTemplate_Acs As System.Windows.Forms.Label
+    Friend WithEvents lstTemplate As System.Windows.Forms.ListBox
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -38,12 +36,9 @@ Partial Class FCounterClear
         Me.btnOK = New System.Windows.Forms.Button()
         Me.lnkHelp = New System.Windows.Forms.LinkLabel()
         Me.btnCancel = New System.Windows.Forms.Button()
-        Me.lblMessage = New System.Windows.Forms.Label()
-        Me.grpTarget = New System.Windows.Forms.GroupBox()
-        Me.rdoSelectedItem_Acs = New System.Windows.Forms.RadioButton()
-        Me.rdoAllItem_Acs = New System.Windows.Forms.RadioButton()
+        Me.lblTemplate_Acs = New System.Windows.Forms.Label()
+        Me.lstTemplate = New System.Windows.Forms.ListBox()
         Me.pnlButtons.SuspendLayout()
-        Me.grpTarget.SuspendLayout()
         Me.SuspendLayout()
         '
         'HelpProvider1
@@ -92,53 +87,33 @@ Partial Class FCounterClear
         Me.btnCancel.Tag = "02124"
         Me.btnCancel.Text = "Cancel"
         '
-        'lblMessage
+        'lblTemplate_Acs
         '
-        Me.lblMessage.Location = New System.Drawing.Point(12, 12)
-        Me.lblMessage.Name = "lblMessage"
-        Me.lblMessage.Size = New System.Drawing.Size(368, 40)
-        Me.lblMessage.TabIndex = 0
-        Me.lblMessage.Text = "The counters of the target users are cleared when the device is written."
+        Me.lblTemplate_Acs.Location = New System.Drawing.Point(8, 8)
+        Me.lblTemplate_Acs.Name = "lblTemplate_Acs"
+        Me.lblTemplate_Acs.Size = New System.Drawing.Size(372, 20)
+        Me.lblTemplate_Acs.TabIndex = 0
+        Me.lblTemplate_Acs.Text = "Template:"
+        Me.lblTemplate_Acs.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'grpTarget
+        'lstTemplate
         '
-        Me.grpTarget.Controls.Add(Me.rdoSelectedItem_Acs)
-        Me.grpTarget.Controls.Add(Me.rdoAllItem_Acs)
-        Me.grpTarget.Location = New System.Drawing.Point(12, 60)
-        Me.grpTarget.Name = "grpTarget"
-        Me.grpTarget.Size = New System.Drawing.Size(368, 80)
-        Me.grpTarget.TabIndex = 1
-        Me.grpTarget.TabStop = False
-        Me.grpTarget.Text = "Target"
+        Me.lstTemplate.Location = New System.Drawing.Point(8, 32)
+        Me.lstTemplate.Name = "lstTemplate"
+        Me.lstTemplate.Size = New System.Drawing.Size(372, 120)
+        Me.lstTemplate.TabIndex = 1
         '
-        'rdoSelectedItem_Acs
-        '
-        Me.rdoSelectedItem_Acs.Location = New System.Drawing.Point(12, 20)
-        Me.rdoSelectedItem_Acs.Name = "rdoSelectedItem_Acs"
-        Me.rdoSelectedItem_Acs.Size = New System.Drawing.Size(340, 20)
-        Me.rdoSelectedItem_Acs.TabIndex = 0
-        Me.rdoSelectedItem_Acs.Text = "Selected users"
-        '
-        'rdoAllItem_Acs
-        '
-        Me.rdoAllItem_Acs.Location = New System.Drawing.Point(12, 48)
-        Me.rdoAllItem_Acs.Name = "rdoAllItem_Acs"
-        Me.rdoAllItem_Acs.Size = New System.Drawing.Size(340, 20)
-        Me.rdoAllItem_Acs.TabIndex = 1
-        Me.rdoAllItem_Acs.Text = "All users"
-        '
-        'FCounterClear
+        'FTemplateList
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
         Me.ClientSize = New System.Drawing.Size(392, 206)
-        Me.Controls.Add(Me.grpTarget)
-        Me.Controls.Add(Me.lblMessage)
+        Me.Controls.Add(Me.lstTemplate)
+        Me.Controls.Add(Me.lblTemplate_Acs)
         Me.Controls.Add(Me.pnlButtons)
-        Me.Name = "FCounterClear"
+        Me.Name = "FTemplateList"
         Me.HelpProvider1.SetShowHelp(Me, True)
-        Me.Text = "User counter clear"
+        Me.Text = "Templates"
         Me.pnlButtons.ResumeLayout(False)
-        Me.grpTarget.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
