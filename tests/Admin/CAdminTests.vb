@@ -5,12 +5,12 @@ Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Main
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.MdiChild
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.MdiChild.AdminSetting
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.MdiChild.AdminSetting.Common.ErrorList
+Imports NodeType = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.CR1Ph30PluginTypes.FunctionTreeNodeType
 
 ''' <summary>The administration screens' jobs, each run in the device window as a user runs it.</summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)> _
 Public Class CAdminTests
-
-    Private myBed As CTestBed
+    Inherits CBedFixture
 
     ''' <summary>
     ''' Each administration node: its section in the administration settings, a value in it (as
@@ -52,17 +52,6 @@ Public Class CAdminTests
         {"AdminTcpSocketType", "NetworkSetting/TcpSocket", "PortNo", "50001"}, _
         {"AdminTimeCompensationType", "NetworkSetting/Ntp", "PortNo", "1123"}}
 
-    <SetUp()> _
-    Public Sub NewBed()
-        CUi.ClearAnswers()
-        myBed = New CTestBed
-    End Sub
-
-    <TearDown()> _
-    Public Sub DisposeBed()
-        myBed.Dispose()
-    End Sub
-
 #Region "Jobs"
     ''' <summary>Job 1: every administration node opens its screen with the device's values, unmarked.</summary>
     <Test()> _
@@ -75,7 +64,7 @@ Public Class CAdminTests
                                      Next
                                  End Sub)
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
-        Dim objAdminNode As TreeNode = FindNode(Tree(objWindow).Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminRootType)
+        Dim objAdminNode As TreeNode = CUi.Node(objWindow, NodeType.AdminRootType)
         Dim objNodes As New List(Of TreeNode)({objAdminNode})
         For intIndex As Integer = 0 To Integer.MaxValue
             If intIndex >= objNodes.Count Then Exit For
@@ -84,12 +73,12 @@ Public Class CAdminTests
         Assert.AreEqual(NODE_VALUES.GetLength(0), objNodes.Count, "administration nodes")
 
         For intRow As Integer = 0 To NODE_VALUES.GetUpperBound(0)
-            Dim enmType As CR1Ph30PluginTypes.FunctionTreeNodeType = CType([Enum].Parse(GetType(CR1Ph30PluginTypes.FunctionTreeNodeType), NODE_VALUES(intRow, 0)), CR1Ph30PluginTypes.FunctionTreeNodeType)
-            Dim objView As AbstractMfpView = SelectNode(objWindow, enmType)
+            Dim enmType As NodeType = CType([Enum].Parse(GetType(NodeType), NODE_VALUES(intRow, 0)), NodeType)
+            Dim objView As AbstractMfpView = CUi.ShowNode(Of AbstractMfpView)(objWindow, enmType)
             Select Case enmType
-                Case CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxRootType
+                Case NodeType.AdminFaxRootType
                     Assert.AreEqual("321", FaxBox(objView, "ctlFaxID").Text, "fax ID")
-                Case CR1Ph30PluginTypes.FunctionTreeNodeType.AdminOnLineSupportType
+                Case NodeType.AdminOnLineSupportType
                     Assert.IsInstanceOf(Of MfpOnlineSupportSetting)(objView)
                 Case Else
                     Assert.AreEqual(NODE_VALUES(intRow, 3), CStr(GridItemAt(objView, NODE_VALUES(intRow, 2)).Value), NODE_VALUES(intRow, 0))
@@ -111,8 +100,8 @@ Public Class CAdminTests
     Public Sub FaxIdAndRedialCountTypedInTheFaxScreen()
         myBed.MakeDevice("mfp1")
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
-        Dim objView As AbstractMfpView = SelectNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxRootType)
-        Dim objNode As TreeNode = FindNode(Tree(objWindow).Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxRootType)
+        Dim objView As AbstractMfpView = CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminFaxRootType)
+        Dim objNode As TreeNode = CUi.Node(objWindow, NodeType.AdminFaxRootType)
 
         FaxBox(objView, "ctlFaxID").Text = "1000"
         Assert.AreEqual(FontStyle.Bold Or FontStyle.Italic, objNode.NodeFont.Style, "fax ID over the maximum")
@@ -153,9 +142,9 @@ Public Class CAdminTests
                 New String() {"AdminWeeklySettingType", "WeeklyTimerSettingList/[2]/OnTime/Hour", "24", "7", "OnTime_Hour"}, _
                 New String() {"AdminDnsType", "Address/IpAddress", "10.0.0.x", "10.0.0.5", "Address_IpAddress"}, _
                 New String() {"AdminSmbType", "WorkGroup", "", "OFFICE", "WorkGroup"}}
-            Dim enmType As CR1Ph30PluginTypes.FunctionTreeNodeType = CType([Enum].Parse(GetType(CR1Ph30PluginTypes.FunctionTreeNodeType), strRow(0)), CR1Ph30PluginTypes.FunctionTreeNodeType)
-            Dim objView As AbstractMfpView = SelectNode(objWindow, enmType)
-            Dim objNode As TreeNode = FindNode(Tree(objWindow).Nodes, enmType)
+            Dim enmType As NodeType = CType([Enum].Parse(GetType(NodeType), strRow(0)), NodeType)
+            Dim objView As AbstractMfpView = CUi.ShowNode(Of AbstractMfpView)(objWindow, enmType)
+            Dim objNode As TreeNode = CUi.Node(objWindow, enmType)
 
             EnterInGrid(objView, strRow(1), strRow(2))
             Assert.AreEqual(FontStyle.Bold Or FontStyle.Italic, objNode.NodeFont.Style, strRow(0) & " refused")
@@ -177,9 +166,9 @@ Public Class CAdminTests
     Public Sub WriteStoresTheSettingsAndLoadShowsThem()
         myBed.MakeDevice("mfp1")
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
-        FaxBox(SelectNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxRootType), "ctlNumberOfRedial").Text = "7"
-        EnterInGrid(SelectNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminSmbType), "WorkGroup", "OFFICE")
-        EnterInGrid(SelectNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminSleepSettingType), "SleepMode/Value", "45")
+        FaxBox(CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminFaxRootType), "ctlNumberOfRedial").Text = "7"
+        EnterInGrid(CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminSmbType), "WorkGroup", "OFFICE")
+        EnterInGrid(CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminSleepSettingType), "SleepMode/Value", "45")
 
         CUi.Click(objWindow, "btnWrite_AcsD")
         Assert.IsEmpty(CUi.Unexpected)
@@ -192,10 +181,10 @@ Public Class CAdminTests
         Assert.IsFalse(IsWriteEnabled(objWindow), "nothing left to write")
 
         CUi.Click(objWindow, "btnLoad_AcsD")
-        Assert.AreEqual("7", FaxBox(SelectNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxRootType), "ctlNumberOfRedial").Text)
-        Assert.AreEqual("OFFICE", CStr(GridItemAt(SelectNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminSmbType), "WorkGroup").Value))
-        Assert.AreEqual("45", CStr(GridItemAt(SelectNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminSleepSettingType), "SleepMode/Value").Value))
-        Assert.AreEqual(FontStyle.Regular, FindNode(Tree(objWindow).Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminRootType).NodeFont.Style)
+        Assert.AreEqual("7", FaxBox(CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminFaxRootType), "ctlNumberOfRedial").Text)
+        Assert.AreEqual("OFFICE", CStr(GridItemAt(CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminSmbType), "WorkGroup").Value))
+        Assert.AreEqual("45", CStr(GridItemAt(CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminSleepSettingType), "SleepMode/Value").Value))
+        Assert.AreEqual(FontStyle.Regular, CUi.Node(objWindow, NodeType.AdminRootType).NodeFont.Style)
         Assert.IsEmpty(CUi.Unexpected)
     End Sub
 #End Region
@@ -216,14 +205,14 @@ Public Class CAdminTests
             .PermanentSetting.Fax.MultiLinesSetting.CircuitParameter.NumberOfReceive = "99"
         End With
         Dim objList As New CErrorItemCollection(objWindow.TargetDevice)
-        For Each objCase As KeyValuePair(Of CR1Ph30PluginTypes.FunctionTreeNodeType, CEnumDefine.EEditFlag) In New Dictionary(Of CR1Ph30PluginTypes.FunctionTreeNodeType, CEnumDefine.EEditFlag) From { _
-                {CR1Ph30PluginTypes.FunctionTreeNodeType.AdminSleepSettingType, CEnumDefine.EEditFlag.OnError}, _
-                {CR1Ph30PluginTypes.FunctionTreeNodeType.AdminSmbType, CEnumDefine.EEditFlag.UpdateData}, _
-                {CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxMultiLineType, CEnumDefine.EEditFlag.OnError}, _
-                {CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxRootType, CEnumDefine.EEditFlag.NoEditData}, _
-                {CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFtpType, CEnumDefine.EEditFlag.NoEditData}}
+        For Each objCase As KeyValuePair(Of NodeType, CEnumDefine.EEditFlag) In New Dictionary(Of NodeType, CEnumDefine.EEditFlag) From { _
+                {NodeType.AdminSleepSettingType, CEnumDefine.EEditFlag.OnError}, _
+                {NodeType.AdminSmbType, CEnumDefine.EEditFlag.UpdateData}, _
+                {NodeType.AdminFaxMultiLineType, CEnumDefine.EEditFlag.OnError}, _
+                {NodeType.AdminFaxRootType, CEnumDefine.EEditFlag.NoEditData}, _
+                {NodeType.AdminFtpType, CEnumDefine.EEditFlag.NoEditData}}
             Assert.AreEqual(objCase.Value, objList.GetEditFlag(objCase.Key), objCase.Key.ToString() & " unopened")
-            Dim objView As Object = SelectNode(objWindow, objCase.Key)
+            Dim objView As Object = CUi.ShowNode(Of AbstractMfpView)(objWindow, objCase.Key)
             Assert.AreEqual(objCase.Value, objView.ReviewSubItem(), objCase.Key.ToString() & " on its screen")
         Next
     End Sub
@@ -237,16 +226,16 @@ Public Class CAdminTests
     Public Sub RefusedValueElsewhereInTheSection()
         myBed.MakeDevice("mfp1", Sub(objDevice) objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.CircuitParameter.NumberOfReceive = "99")
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
-        Dim objFaxNode As TreeNode = FindNode(Tree(objWindow).Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxRootType)
-        Dim objLineNode As TreeNode = FindNode(Tree(objWindow).Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxMultiLineType)
+        Dim objFaxNode As TreeNode = CUi.Node(objWindow, NodeType.AdminFaxRootType)
+        Dim objLineNode As TreeNode = CUi.Node(objWindow, NodeType.AdminFaxMultiLineType)
         Assert.AreEqual(FontStyle.Regular, objFaxNode.NodeFont.Style, "as loaded")
 
-        EnterInGrid(SelectNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxMultiLineType), "LineSetting/Line2Setting", "Receive")
+        EnterInGrid(CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminFaxMultiLineType), "LineSetting/Line2Setting", "Receive")
         Assert.AreEqual(FontStyle.Bold, objLineNode.NodeFont.Style, "second line edited, its items good")
         Assert.AreEqual(FontStyle.Bold, objFaxNode.NodeFont.Style, "the fax node takes its second line's mark")
         Assert.IsTrue(IsWriteEnabled(objWindow))
 
-        Dim objView As AbstractMfpView = SelectNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AdminFaxRootType)
+        Dim objView As AbstractMfpView = CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminFaxRootType)
         FaxBox(objView, "ctlFaxID").Text = "12"
         Assert.AreEqual(FontStyle.Bold Or FontStyle.Italic, objFaxNode.NodeFont.Style, "first line edited")
         Assert.AreEqual(FontStyle.Bold, objLineNode.NodeFont.Style, "second line")
@@ -256,26 +245,6 @@ Public Class CAdminTests
 #End Region
 
 #Region "Helpers"
-    Private Function Tree(ByVal objWindow As FDeviceView) As TreeView
-        Return CUi.Find(Of TreeView)(objWindow, "tvwFunction")
-    End Function
-
-    ''' <summary>Selects the node of the tree; the screen it shows.</summary>
-    Private Function SelectNode(ByVal objWindow As FDeviceView, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As AbstractMfpView
-        Tree(objWindow).SelectedNode = FindNode(Tree(objWindow).Nodes, enmType)
-        Application.DoEvents()
-        Return CUi.AllControls(objWindow).OfType(Of AbstractMfpView)().Single(Function(objView) objView.Visible)
-    End Function
-
-    Private Function FindNode(ByVal objNodes As TreeNodeCollection, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As TreeNode
-        For Each objNode As TreeNode In objNodes
-            If CType(objNode.Tag, CR1Ph30PluginTypes.FunctionTreeNodeType) = enmType Then Return objNode
-            Dim objFound As TreeNode = FindNode(objNode.Nodes, enmType)
-            If objFound IsNot Nothing Then Return objFound
-        Next
-        Return Nothing
-    End Function
-
     Private Function IsWriteEnabled(ByVal objWindow As FDeviceView) As Boolean
         Return CUi.Find(Of Button)(objWindow, "btnWrite_AcsD").Enabled
     End Function

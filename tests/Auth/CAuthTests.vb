@@ -1,52 +1,40 @@
-Imports System.Reflection
 Imports DRADEVIO.bt.psa.v2.DataObjectV23
 Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common
 Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Main
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.MdiChild.AuthSetting
+Imports NodeType = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.CR1Ph30PluginTypes.FunctionTreeNodeType
 
 ''' <summary>The account and user screens' jobs, each run in the device window as a user runs it.</summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)> _
 Public Class CAuthTests
-
-    Private myBed As CTestBed
-
-    <SetUp()> _
-    Public Sub NewBed()
-        CUi.ClearAnswers()
-        myBed = New CTestBed
-    End Sub
-
-    <TearDown()> _
-    Public Sub DisposeBed()
-        myBed.Dispose()
-    End Sub
+    Inherits CBedFixture
 
     <Test()> _
     Public Sub Lists_ShowEntriesAndCounts_ColumnsHiddenAndMoved()
         Dim objWindow As FDeviceView = OpenAuth("mfp1")
-        Dim objTracks As MfpTrackSetting = ShowView(Of MfpTrackSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType)
+        Dim objTracks As MfpTrackSetting = CUi.ShowNode(Of MfpTrackSetting)(objWindow, NodeType.AuthAccountType)
         Dim lstTrack As ListView = CUi.Find(Of ListView)(objTracks, "lstTrack")
-        CollectionAssert.AreEqual(New String() {"Sales", "Dev"}, Column(lstTrack, 1))
+        CollectionAssert.AreEqual(New String() {"Sales", "Dev"}, CUi.Column(lstTrack, 1))
         StringAssert.StartsWith("2 / 10", CUi.Find(Of Label)(objTracks, "lblTrackItemCount").Text)
 
         ' The name column goes one place down, the total limit is hidden.
         CUi.OnDialog(Of GUI.Common.FListColumnSetting)(Sub(f)
                                                           Dim clb As CheckedListBox = CUi.Find(Of CheckedListBox)(f, "clbColumn")
-                                                          clb.SetItemChecked(clb.Items.IndexOf(Res("ListColumn_TotalLimit")), False)
+                                                          clb.SetItemChecked(clb.Items.IndexOf(CUi.Text("ListColumn_TotalLimit")), False)
                                                           clb.SelectedIndex = 0
                                                           CUi.Click(f, "btnDown")
                                                           CUi.Click(f, "btnOK")
                                                       End Sub)
         CUi.Click(objTracks, "btnListColumnSetting_AcsD")
         Dim objHeaders As List(Of String) = lstTrack.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToList()
-        Assert.AreEqual(Res("ListColumn_TrackName"), objHeaders(2))
-        CollectionAssert.DoesNotContain(objHeaders, Res("ListColumn_TotalLimit"))
-        CollectionAssert.AreEqual(New String() {"Sales", "Dev"}, Column(lstTrack, 2))
+        Assert.AreEqual(CUi.Text("ListColumn_TrackName"), objHeaders(2))
+        CollectionAssert.DoesNotContain(objHeaders, CUi.Text("ListColumn_TotalLimit"))
+        CollectionAssert.AreEqual(New String() {"Sales", "Dev"}, CUi.Column(lstTrack, 2))
         Assert.AreEqual(objHeaders.Count, lstTrack.Items(0).SubItems.Count)
 
-        Dim objUsers As MfpUserSetting = ShowView(Of MfpUserSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType)
-        CollectionAssert.AreEqual(New String() {"alice", "bob"}, Column(CUi.Find(Of ListView)(objUsers, "lstUser"), 1))
+        Dim objUsers As MfpUserSetting = CUi.ShowNode(Of MfpUserSetting)(objWindow, NodeType.AuthUserType)
+        CollectionAssert.AreEqual(New String() {"alice", "bob"}, CUi.Column(CUi.Find(Of ListView)(objUsers, "lstUser"), 1))
         StringAssert.StartsWith("2 / 10", CUi.Find(Of Label)(objUsers, "lblUserItemCount").Text)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
@@ -54,7 +42,7 @@ Public Class CAuthTests
     <Test()> _
     Public Sub Add_FromChosenTemplate_AndFromTheDefaultTemplateAutomatically()
         Dim objWindow As FDeviceView = OpenAuth("mfp1")
-        Dim objTracks As MfpTrackSetting = ShowView(Of MfpTrackSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType)
+        Dim objTracks As MfpTrackSetting = CUi.ShowNode(Of MfpTrackSetting)(objWindow, NodeType.AuthAccountType)
         CUi.OnDialog(Of GUI.Setting.Authentication.Track.Template.FList)(Sub(f) CUi.Click(f, "btnOK"))
         CUi.OnDialog(Of GUI.Setting.Authentication.Track.FEdit)(Sub(f) FillAndOK(f, "txtTrackName", "QA", "txtTrackPassword", "3333"))
         CUi.Click(objTracks, "btnAdd_AcsD")
@@ -66,7 +54,7 @@ Public Class CAuthTests
         ' The user template allows colour printing; with AutoApply it is used without asking.
         objWindow.GetTemplate().UserTemplateAutoApply = True
         objWindow.GetTemplate().UserTemplateList(0).Template.AuthUserSetting.ColorPrint.IsPrint = True
-        Dim objUsers As MfpUserSetting = ShowView(Of MfpUserSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType)
+        Dim objUsers As MfpUserSetting = CUi.ShowNode(Of MfpUserSetting)(objWindow, NodeType.AuthUserType)
         CUi.OnDialog(Of GUI.Setting.Authentication.User.FEdit)(Sub(f)
                                                                   Assert.IsTrue(CUi.Find(Of CheckBox)(f, "chkColorPrint_Acs").Checked)
                                                                   FillAndOK(f, "txtUserName", "carol", "txtPassword", "pass3")
@@ -84,14 +72,14 @@ Public Class CAuthTests
         Dim objWindow As FDeviceView = OpenAuth("mfp1", Sub(d) d.DeviceData.DeviceAdminSetting.PermanentSetting.Security.SecurityLevel = "High")
         objWindow.GetTemplate().TrackTemplateAutoApply = True
         objWindow.GetTemplate().UserTemplateAutoApply = True
-        Dim objTracks As MfpTrackSetting = ShowView(Of MfpTrackSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType)
+        Dim objTracks As MfpTrackSetting = CUi.ShowNode(Of MfpTrackSetting)(objWindow, NodeType.AuthAccountType)
         RefusedThenCancelled(Of GUI.Setting.Authentication.Track.FEdit)("txtTrackName", "Sales", "txtTrackPassword", "abcdefgh")
         CUi.Click(objTracks, "btnAdd_AcsD")
-        Dim objUsers As MfpUserSetting = ShowView(Of MfpUserSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType)
+        Dim objUsers As MfpUserSetting = CUi.ShowNode(Of MfpUserSetting)(objWindow, NodeType.AuthUserType)
         RefusedThenCancelled(Of GUI.Setting.Authentication.User.FEdit)("txtUserName", "carol", "txtPassword", "aaaaaaaa")
         CUi.Click(objUsers, "btnAdd_AcsD")
 
-        CollectionAssert.AreEqual(New String() {Res("ValidateError_TrackNameDuplicated"), Res("Error_PasswordAgreement")}, CUi.Messages)
+        CollectionAssert.AreEqual(New String() {CUi.Text("ValidateError_TrackNameDuplicated"), CUi.Text("Error_PasswordAgreement")}, CUi.Messages)
         Assert.AreEqual(2, objWindow.TargetDevice.DeviceData.Authentication.TrackCollection.Count)
         Assert.AreEqual(2, objWindow.TargetDevice.DeviceData.Authentication.UserCollection.Count)
         CollectionAssert.IsEmpty(CUi.Unexpected)
@@ -101,15 +89,15 @@ Public Class CAuthTests
     Public Sub Edit_One_Several_OnlyTickedFieldsChange_AndDelete()
         Dim objWindow As FDeviceView = OpenAuth("mfp1")
         Dim objAuth As CAuthentication = objWindow.TargetDevice.DeviceData.Authentication
-        Dim objTracks As MfpTrackSetting = ShowView(Of MfpTrackSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType)
+        Dim objTracks As MfpTrackSetting = CUi.ShowNode(Of MfpTrackSetting)(objWindow, NodeType.AuthAccountType)
         CUi.OnDialog(Of GUI.Setting.Authentication.Track.FEdit)(Sub(f) FillAndOK(f, "txtTrackName", "Sales", "txtTrackPassword", "9999"))
-        Click(Menu(objWindow, "mnuEditModify"))
+        CUi.Click(CUi.MenuItem(objWindow, "mnuEditModify"))
         Assert.AreEqual("9999", objAuth.TrackCollection(0).TrackSetting.TrackPassword)
         Assert.AreEqual(CEnumDefine.EEditFlag.UpdateData, objAuth.TrackCollection(0).EditFlag)
 
         ' Both users: the address is ticked and changed, copying allowed; the passwords stay.
-        Dim objUsers As MfpUserSetting = ShowView(Of MfpUserSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType)
-        SelectRows(objUsers, "lstUser", 0, 1)
+        Dim objUsers As MfpUserSetting = CUi.ShowNode(Of MfpUserSetting)(objWindow, NodeType.AuthUserType)
+        CUi.SelectRows(objUsers, "lstUser", 0, 1)
         CUi.OnDialog(Of GUI.Setting.Authentication.User.FEdit)(Sub(f)
                                                                   Assert.IsFalse(CUi.Find(Of TextBox)(f, "txtPassword").Enabled)
                                                                   CUi.Find(Of CheckBox)(f, "chkEditAddress_Acs").Checked = True
@@ -130,14 +118,14 @@ Public Class CAuthTests
         objWindow.GetTemplate().UserTemplateAutoApply = True
         CUi.OnDialog(Of GUI.Setting.Authentication.User.FEdit)(Sub(f) FillAndOK(f, "txtUserName", "carol", "txtPassword", "pass3"))
         CUi.Click(objUsers, "btnAdd_AcsD")
-        SelectRows(objUsers, "lstUser", 1, 2)
+        CUi.SelectRows(objUsers, "lstUser", 1, 2)
         CUi.OnMessage(DialogResult.Yes)
         CUi.Click(objUsers, "btnDelete_Acs")
         Assert.AreEqual(2, objAuth.UserCollection.Count)
         Assert.AreEqual(CEnumDefine.EEditFlag.DeleteData, objAuth.UserCollection(1).EditFlag)
         Assert.AreEqual(2, CUi.Find(Of ListView)(objUsers, "lstUser").Items.Count)
         StringAssert.StartsWith("1 / 10", CUi.Find(Of Label)(objUsers, "lblUserItemCount").Text)
-        CollectionAssert.AreEqual(New String() {Res("Message_DeleteAddressItem")}, CUi.Messages)
+        CollectionAssert.AreEqual(New String() {CUi.Text("Message_DeleteAddressItem")}, CUi.Messages)
 
         ' Added after the row marked to delete, the new user is the row selected.
         CUi.OnDialog(Of GUI.Setting.Authentication.User.FEdit)(Sub(f) FillAndOK(f, "txtUserName", "dave", "txtPassword", "pass4"))
@@ -151,25 +139,25 @@ Public Class CAuthTests
         Dim objWindow1 As FDeviceView = OpenAuth("mfp1")
         Dim objWindow2 As FDeviceView = OpenAuth("mfp2", Sub(d) d.DeviceData.Authentication.TrackCollection.RemoveAt(1))
         ' Within the window both users are there already: after the question nothing is added.
-        Dim objUsers1 As MfpUserSetting = ShowView(Of MfpUserSetting)(objWindow1, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType)
-        SelectRows(objUsers1, "lstUser", 0, 1)
-        Click(Menu(objWindow1, "mnuEditCopy"))
+        Dim objUsers1 As MfpUserSetting = CUi.ShowNode(Of MfpUserSetting)(objWindow1, NodeType.AuthUserType)
+        CUi.SelectRows(objUsers1, "lstUser", 0, 1)
+        CUi.Click(CUi.MenuItem(objWindow1, "mnuEditCopy"))
         CUi.OnMessage(DialogResult.Yes)
-        Click(Menu(objWindow1, "mnuEditPaste"))
+        CUi.Click(CUi.MenuItem(objWindow1, "mnuEditPaste"))
         Assert.AreEqual(2, objWindow1.TargetDevice.DeviceData.Authentication.UserCollection.Count)
 
         ' Both accounts into the other device, which has "Sales" only: "Dev" is added.
-        Dim objTracks1 As MfpTrackSetting = ShowView(Of MfpTrackSetting)(objWindow1, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType)
-        SelectRows(objTracks1, "lstTrack", 0, 1)
-        Click(Menu(objWindow1, "mnuEditCopy"))
-        Dim objTracks2 As MfpTrackSetting = ShowView(Of MfpTrackSetting)(objWindow2, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType)
+        Dim objTracks1 As MfpTrackSetting = CUi.ShowNode(Of MfpTrackSetting)(objWindow1, NodeType.AuthAccountType)
+        CUi.SelectRows(objTracks1, "lstTrack", 0, 1)
+        CUi.Click(CUi.MenuItem(objWindow1, "mnuEditCopy"))
+        Dim objTracks2 As MfpTrackSetting = CUi.ShowNode(Of MfpTrackSetting)(objWindow2, NodeType.AuthAccountType)
         CUi.OnMessage(DialogResult.Yes)
-        Click(Menu(objWindow2, "mnuEditPaste"))
+        CUi.Click(CUi.MenuItem(objWindow2, "mnuEditPaste"))
         Dim objCollection As CTrackInfoCollection = objWindow2.TargetDevice.DeviceData.Authentication.TrackCollection
         CollectionAssert.AreEqual(New String() {"Sales", "Dev"}, objCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName).ToArray())
         Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, objCollection(1).EditFlag)
-        CollectionAssert.AreEqual(New String() {"Sales", "Dev"}, Column(CUi.Find(Of ListView)(objTracks2, "lstTrack"), 1))
-        CollectionAssert.AreEqual(New String() {Res("Error_NothingCopyData"), Res("Error_NothingCopyData")}, CUi.Messages)
+        CollectionAssert.AreEqual(New String() {"Sales", "Dev"}, CUi.Column(CUi.Find(Of ListView)(objTracks2, "lstTrack"), 1))
+        CollectionAssert.AreEqual(New String() {CUi.Text("Error_NothingCopyData"), CUi.Text("Error_NothingCopyData")}, CUi.Messages)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
@@ -183,12 +171,12 @@ Public Class CAuthTests
                                                             End With
                                                         End Sub)
         Dim objAuth As CAuthentication = objWindow.TargetDevice.DeviceData.Authentication
-        ShowView(Of MfpTrackSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType)
+        CUi.ShowNode(Of MfpTrackSetting)(objWindow, NodeType.AuthAccountType)
         CUi.OnDialog(Of GUI.Setting.Authentication.Track.FCounterClear)(Sub(f)
                                                                            CUi.Find(Of RadioButton)(f, "rdoAllItem_Acs").Checked = True
                                                                            CUi.Click(f, "btnOK")
                                                                        End Sub)
-        Click(Menu(objWindow, "mnuClearCounterTrack"))
+        CUi.Click(CUi.MenuItem(objWindow, "mnuClearCounterTrack"))
         Assert.IsTrue(objAuth.TrackCollection.Cast(Of CTrackInfo).All(Function(t) t.IsExecuteCounterClear AndAlso t.EditFlag = CEnumDefine.EEditFlag.UpdateData))
 
         ' Counter 120 + 50 on the selected account only; the account with no limit keeps none.
@@ -205,12 +193,12 @@ Public Class CAuthTests
         ' 0 is out of the range: refused with its message, nothing changes.
         CUi.OnDialog(Of GUI.Setting.Authentication.Track.FCounterLimit)(Sub(f)
                                                                            CUi.Find(Of ComboBox)(f, "cmbTotal").Text = "0"
-                                                                           f.BeginInvoke(New MethodInvoker(Sub() CUi.Click(f, "btnOK")))
+                                                                           CUi.ClickLater(f, "btnOK")
                                                                        End Sub)
         CUi.OnMessage()
         CUi.OnDialog(Of GUI.Setting.Authentication.Track.FCounterLimit)(Sub(f) CUi.Click(f, "btnCancel"))
-        Click(Menu(objWindow, "mnuSettingLimitTrack"))
-        CollectionAssert.AreEqual(New String() {Res("Message_Limit_Over")}, CUi.Messages)
+        CUi.Click(CUi.MenuItem(objWindow, "mnuSettingLimitTrack"))
+        CollectionAssert.AreEqual(New String() {CUi.Text("Message_Limit_Over")}, CUi.Messages)
         Assert.AreEqual("9999999", objAuth.TrackCollection(0).TrackSetting.TotalPrint.Limit)
 
         ' Written: the device has cleared the counters and keeps the limits.
@@ -226,21 +214,21 @@ Public Class CAuthTests
     <Test()> _
     Public Sub AuthModeAndDivision_Changed_InvalidCombinationRefused()
         Dim objWindow As FDeviceView = OpenAuth("mfp1", Sub(d) d.DeviceData.DeviceAdminSetting.PermanentSetting.Security.SecurityLevel = "High")
-        ShowView(Of Control)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthRootType)
+        CUi.SelectNode(objWindow, NodeType.AuthRootType)
 
         ' At the high security level the user list on the panel and printing without
         ' authentication are refused together; the dialog stays open.
         CUi.OnDialog(Of GUI.Setting.Authentication.FAuthModeChange)(Sub(f)
                                                                        CUi.Find(Of CheckBox)(f, "chkListOn_Acs").Checked = True
                                                                        CUi.Find(Of CheckBox)(f, "chkNoAuthPrint_Acs").Checked = True
-                                                                       f.BeginInvoke(New MethodInvoker(Sub() CUi.Click(f, "btnOK")))
+                                                                       CUi.ClickLater(f, "btnOK")
                                                                    End Sub)
         CUi.OnMessage()
         CUi.OnDialog(Of GUI.Setting.Authentication.FAuthModeChange)(Sub(f) CUi.Click(f, "btnCancel"))
-        Click(Menu(objWindow, "mnuAuthModeChange"))
+        CUi.Click(CUi.MenuItem(objWindow, "mnuAuthModeChange"))
         Assert.AreEqual(1, CUi.Messages.Count)
-        StringAssert.Contains(Res("Error_SecurityMode_BanNoAuthPrint"), CUi.Messages(0))
-        StringAssert.Contains(Res("Error_SecurityMode_BanUserListOn"), CUi.Messages(0))
+        StringAssert.Contains(CUi.Text("Error_SecurityMode_BanNoAuthPrint"), CUi.Messages(0))
+        StringAssert.Contains(CUi.Text("Error_SecurityMode_BanUserListOn"), CUi.Messages(0))
         Assert.IsFalse(objWindow.TargetDevice.DeviceData.Authentication.AuthSetting.AuthMode.IsListOn)
 
         ' The division: 15 of the 20 entries go to users, 5 to accounts.
@@ -249,22 +237,21 @@ Public Class CAuthTests
                                                                        CUi.Find(Of TextBox)(f, "txtAssignedAuthUser").Text = "15"
                                                                        CUi.Click(f, "btnOK")
                                                                    End Sub)
-        Click(Menu(objWindow, "mnuAuthCounterDivisionChange"))
-        StringAssert.StartsWith("2 / 15", CUi.Find(Of Label)(ShowView(Of MfpUserSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType), "lblUserItemCount").Text)
-        StringAssert.StartsWith("2 / 5", CUi.Find(Of Label)(ShowView(Of MfpTrackSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType), "lblTrackItemCount").Text)
+        CUi.Click(CUi.MenuItem(objWindow, "mnuAuthCounterDivisionChange"))
+        StringAssert.StartsWith("2 / 15", CUi.Find(Of Label)(CUi.ShowNode(Of MfpUserSetting)(objWindow, NodeType.AuthUserType), "lblUserItemCount").Text)
+        StringAssert.StartsWith("2 / 5", CUi.Find(Of Label)(CUi.ShowNode(Of MfpTrackSetting)(objWindow, NodeType.AuthAccountType), "lblTrackItemCount").Text)
 
         ' Written, then users only: the account node goes.
         CUi.Click(objWindow, "btnWrite_AcsD")
         Assert.AreEqual("15", myBed.DeviceData("mfp1").Authentication.AuthSetting.AuthMode.AssignedAuthUser)
-        ShowView(Of Control)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthRootType)
+        CUi.SelectNode(objWindow, NodeType.AuthRootType)
         CUi.OnDialog(Of GUI.Setting.Authentication.FAuthModeChange)(Sub(f)
                                                                        CUi.Find(Of ComboBox)(f, "cmbAuthMode").SelectedValue = CAuthSetting.EAuthModeSimple.UserAuth.ToString
                                                                        CUi.Click(f, "btnOK")
                                                                    End Sub)
-        Click(Menu(objWindow, "mnuAuthModeChange"))
-        Dim objTree As TreeView = CUi.Find(Of TreeView)(objWindow, "tvwFunction")
-        Assert.IsNull(FindNode(objTree.Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType))
-        Assert.IsNotNull(FindNode(objTree.Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType))
+        CUi.Click(CUi.MenuItem(objWindow, "mnuAuthModeChange"))
+        Assert.IsNull(CUi.Node(objWindow, NodeType.AuthAccountType))
+        Assert.IsNotNull(CUi.Node(objWindow, NodeType.AuthUserType))
         Assert.AreEqual("None", objWindow.TargetDevice.DeviceData.Authentication.AuthSetting.TrackMode.TrackType)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
@@ -272,22 +259,21 @@ Public Class CAuthTests
     <Test()> _
     Public Sub Tree_MarksEditsAndErrors_WriteStoresAccountsAndUsers()
         Dim objWindow As FDeviceView = OpenAuth("mfp1")
-        Dim objTree As TreeView = CUi.Find(Of TreeView)(objWindow, "tvwFunction")
-        Dim objUsers As MfpUserSetting = ShowView(Of MfpUserSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType)
-        Dim strPlain As String = FindNode(objTree.Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType).Text
+        Dim objUsers As MfpUserSetting = CUi.ShowNode(Of MfpUserSetting)(objWindow, NodeType.AuthUserType)
+        Dim strPlain As String = CUi.Node(objWindow, NodeType.AuthUserType).Text
         objWindow.GetTemplate().UserTemplateAutoApply = True
         CUi.OnDialog(Of GUI.Setting.Authentication.User.FEdit)(Sub(f)
                                                                   FillAndOK(f, "txtUserName", "carol", "txtPassword", "pass3")
                                                               End Sub)
         CUi.Click(objUsers, "btnAdd_AcsD")
-        Dim objTracks As MfpTrackSetting = ShowView(Of MfpTrackSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType)
-        SelectRows(objTracks, "lstTrack", 1)
+        Dim objTracks As MfpTrackSetting = CUi.ShowNode(Of MfpTrackSetting)(objWindow, NodeType.AuthAccountType)
+        CUi.SelectRows(objTracks, "lstTrack", 1)
         CUi.OnMessage(DialogResult.Yes)
         CUi.Click(objTracks, "btnDelete_Acs")
-        For Each enmType As CR1Ph30PluginTypes.FunctionTreeNodeType In New CR1Ph30PluginTypes.FunctionTreeNodeType() { _
-                CR1Ph30PluginTypes.FunctionTreeNodeType.AuthRootType, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType}
-            Dim objNode As TreeNode = FindNode(objTree.Nodes, enmType)
-            StringAssert.Contains("(" & Res("EditMode_Update"), objNode.Text, enmType.ToString)
+        For Each enmType As NodeType In New NodeType() { _
+                NodeType.AuthRootType, NodeType.AuthAccountType, NodeType.AuthUserType}
+            Dim objNode As TreeNode = CUi.Node(objWindow, enmType)
+            StringAssert.Contains("(" & CUi.Text("EditMode_Update"), objNode.Text, enmType.ToString)
             Assert.IsTrue(objNode.NodeFont.Bold)
         Next
 
@@ -297,12 +283,12 @@ Public Class CAuthTests
             CollectionAssert.AreEqual(New String() {"alice", "bob", "carol"}, .UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName).ToArray())
             Assert.AreEqual("pass3", .UserCollection(2).AuthUserSetting.Password)
         End With
-        Assert.AreEqual(strPlain, FindNode(objTree.Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType).Text)
+        Assert.AreEqual(strPlain, CUi.Node(objWindow, NodeType.AuthUserType).Text)
 
         ' A user read with no name is in error: marked, and nothing can be written.
         Dim objWindow2 As FDeviceView = OpenAuth("mfp2", Sub(d) d.DeviceData.Authentication.UserCollection(1).AuthUserSetting.UserName = "")
-        Dim objNode2 As TreeNode = FindNode(CUi.Find(Of TreeView)(objWindow2, "tvwFunction").Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType)
-        StringAssert.Contains("(" & Res("EditMode_Error"), objNode2.Text)
+        Dim objNode2 As TreeNode = CUi.Node(objWindow2, NodeType.AuthUserType)
+        StringAssert.Contains("(" & CUi.Text("EditMode_Error"), objNode2.Text)
         Assert.IsFalse(CUi.Find(Of Button)(objWindow2, "btnWrite_AcsD").Enabled)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
@@ -331,34 +317,6 @@ Public Class CAuthTests
         Return myBed.OpenWindow(strAddress)
     End Function
 
-    ''' <summary>Selects the tree node of the function; the screen it shows.</summary>
-    Private Function ShowView(Of T As Control)(ByVal objWindow As FDeviceView, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As T
-        Dim objTree As TreeView = CUi.Find(Of TreeView)(objWindow, "tvwFunction")
-        objTree.SelectedNode = FindNode(objTree.Nodes, enmType)
-        Application.DoEvents()
-        If GetType(T) Is GetType(Control) Then Return Nothing
-        Return CUi.AllControls(objWindow).OfType(Of T)().Single(Function(v) v.Visible)
-    End Function
-
-    Private Function FindNode(ByVal objNodes As TreeNodeCollection, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As TreeNode
-        For Each objNode As TreeNode In objNodes
-            If CType(objNode.Tag, CR1Ph30PluginTypes.FunctionTreeNodeType) = enmType Then Return objNode
-            Dim objFound As TreeNode = FindNode(objNode.Nodes, enmType)
-            If objFound IsNot Nothing Then Return objFound
-        Next
-        Return Nothing
-    End Function
-
-    ''' <summary>The texts of one column of a list.</summary>
-    Private Function Column(ByVal lst As ListView, ByVal intColumn As Integer) As String()
-        Return lst.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(intColumn).Text).ToArray()
-    End Function
-
-    ''' <summary>The string table's text of a key.</summary>
-    Private Function Res(ByVal strKey As String) As String
-        Return DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.Library.CResource.GetResource(strKey)
-    End Function
-
     ''' <summary>Types into two text boxes of a dialog and clicks its OK.</summary>
     Private Sub FillAndOK(ByVal f As Form, ByVal strBox1 As String, ByVal strText1 As String, ByVal strBox2 As String, ByVal strText2 As String)
         CUi.Find(Of TextBox)(f, strBox1).Text = strText1
@@ -366,7 +324,6 @@ Public Class CAuthTests
         CUi.Click(f, "btnOK")
     End Sub
 
-    '''
     ''' <summary>
     ''' Answers the next edit dialog: types, clicks OK once the answer is done (the refusal's
     ''' message box is answered), then cancels the dialog, which stayed open.
@@ -375,20 +332,10 @@ Public Class CAuthTests
         CUi.OnDialog(Of TForm)(Sub(f)
                                    CUi.Find(Of TextBox)(f, strBox1).Text = strText1
                                    CUi.Find(Of TextBox)(f, strBox2).Text = strText2
-                                   f.BeginInvoke(New MethodInvoker(Sub() CUi.Click(f, "btnOK")))
+                                   CUi.ClickLater(f, "btnOK")
                                End Sub)
         CUi.OnMessage()
         CUi.OnDialog(Of TForm)(Sub(f) CUi.Click(f, "btnCancel"))
-    End Sub
-
-    ''' <summary>Selects the rows of a screen's list, as a click with Ctrl does.</summary>
-    Private Sub SelectRows(ByVal objView As Control, ByVal strList As String, ByVal ParamArray intRows() As Integer)
-        Dim lst As ListView = CUi.Find(Of ListView)(objView, strList)
-        lst.SelectedItems.Clear()
-        For Each intRow As Integer In intRows
-            lst.Items(intRow).Selected = True
-        Next
-        CallByName(objView, "SetButtonsEnabled", CallType.Method)
     End Sub
 
     ''' <summary>Sets the total limit of the selected account through the limit dialog.</summary>
@@ -401,18 +348,7 @@ Public Class CAuthTests
                                                                            CUi.Find(Of CheckBox)(f, "chkSettingOffToOn_Acs").Checked = blnOffToOn
                                                                            CUi.Click(f, "btnOK")
                                                                        End Sub)
-        Click(Menu(objWindow, "mnuSettingLimitTrack"))
-    End Sub
-
-    ''' <summary>A menu item of the window's main menu, by its field name (e.g. "mnuAuthModeChange").</summary>
-    Private Function Menu(ByVal objWindow As FDeviceView, ByVal strName As String) As MenuItem
-        Return DirectCast(GetType(FDeviceView).GetProperty(strName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(objWindow, Nothing), MenuItem)
-    End Function
-
-    Private Sub Click(ByVal objItem As MenuItem)
-        Assert.IsTrue(objItem.Enabled, objItem.Text & " enabled")
-        objItem.PerformClick()
-        Application.DoEvents()
+        CUi.Click(CUi.MenuItem(objWindow, "mnuSettingLimitTrack"))
     End Sub
 #End Region
 

@@ -161,6 +161,10 @@ Public Class CValidatorTests
         objSubject.SubjectTitle = New String("t"c, 500)
         Assert.IsFalse(Utility.CSubjectContent.Validator(objScan, strError))
         Assert.AreEqual("ValidateError_MaxLength", strError)
+
+        ' A title being entered in an empty slot is checked too.
+        objSubject.IsEntry = False
+        Assert.IsFalse(Utility.CSubjectContent.Validator(objScan, strError))
     End Sub
 
 End Class

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports DRADEVIO.bt.psa.v2.DataObjectV23
 Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address
 Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common
@@ -7,6 +6,7 @@ Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Main
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.MdiChild.AddressSetting
 Imports GroupEdit = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Setting.Address.Group.FSingleEdit
 Imports GroupMode = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Setting.Address.Group.FSelectMode
+Imports NodeType = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.CR1Ph30PluginTypes.FunctionTreeNodeType
 
 ''' <summary>
 ''' The group list of the device window: list, search, new group, members, delete, copy and paste,
@@ -14,21 +14,10 @@ Imports GroupMode = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Setting.Address.G
 ''' </summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)> _
 Public Class CGroupTests
+    Inherits CBedFixture
 
-    Private myBed As CTestBed
     Private myWindow As FDeviceView
     Private myView As MfpGroupSetting
-
-    <SetUp()> _
-    Public Sub NewBed()
-        CUi.ClearAnswers()
-        myBed = New CTestBed
-    End Sub
-
-    <TearDown()> _
-    Public Sub DisposeBed()
-        myBed.Dispose()
-    End Sub
 
 #Region "Helpers"
     ''' <summary>
@@ -60,8 +49,7 @@ Public Class CGroupTests
                                      If objChange IsNot Nothing Then objChange(objDevice)
                                  End Sub)
         myWindow = myBed.OpenWindow("mfp1")
-        SelectNode(myWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressGroupType)
-        myView = CUi.AllControls(myWindow).OfType(Of MfpGroupSetting)().First()
+        myView = CUi.ShowNode(Of MfpGroupSetting)(myWindow, NodeType.AddressGroupType)
     End Sub
 
     Private Shared Function NewBoxAbbr(ByVal intNo As Integer, ByVal strName As String) As CAbbr
@@ -71,51 +59,11 @@ Public Class CGroupTests
         Return objAbbr
     End Function
 
-    ''' <summary>Selects the tree node of the function, as a click on it does.</summary>
-    Friend Shared Function SelectNode(ByVal objWindow As FDeviceView, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As TreeNode
-        Dim objTree As TreeView = CUi.Find(Of TreeView)(objWindow, "tvwFunction")
-        Dim objNode As TreeNode = FindNode(objTree.Nodes, enmType)
-        objTree.SelectedNode = objNode
-        Application.DoEvents()
-        Return objNode
-    End Function
-
-    Private Shared Function FindNode(ByVal objNodes As TreeNodeCollection, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As TreeNode
-        For Each objNode As TreeNode In objNodes
-            If CType(objNode.Tag, CR1Ph30PluginTypes.FunctionTreeNodeType) = enmType Then Return objNode
-            Dim objFound As TreeNode = FindNode(objNode.Nodes, enmType)
-            If objFound IsNot Nothing Then Return objFound
-        Next
-        Return Nothing
-    End Function
-
-    ''' <summary>Selects the rows of the list as the user's click does (the mouse-up sets the buttons).</summary>
-    Friend Shared Sub SelectRows(ByVal objList As ListView, ByVal ParamArray intRows() As Integer)
-        objList.SelectedItems.Clear()
-        For Each intRow As Integer In intRows
-            objList.Items(intRow).Selected = True
-        Next
-        GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic) _
-            .Invoke(objList, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>The rows of the dialog's speed-dial list whose name is given.</summary>
     Private Shared Function RowsNamed(ByVal objList As ListView, ByVal ParamArray strNames() As String) As Integer()
         Return (From objItem As ListViewItem In objList.Items.Cast(Of ListViewItem)() _
                 Where strNames.Contains(objItem.SubItems(2).Text) Select objItem.Index).ToArray()
     End Function
-
-    ''' <summary>
-    ''' Clicks the dialog's button after the answer's action has returned, so the message boxes
-    ''' it opens are answered too; then runs objAfter (e.g. to queue the next answer).
-    ''' </summary>
-    Friend Shared Sub ClickLater(ByVal objForm As Form, ByVal strButton As String, Optional ByVal objAfter As Action = Nothing)
-        objForm.BeginInvoke(New MethodInvoker(Sub()
-                                                  CUi.Click(objForm, strButton)
-                                                  If objAfter IsNot Nothing Then objAfter()
-                                              End Sub))
-    End Sub
 
     Private ReadOnly Property Groups() As CGroupAbbrCollection
         Get
@@ -143,7 +91,7 @@ Public Class CGroupTests
     <Test()> _
     Public Sub Search_SelectsTheGroupOfTheKeyword()
         OpenGroups()
-        SelectRows(List, 5)
+        CUi.SelectRows(List, 5)
         CUi.OnDialog(Of GUI.Common.FFindKeyWord)(Sub(objFind)
                                                      CUi.Find(Of TextBox)(objFind, "txtFindWord").Text = "sal"
                                                      CUi.Click(objFind, "btnFind_AcsD")
@@ -163,7 +111,7 @@ Public Class CGroupTests
                        objFax.SendConfiguration.AddressInfo.SendMode = "Fax"
                        objDevice.DeviceData.Address.AbbrCollection(29) = objFax
                    End Sub)
-        SelectRows(List, 2)
+        CUi.SelectRows(List, 2)
         CUi.OnDialog(Of GroupMode)(Sub(objMode)
                                        CUi.Find(Of RadioButton)(objMode, "rdoFaxGroup_Acs").Checked = True
                                        CUi.Click(objMode, "btnOK")
@@ -172,7 +120,7 @@ Public Class CGroupTests
                                        Dim objList As ListView = CUi.Find(Of ListView)(objEdit, "lstAbbr")
                                        intShown = objList.Items.Count
                                        CUi.Find(Of Control)(objEdit, "txtName").Text = "Office"
-                                       SelectRows(objList, RowsNamed(objList, "Bob", "Fax C"))
+                                       CUi.SelectRows(objList, RowsNamed(objList, "Bob", "Fax C"))
                                        CUi.Click(objEdit, "btnSelect_Acs")
                                        CUi.Click(objEdit, "btnOK")
                                    End Sub)
@@ -193,13 +141,13 @@ Public Class CGroupTests
     <Test()> _
     Public Sub NewGroup_WithoutANameIsRefused()
         OpenGroups()
-        SelectRows(List, 2)
+        CUi.SelectRows(List, 2)
         CUi.OnDialog(Of GroupMode)(Sub(objMode) CUi.Click(objMode, "btnOK"))
         CUi.OnDialog(Of GroupEdit)(Sub(objEdit)
                                        Dim objList As ListView = CUi.Find(Of ListView)(objEdit, "lstAbbr")
-                                       SelectRows(objList, RowsNamed(objList, "Alice"))
+                                       CUi.SelectRows(objList, RowsNamed(objList, "Alice"))
                                        CUi.Click(objEdit, "btnSelect_Acs")
-                                       ClickLater(objEdit, "btnOK", Sub() CUi.OnDialog(Of GroupEdit)(Sub(objAgain) CUi.Click(objAgain, "btnCancel")))
+                                       CUi.ClickLater(objEdit, "btnOK", Sub() CUi.OnDialog(Of GroupEdit)(Sub(objAgain) CUi.Click(objAgain, "btnCancel")))
                                    End Sub)
         CUi.OnMessage()
         CUi.Click(myView, "btnEdit_AcsD")
@@ -218,16 +166,16 @@ Public Class CGroupTests
                            objDevice.DeviceData.Address.AbbrCollection(i) = CTestData.NewAbbr(i + 1, "Many" & i, "m" & i & "@example.com")
                        Next
                    End Sub)
-        SelectRows(List, 0)
+        CUi.SelectRows(List, 0)
         CUi.OnDialog(Of GroupEdit)(Sub(objEdit)
                                        Dim objList As ListView = CUi.Find(Of ListView)(objEdit, "lstAbbr")
-                                       SelectRows(objList, RowsNamed(objList, "Box A", "Box B"))
-                                       ClickLater(objEdit, "btnSelect_Acs", _
+                                       CUi.SelectRows(objList, RowsNamed(objList, "Box A", "Box B"))
+                                       CUi.ClickLater(objEdit, "btnSelect_Acs", _
                                            Sub()
                                                Dim intMany() As Integer = (From objItem As ListViewItem In objList.Items.Cast(Of ListViewItem)() _
                                                                            Where objItem.SubItems(2).Text.StartsWith("Many") Select objItem.Index).ToArray()
-                                               SelectRows(objList, intMany)
-                                               ClickLater(objEdit, "btnSelect_Acs", _
+                                               CUi.SelectRows(objList, intMany)
+                                               CUi.ClickLater(objEdit, "btnSelect_Acs", _
                                                    Sub()
                                                        intMarked = CountMarked(objList)
                                                        CUi.Click(objEdit, "btnCancel")
@@ -254,12 +202,12 @@ Public Class CGroupTests
         Dim strName As String = ""
         Dim intMarked As Integer
         OpenGroups()
-        SelectRows(List, 0)
+        CUi.SelectRows(List, 0)
         CUi.OnDialog(Of GroupEdit)(Sub(objEdit)
                                        Dim objList As ListView = CUi.Find(Of ListView)(objEdit, "lstAbbr")
                                        strName = CUi.Find(Of Control)(objEdit, "txtName").Text
                                        intMarked = CountMarked(objList)
-                                       SelectRows(objList, RowsNamed(objList, "Bob"))
+                                       CUi.SelectRows(objList, RowsNamed(objList, "Bob"))
                                        CUi.Click(objEdit, "btnUnselect_Acs")
                                        CUi.Click(objEdit, "btnOK")
                                    End Sub)
@@ -276,7 +224,7 @@ Public Class CGroupTests
     <Test()> _
     Public Sub Delete_LinkedGroupAsksAgainAndClearsTheProgramKey()
         OpenGroups()
-        SelectRows(List, 0)
+        CUi.SelectRows(List, 0)
         CUi.OnMessage(DialogResult.Yes)
         CUi.OnMessage(DialogResult.No)
         CUi.Click(myView, "btnDelete_Acs")
@@ -304,9 +252,9 @@ Public Class CGroupTests
                            .EditFlag = CEnumDefine.EEditFlag.NoEditData
                        End With
                    End Sub)
-        SelectRows(List, 0, 1, 4)
+        CUi.SelectRows(List, 0, 1, 4)
         CUi.Click(myView, "btnCopy_Acs")
-        SelectRows(List, 3)
+        CUi.SelectRows(List, 3)
         Assert.IsTrue(CUi.Find(Of Button)(myView, "btnPaste_Acs").Enabled)
         CUi.Click(myView, "btnPaste_Acs")
 
@@ -322,9 +270,9 @@ Public Class CGroupTests
     <Test()> _
     Public Sub Edit_MarksTheTreeAndWriteStoresTheGroups()
         OpenGroups()
-        Dim objNode As TreeNode = SelectNode(myWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressGroupType)
+        Dim objNode As TreeNode = CUi.SelectNode(myWindow, NodeType.AddressGroupType)
         Dim strPlain As String = objNode.Text
-        SelectRows(List, 0)
+        CUi.SelectRows(List, 0)
         CUi.OnDialog(Of GroupEdit)(Sub(objEdit)
                                        CUi.Find(Of Control)(objEdit, "txtName").Text = "Sales team"
                                        CUi.Click(objEdit, "btnOK")
@@ -340,7 +288,7 @@ Public Class CGroupTests
             Assert.AreEqual(New String() {"3", "12"}, .AbbrNoList.ToArray())
             Assert.AreEqual(CEnumDefine.EEditFlag.NoEditData, .EditFlag)
         End With
-        objNode = SelectNode(myWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressGroupType)
+        objNode = CUi.SelectNode(myWindow, NodeType.AddressGroupType)
         Assert.AreEqual(strPlain, objNode.Text, "the mark is gone once written")
     End Sub
 

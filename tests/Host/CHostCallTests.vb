@@ -7,19 +7,7 @@ Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Main
 ''' <summary>The host's calls into the plug-in, each as the host stand-in makes it.</summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)> _
 Public Class CHostCallTests
-
-    Private myBed As CTestBed
-
-    <SetUp()> _
-    Public Sub NewBed()
-        CUi.ClearAnswers()
-        myBed = New CTestBed
-    End Sub
-
-    <TearDown()> _
-    Public Sub DisposeBed()
-        myBed.Dispose()
-    End Sub
+    Inherits CBedFixture
 
 #Region "Helpers"
     ''' <summary>A device with two speed dials, an account and a user (its data as loaded).</summary>
@@ -54,9 +42,7 @@ Public Class CHostCallTests
 
     ''' <summary>Deletes a speed dial as the user does: its row on the speed-dial screen, Delete, Yes.</summary>
     Private Sub deleteSpeedDial(ByVal objWindow As FDeviceView, ByVal strName As String)
-        Dim objTree As TreeView = CUi.Find(Of TreeView)(objWindow, "tvwFunction")
-        objTree.SelectedNode = findNode(objTree.Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType)
-        Application.DoEvents()
+        CUi.SelectNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType)
         Dim objList As ListView = CUi.Find(Of ListView)(objWindow, "lstDial")
         For Each objItem As ListViewItem In objList.Items
             objItem.Selected = objItem.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Any(Function(objSub) objSub.Text = strName)
@@ -65,15 +51,6 @@ Public Class CHostCallTests
         CUi.OnMessage(DialogResult.Yes)
         CUi.Click(objWindow, "btnDelete_Acs")
     End Sub
-
-    Private Function findNode(ByVal objNodes As TreeNodeCollection, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As TreeNode
-        For Each objNode As TreeNode In objNodes
-            If objNode.Tag.Equals(enmType) Then Return objNode
-            Dim objFound As TreeNode = findNode(objNode.Nodes, enmType)
-            If objFound IsNot Nothing Then Return objFound
-        Next
-        Return Nothing
-    End Function
 
     Private Shared Function names(ByVal objList As IEnumerable) As List(Of String)
         Dim objNames As New List(Of String)

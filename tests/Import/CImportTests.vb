@@ -8,6 +8,7 @@ Imports DRADEVIO.bt.psa.v2.Standin
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Main
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Main.Controls
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.MdiChild.AddressSetting
+Imports NodeType = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.CR1Ph30PluginTypes.FunctionTreeNodeType
 
 ''' <summary>
 ''' Import and export from the device window's File menu, each run as a user runs it. The import
@@ -16,17 +17,15 @@ Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.MdiChild.AddressSetting
 ''' </summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)> _
 Public Class CImportTests
+    Inherits CBedFixture
 
-    Private myBed As CTestBed
     Private myPickFile As Func(Of IWin32Window, String, String)
     Private myPickSaveFile As Func(Of String, String, String)
     Private myAskText As Func(Of IWin32Window, String, String, String)
     Private myAskYesNoCancel As Func(Of IWin32Window, String, String, DialogResult)
 
     <SetUp()> _
-    Public Sub NewBed()
-        CUi.ClearAnswers()
-        myBed = New CTestBed
+    Public Sub KeepChoices()
         myPickFile = CUserChoice.PickFile
         myPickSaveFile = CUserChoice.PickSaveFile
         myAskText = CUserChoice.AskText
@@ -34,12 +33,11 @@ Public Class CImportTests
     End Sub
 
     <TearDown()> _
-    Public Sub DisposeBed()
+    Public Sub RestoreChoices()
         CUserChoice.PickFile = myPickFile
         CUserChoice.PickSaveFile = myPickSaveFile
         CUserChoice.AskText = myAskText
         CUserChoice.AskYesNoCancel = myAskYesNoCancel
-        myBed.Dispose()
     End Sub
 
     <Test()> _
@@ -49,10 +47,10 @@ Public Class CImportTests
                                      d.DeviceData.Address.AbbrCollection(0) = NewAbbr(1, "Carol", "carol@example.com")
                                      d.DeviceData.Address.AbbrCollection(4) = NewAbbr(5, "Dan", "dan@example.com")
                                  End Sub)
-        Dim strFile As String = Export("mfp1", CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "mnuFileExportAddress")
+        Dim strFile As String = Export("mfp1", NodeType.AddressSpeedDialType, "mnuFileExportAddress")
 
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp2")
-        Dim objView As MfpAbbrSetting = ShowNode(Of MfpAbbrSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType)
+        Dim objView As MfpAbbrSetting = CUi.ShowNode(Of MfpAbbrSetting)(objWindow, NodeType.AddressSpeedDialType)
         Dim lstDial As ListView = CUi.Find(Of ListView)(objView, "lstDial")
         lstDial.SelectedItems.Clear()
         lstDial.Items(3).Selected = True
@@ -62,7 +60,7 @@ Public Class CImportTests
                                          Return DialogResult.Yes
                                      End Function
         CUserChoice.PickFile = Function(o, f) strFile
-        Menu(objWindow, "mnuFileImportFromFile")
+        CUi.Click(CUi.MenuItem(objWindow, "mnuFileImportFromFile"))
 
         StringAssert.Contains("(1996)", strAsked, "free rows from the selected row")
         Dim objAbbrs As CAbbrCollection = objWindow.TargetDevice.DeviceData.Address.AbbrCollection
@@ -90,12 +88,12 @@ Public Class CImportTests
                                                                a.TrackCollection.Add(NewTrack("Admin", "9999"))
                                                                a.UserCollection.Add(NewUser("zed", "pass9"))
                                                            End Sub)
-        Dim strTracks As String = Export("mfp1", CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType, "mnuFileExportTrack")
-        Dim strUsers As String = Export("mfp1", CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType, "mnuFileExportUser")
+        Dim strTracks As String = Export("mfp1", NodeType.AuthAccountType, "mnuFileExportTrack")
+        Dim strUsers As String = Export("mfp1", NodeType.AuthUserType, "mnuFileExportUser")
 
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp2")
-        Import(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType, strTracks)
-        Import(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType, strUsers)
+        Import(objWindow, NodeType.AuthAccountType, strTracks)
+        Import(objWindow, NodeType.AuthUserType, strUsers)
 
         With objWindow.TargetDevice.DeviceData.Authentication
             CollectionAssert.AreEqual(New String() {"Admin", "Sales"}, .TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackName).ToArray())
@@ -119,10 +117,10 @@ Public Class CImportTests
                                                 a.TrackCollection(1).TrackSetting.TrackInfo = "Dev"
                                             End Sub)
         MakeAuth("mfp2", 0, 10, "Password", Sub(a) a.TrackCollection.Add(NewTrack("", "1111")))
-        Dim strTracks As String = Export("mfp1", CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType, "mnuFileExportTrack")
+        Dim strTracks As String = Export("mfp1", NodeType.AuthAccountType, "mnuFileExportTrack")
 
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp2")
-        Import(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType, strTracks)
+        Import(objWindow, NodeType.AuthAccountType, strTracks)
 
         ' The account whose password the device has already is left out.
         With objWindow.TargetDevice.DeviceData.Authentication.TrackCollection
@@ -141,7 +139,7 @@ Public Class CImportTests
         Dim strBad As String = TabText("Eve" & vbTab & "E-mail" & vbTab & "", _
                                        New String("N"c, 80) & vbTab & "E-mail" & vbTab & "n@example.com", _
                                        "Fred" & vbTab & "E-mail" & vbTab & "fred@example.com")
-        Import(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, strBad)
+        Import(objWindow, NodeType.AddressSpeedDialType, strBad)
         Dim objAbbrs As CAbbrCollection = objWindow.TargetDevice.DeviceData.Address.AbbrCollection
         Assert.AreEqual(CEnumDefine.EEditFlag.OnError, objAbbrs(0).EditFlag, "no address")
         Assert.AreEqual(CEnumDefine.EEditFlag.OnError, objAbbrs(1).EditFlag, "name too long")
@@ -149,9 +147,9 @@ Public Class CImportTests
         Assert.IsFalse(CUi.Find(Of Button)(objWindow, "btnWrite_AcsD").Enabled, "no writing with errors")
 
         ' A row of two columns is no speed-dial list; a cancelled choice of file loads nothing.
-        Import(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, TabText("Gil" & vbTab & "gil@example.com"), True)
-        Import(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "", True)
-        CollectionAssert.AreEqual(New String() {Res("Message_FailedFileFormat"), Res("Message_CancelDataLoad")}, CUi.Messages)
+        Import(objWindow, NodeType.AddressSpeedDialType, TabText("Gil" & vbTab & "gil@example.com"), True)
+        Import(objWindow, NodeType.AddressSpeedDialType, "", True)
+        CollectionAssert.AreEqual(New String() {CUi.Text("Message_FailedFileFormat"), CUi.Text("Message_CancelDataLoad")}, CUi.Messages)
         Assert.AreEqual(CEnumDefine.EEditFlag.NonData, objAbbrs(3).EditFlag)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
@@ -167,8 +165,8 @@ Public Class CImportTests
         Dim objAbbrs As CAbbrCollection = objWindow.TargetDevice.DeviceData.Address.AbbrCollection
 
         CUi.OnDialog(Of FFaxOptionSetting)(Sub(f) CUi.Click(f, "btnCancel"))
-        Import(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, strFile, True)
-        CollectionAssert.AreEqual(New String() {Res("Message_CancelDataLoad")}, CUi.Messages)
+        Import(objWindow, NodeType.AddressSpeedDialType, strFile, True)
+        CollectionAssert.AreEqual(New String() {CUi.Text("Message_CancelDataLoad")}, CUi.Messages)
         Assert.AreEqual(CEnumDefine.EEditFlag.NonData, objAbbrs(0).EditFlag)
 
         CUi.OnDialog(Of FFaxOptionSetting)(Sub(f)
@@ -177,7 +175,7 @@ Public Class CImportTests
                                                CUi.Find(Of RadioButton)(f, "rdoDeviceTypeColor_Acs").Checked = True
                                                CUi.Click(f, "btnOK")
                                            End Sub)
-        Import(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, strFile)
+        Import(objWindow, NodeType.AddressSpeedDialType, strFile)
         For Each intIndex As Integer In New Integer() {0, 1}
             With objAbbrs(intIndex)
                 Assert.AreEqual("SipFax", .SendConfiguration.AddressInfo.SendMode)
@@ -206,12 +204,12 @@ Public Class CImportTests
                           "mail: zed@example.com" & vbLf & "ou: Admin" & vbLf, Encoding.UTF8)
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp2")
         CUserChoice.PickFile = Function(o, f) strLdif
-        For Each enmNode As CR1Ph30PluginTypes.FunctionTreeNodeType In New CR1Ph30PluginTypes.FunctionTreeNodeType() { _
-                CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, _
-                CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType, _
-                CR1Ph30PluginTypes.FunctionTreeNodeType.AuthUserType}
-            ShowNode(objWindow, enmNode)
-            Menu(objWindow, "mnuFileImportFromLDAP")
+        For Each enmNode As NodeType In New NodeType() { _
+                NodeType.AddressSpeedDialType, _
+                NodeType.AuthAccountType, _
+                NodeType.AuthUserType}
+            CUi.SelectNode(objWindow, enmNode)
+            CUi.Click(CUi.MenuItem(objWindow, "mnuFileImportFromLDAP"))
         Next
 
         With objWindow.TargetDevice.DeviceData
@@ -237,10 +235,10 @@ Public Class CImportTests
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp2")
         Dim strAddress As String = "old"
         CUserChoice.AskText = Function(o, p, t) strAddress
-        ShowNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType)
-        Menu(objWindow, "mnuFileImportFromDevice")
-        ShowNode(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AuthAccountType)
-        Menu(objWindow, "mnuFileImportFromDevice")
+        CUi.SelectNode(objWindow, NodeType.AddressSpeedDialType)
+        CUi.Click(CUi.MenuItem(objWindow, "mnuFileImportFromDevice"))
+        CUi.SelectNode(objWindow, NodeType.AuthAccountType)
+        CUi.Click(CUi.MenuItem(objWindow, "mnuFileImportFromDevice"))
 
         With objWindow.TargetDevice.DeviceData
             CollectionAssert.AreEqual(New String() {"Carol", "Olga", "Pete", ""}, .Address.AbbrCollection.Cast(Of CAbbr).Take(4).Select(Function(a) a.Name).ToArray())
@@ -253,8 +251,8 @@ Public Class CImportTests
         ' No device answers at the address.
         strAddress = "nowhere"
         CUi.OnMessage()
-        Menu(objWindow, "mnuFileImportFromDevice")
-        CollectionAssert.AreEqual(New String() {Res("Message_FailedDataLoad")}, CUi.Messages)
+        CUi.Click(CUi.MenuItem(objWindow, "mnuFileImportFromDevice"))
+        CollectionAssert.AreEqual(New String() {CUi.Text("Message_FailedDataLoad")}, CUi.Messages)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
@@ -273,15 +271,15 @@ Public Class CImportTests
         myBed.MakeDevice("mfp2", Sub(d) SetAbbrs(d, "Alice", "Carol", "Bobby"))
         Dim strFile As String = Path.Combine(myBed.Root, "all.bin")
         Dim objSource As FDeviceView = myBed.OpenWindow("mfp1")
-        ShowNode(objSource, CR1Ph30PluginTypes.FunctionTreeNodeType.DeviceInfoRootType)
+        CUi.SelectNode(objSource, NodeType.DeviceInfoRootType)
         AnswerFileDialog(strFile)
-        Menu(objSource, "mnuFileExportAll")
+        CUi.Click(CUi.MenuItem(objSource, "mnuFileExportAll"))
         Assert.IsTrue(File.Exists(strFile))
 
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp2")
-        Dim objView As MfpAbbrSetting = ShowNode(Of MfpAbbrSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType)
+        Dim objView As MfpAbbrSetting = CUi.ShowNode(Of MfpAbbrSetting)(objWindow, NodeType.AddressSpeedDialType)
         AnswerFileDialog(strFile)
-        Menu(objWindow, "mnuFileImportFromFileAll")
+        CUi.Click(CUi.MenuItem(objWindow, "mnuFileImportFromFileAll"))
 
         With objWindow.TargetDevice.DeviceData.Address
             CollectionAssert.AreEqual(New CEnumDefine.EEditFlag() {CEnumDefine.EEditFlag.NoEditData, CEnumDefine.EEditFlag.DeleteData, _
@@ -334,26 +332,26 @@ Public Class CImportTests
     End Sub
 
     ''' <summary>Exports a list of the device in its own window; the tab text file written.</summary>
-    Private Function Export(ByVal strAddress As String, ByVal enmNode As CR1Ph30PluginTypes.FunctionTreeNodeType, ByVal strMenu As String) As String
+    Private Function Export(ByVal strAddress As String, ByVal enmNode As NodeType, ByVal strMenu As String) As String
         Dim strFile As String = Path.Combine(myBed.Root, strMenu & ".txt")
         Dim objWindow As FDeviceView = myBed.OpenWindow(strAddress)
-        ShowNode(objWindow, enmNode)
+        CUi.SelectNode(objWindow, enmNode)
         CUserChoice.PickSaveFile = Function(n, f) strFile
         CUi.OnMessage()
-        Menu(objWindow, strMenu)
-        Assert.AreEqual(Res("Message_CompleteCreateTabTextFile"), CUi.Messages.Last())
+        CUi.Click(CUi.MenuItem(objWindow, strMenu))
+        Assert.AreEqual(CUi.Text("Message_CompleteCreateTabTextFile"), CUi.Messages.Last())
         CUi.Messages.Clear()
         objWindow.Close()
         Return strFile
     End Function
 
     ''' <summary>Imports a file into the list of the node ("" cancels the choice); a message is answered when one is expected.</summary>
-    Private Sub Import(ByVal objWindow As FDeviceView, ByVal enmNode As CR1Ph30PluginTypes.FunctionTreeNodeType, ByVal strFile As String, _
+    Private Sub Import(ByVal objWindow As FDeviceView, ByVal enmNode As NodeType, ByVal strFile As String, _
                        Optional ByVal blnMessage As Boolean = False)
-        ShowNode(objWindow, enmNode)
+        CUi.SelectNode(objWindow, enmNode)
         CUserChoice.PickFile = Function(o, f) strFile
         If blnMessage Then CUi.OnMessage()
-        Menu(objWindow, "mnuFileImportFromFile")
+        CUi.Click(CUi.MenuItem(objWindow, "mnuFileImportFromFile"))
     End Sub
 
     ''' <summary>A tab text file with a header and the rows given.</summary>
@@ -370,39 +368,6 @@ Public Class CImportTests
                                   CUi.AllControls(f).OfType(Of Button)().Single(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
                               End Sub)
     End Sub
-
-    ''' <summary>Clicks the window's menu item, which must be enabled as the user sees it.</summary>
-    Private Sub Menu(ByVal objWindow As FDeviceView, ByVal strName As String)
-        Dim objItem As MenuItem = DirectCast(GetType(FDeviceView).GetProperty(strName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(objWindow, Nothing), MenuItem)
-        Assert.IsTrue(objItem.Enabled, strName & " enabled")
-        objItem.PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    Private Function ShowNode(Of T As Control)(ByVal objWindow As FDeviceView, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As T
-        ShowNode(objWindow, enmType)
-        Return CUi.AllControls(objWindow).OfType(Of T)().Single(Function(v) v.Visible)
-    End Function
-
-    Private Sub ShowNode(ByVal objWindow As FDeviceView, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType)
-        Dim objTree As TreeView = CUi.Find(Of TreeView)(objWindow, "tvwFunction")
-        objTree.SelectedNode = FindNode(objTree.Nodes, enmType)
-        Assert.IsNotNull(objTree.SelectedNode, enmType.ToString())
-        Application.DoEvents()
-    End Sub
-
-    Private Function FindNode(ByVal objNodes As TreeNodeCollection, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As TreeNode
-        For Each objNode As TreeNode In objNodes
-            If CType(objNode.Tag, CR1Ph30PluginTypes.FunctionTreeNodeType) = enmType Then Return objNode
-            Dim objFound As TreeNode = FindNode(objNode.Nodes, enmType)
-            If objFound IsNot Nothing Then Return objFound
-        Next
-        Return Nothing
-    End Function
-
-    Private Function Res(ByVal strKey As String) As String
-        Return DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.Library.CResource.GetResource(strKey)
-    End Function
 #End Region
 
 End Class

@@ -12,20 +12,9 @@ Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Setting.Address.UserControl
 ''' <summary>The program-key screen's jobs, each through the window the host opens and the screens' own buttons.</summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)> _
 Public Class CProgramKeyTests
+    Inherits CBedFixture
 
-    Private myBed As CTestBed
     Private myWindow As FDeviceView
-
-    <SetUp()> _
-    Public Sub NewBed()
-        CUi.ClearAnswers()
-        myBed = New CTestBed
-    End Sub
-
-    <TearDown()> _
-    Public Sub DisposeBed()
-        myBed.Dispose()
-    End Sub
 
     <Test()> _
     Public Sub List_ShowsKeys_FilterAndSearchFindThem()
@@ -50,17 +39,17 @@ Public Class CProgramKeyTests
 
         ' The search selects the next row with the word; a word nobody has is told.
         SelectRows(objView, 1)
-        CUi.OnDialog(Of FFindKeyWord)(Sub(f) Later(f, Sub()
-                                                          CUi.Find(Of TextBox)(f, "txtFindWord").Text = "fax key"
-                                                          Press(f, "btnFind_AcsD")
-                                                          CUi.Find(Of TextBox)(f, "txtFindWord").Text = "nobody"
-                                                          Press(f, "btnFind_AcsD")
-                                                          Press(f, "btnClose")
-                                                      End Sub))
+        CUi.OnDialog(Of FFindKeyWord)(Sub(f) CUi.Later(f, Sub()
+                                                              CUi.Find(Of TextBox)(f, "txtFindWord").Text = "fax key"
+                                                              Press(f, "btnFind_AcsD")
+                                                              CUi.Find(Of TextBox)(f, "txtFindWord").Text = "nobody"
+                                                              Press(f, "btnFind_AcsD")
+                                                              Press(f, "btnClose")
+                                                          End Sub))
         CUi.OnMessage()
         CUi.Click(objView, "btnFind_AcsD")
         Assert.AreEqual(2, CInt(objList.SelectedItems(0).Tag))
-        CollectionAssert.AreEqual(New String() {Res("Message_FindNoMatch")}, CUi.Messages)
+        CollectionAssert.AreEqual(New String() {CUi.Text("Message_FindNoMatch")}, CUi.Messages)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
@@ -105,7 +94,7 @@ Public Class CProgramKeyTests
                                                          End Sub)
         NewKey(objView, 2, "Scan", "rdoBox_Acs", Sub(f)
                                                    End Sub)
-        Dim strNecessary As String = Res("ValidateError_Neccesary")
+        Dim strNecessary As String = CUi.Text("ValidateError_Neccesary")
         CollectionAssert.AreEqual(New String() {strNecessary, strNecessary, strNecessary, strNecessary}, CUi.Messages)
         Assert.AreEqual(" | 002 |  | Not registered | ", Row(objView, 2))
         Assert.AreEqual(CEnumDefine.EEditFlag.NonData, myWindow.TargetDevice.DeviceData.Address.ProgramKeyCollection(1).EditFlag)
@@ -140,7 +129,7 @@ Public Class CProgramKeyTests
         End With
         Assert.IsTrue(objKey.IsEnableScanSetting)
         Assert.AreEqual(CEnumDefine.EEditFlag.UpdateData, objKey.EditFlag)
-        Assert.AreEqual(Res("EditMode_Update"), strMark, "the changed row is marked")
+        Assert.AreEqual(CUi.Text("EditMode_Update"), strMark, "the changed row is marked")
 
         ' A width over 50 mm and ultra super fine on A3 (forbidden by the data file) are refused.
         Dim strCombination As String = Nothing
@@ -158,9 +147,9 @@ Public Class CProgramKeyTests
                                                                        Press(d, "btnCancel")
                                                                    End Sub), "btnCancel")
         Assert.AreEqual(DialogResult.None, enmResult, "the dialog stays open")
-        Assert.AreEqual(Res("ValidateError_MaxValue"), strResult)
+        Assert.AreEqual(CUi.Text("ValidateError_MaxValue"), strResult)
         StringAssert.Contains("Ultra super fine cannot be used with A3 originals.", strCombination)
-        CollectionAssert.AreEqual(New String() {Res("Error_ErrorDataExist")}, CUi.Messages)
+        CollectionAssert.AreEqual(New String() {CUi.Text("Error_ErrorDataExist")}, CUi.Messages)
         Assert.AreEqual("SuperFine", myWindow.TargetDevice.DeviceData.Address.ProgramKeyCollection(0).ScanConfiguration.Resolution.Type)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
@@ -235,7 +224,7 @@ Public Class CProgramKeyTests
         CUi.OnMessage(DialogResult.Yes)
         CUi.Click(objView, "btnDelete_Acs")
         Assert.AreEqual(CEnumDefine.EEditFlag.NonData, objKeys(4).EditFlag)
-        CollectionAssert.AreEqual(New String() {Res("Message_DeleteAddressItem"), Res("Error_NothingCopyData"), Res("Message_DeleteAddressItem")}, CUi.Messages)
+        CollectionAssert.AreEqual(New String() {CUi.Text("Message_DeleteAddressItem"), CUi.Text("Error_NothingCopyData"), CUi.Text("Message_DeleteAddressItem")}, CUi.Messages)
         StringAssert.StartsWith("2 / 400", CUi.Find(Of Label)(objView, "lblProgramItemCount").Text)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
@@ -251,7 +240,7 @@ Public Class CProgramKeyTests
         CUi.OnMessage(DialogResult.Yes)
         CUi.Click(objView, "btnDelete_Acs")
         Assert.IsTrue(ProgramKeyNode().NodeFont.Bold)
-        StringAssert.StartsWith(strPlain & "(" & Res("EditMode_Update") & ")", ProgramKeyNode().Text)
+        StringAssert.StartsWith(strPlain & "(" & CUi.Text("EditMode_Update") & ")", ProgramKeyNode().Text)
 
         CUi.Click(myWindow, "btnWrite_AcsD")
         With myBed.DeviceData("mfp1").Address.ProgramKeyCollection
@@ -333,22 +322,11 @@ Public Class CProgramKeyTests
                                      Next
                                  End Sub)
         myWindow = myBed.OpenWindow("mfp1")
-        CUi.Find(Of TreeView)(myWindow, "tvwFunction").SelectedNode = ProgramKeyNode()
-        Application.DoEvents()
-        Return CUi.AllControls(myWindow).OfType(Of MfpProgramKeySetting)().First()
+        Return CUi.ShowNode(Of MfpProgramKeySetting)(myWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressProgramType)
     End Function
 
     Private Function ProgramKeyNode() As TreeNode
-        Return FindNode(CUi.Find(Of TreeView)(myWindow, "tvwFunction").Nodes, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressProgramType)
-    End Function
-
-    Private Function FindNode(ByVal objNodes As TreeNodeCollection, ByVal objTag As Object) As TreeNode
-        For Each objNode As TreeNode In objNodes
-            If objTag.Equals(objNode.Tag) Then Return objNode
-            Dim objFound As TreeNode = FindNode(objNode.Nodes, objTag)
-            If objFound IsNot Nothing Then Return objFound
-        Next
-        Return Nothing
+        Return CUi.Node(myWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressProgramType)
     End Function
 
     ''' <summary>The texts of the list row of a key number, joined with " | "; Nothing when not shown.</summary>
@@ -368,10 +346,6 @@ Public Class CProgramKeyTests
         Next
         objView.SetButtonsEnabled()
     End Sub
-
-    Private Function Res(ByVal strKey As String) As String
-        Return Library.CResource.GetResource(strKey)
-    End Function
 
     ''' <summary>Types into a text box of a panel (or editor) of a dialog.</summary>
     Private Sub Text(ByVal objRoot As Control, ByVal strPanel As String, ByVal strBox As String, ByVal strText As String)
@@ -433,14 +407,6 @@ Public Class CProgramKeyTests
         CUi.Find(Of Button)(objRoot, strButton).PerformClick()
     End Sub
 
-    ''' <summary>
-    ''' Runs the steps once the dialog's answer has returned, so that dialogs the steps open (lists,
-    ''' messages) are answered too.
-    ''' </summary>
-    Private Sub Later(ByVal objDialog As Form, ByVal objSteps As MethodInvoker)
-        objDialog.BeginInvoke(objSteps)
-    End Sub
-
     ''' <summary>Makes a key in an empty row: group, mode (and model) in FSelectMode, then a name and the destination.</summary>
     Private Sub NewKey(ByVal objView As MfpProgramKeySetting, ByVal intNo As Integer, ByVal strGroup As String, ByVal strMode As String, _
                        ByVal objDestination As Action(Of Form), Optional ByVal strModel As String = Nothing, Optional ByVal strName As String = Nothing)
@@ -451,11 +417,11 @@ Public Class CProgramKeyTests
                                          If strModel IsNot Nothing Then CUi.Find(Of RadioButton)(f, strModel).Checked = True
                                          CUi.Click(f, "btnOK")
                                      End Sub)
-        CUi.OnDialog(Of FSingleEdit)(Sub(f) Later(f, Sub()
-                                                         CUi.Find(Of TextBox)(f, "txtName").Text = If(strName, strGroup & " key " & intNo)
-                                                         objDestination(f)
-                                                         CloseWith(f, "btnOK")
-                                                     End Sub))
+        CUi.OnDialog(Of FSingleEdit)(Sub(f) CUi.Later(f, Sub()
+                                                             CUi.Find(Of TextBox)(f, "txtName").Text = If(strName, strGroup & " key " & intNo)
+                                                             objDestination(f)
+                                                             CloseWith(f, "btnOK")
+                                                         End Sub))
         CUi.Click(objView, "btnEdit_AcsD")
     End Sub
 
@@ -463,16 +429,16 @@ Public Class CProgramKeyTests
     Private Sub EditKey(ByVal objView As MfpProgramKeySetting, ByVal intNo As Integer, ByVal objSteps As Action(Of Form), _
                         Optional ByVal strClose As String = "btnOK")
         SelectRows(objView, intNo)
-        CUi.OnDialog(Of FSingleEdit)(Sub(f) Later(f, Sub()
-                                                         objSteps(f)
-                                                         CloseWith(f, strClose)
-                                                     End Sub))
+        CUi.OnDialog(Of FSingleEdit)(Sub(f) CUi.Later(f, Sub()
+                                                             objSteps(f)
+                                                             CloseWith(f, strClose)
+                                                         End Sub))
         CUi.Click(objView, "btnEdit_AcsD")
     End Sub
 
     ''' <summary>Opens a detail dialog with the edit dialog's button and runs the steps in it.</summary>
     Private Sub OpenDetail(Of TDialog As Form)(ByVal objEdit As Form, ByVal strButton As String, ByVal objSteps As Action(Of Form))
-        CUi.OnDialog(Of TDialog)(Sub(d) Later(d, Sub() objSteps(d)))
+        CUi.OnDialog(Of TDialog)(Sub(d) CUi.Later(d, Sub() objSteps(d)))
         Press(objEdit, strButton)
     End Sub
 #End Region

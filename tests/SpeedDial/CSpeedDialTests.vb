@@ -10,19 +10,7 @@ Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Setting.Address.UserControl
 ''' <summary>The speed-dial screen's jobs, each run in the device window through the screen's own buttons.</summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)> _
 Public Class CSpeedDialTests
-
-    Private myBed As CTestBed
-
-    <SetUp()> _
-    Public Sub NewBed()
-        CUi.ClearAnswers()
-        myBed = New CTestBed
-    End Sub
-
-    <TearDown()> _
-    Public Sub DisposeBed()
-        myBed.Dispose()
-    End Sub
+    Inherits CBedFixture
 
     <Test()> _
     Public Sub List_ShowsTheEntries_FilterHidesAndShowsRows()
@@ -47,7 +35,7 @@ Public Class CSpeedDialTests
     Public Sub Search_SelectsTheNextRowWithTheKeyword()
         myBed.MakeDevice("mfp1", Sub(dev) AddEntries(dev))
         Dim objView As MfpAbbrSetting = ShowSpeedDials(myBed.OpenWindow("mfp1"))
-        SelectRows(objView, 10)
+        CUi.SelectRows(objView, "lstDial", 10)
         CUi.OnDialog(Of GUI.Common.FFindKeyWord)(Sub(f)
                                                      CUi.Find(Of TextBox)(f, "txtFindWord").Text = "caro"
                                                      CUi.Click(f, "btnFind_AcsD")
@@ -147,7 +135,7 @@ Public Class CSpeedDialTests
         Dim objView As MfpAbbrSetting = ShowSpeedDials(objWindow)
         For Each strName As String In New String() {"Robert", "Bob"}
             Dim strNewName As String = strName
-            SelectRows(objView, 1)
+            CUi.SelectRows(objView, "lstDial", 1)
             CUi.OnDialog(Of FSingleEdit)(Sub(f)
                                              CUi.Find(Of Control)(f, "txtName").Text = strNewName
                                              CUi.Click(f, "btnOK")
@@ -168,7 +156,7 @@ Public Class CSpeedDialTests
         myBed.MakeDevice("mfp1", Sub(dev) AddEntries(dev))
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
         Dim objView As MfpAbbrSetting = ShowSpeedDials(objWindow)
-        SelectRows(objView, 0, 1)
+        CUi.SelectRows(objView, "lstDial", 0, 1)
         CUi.OnDialog(Of FMultiEdit)(Sub(f)
                                         CUi.Find(Of ComboBox)(f, "cmbSearchKey").SelectedValue = "Abc"
                                         CUi.Find(Of CheckBox)(f, "chkWellUse_Acs").Checked = True
@@ -207,7 +195,7 @@ Public Class CSpeedDialTests
         Dim objAddress As Device.CAddress = objWindow.TargetDevice.DeviceData.Address
 
         ' No to the second question deletes nothing.
-        SelectRows(objView, 0)
+        CUi.SelectRows(objView, "lstDial", 0)
         CUi.OnMessage(DialogResult.Yes)
         CUi.OnMessage(DialogResult.No)
         CUi.Click(objView, "btnDelete_Acs")
@@ -235,9 +223,9 @@ Public Class CSpeedDialTests
         myBed.MakeDevice("mfp2", Sub(dev) dev.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.Fax = "False")
         Dim objWindow1 As FDeviceView = myBed.OpenWindow("mfp1")
         Dim objView1 As MfpAbbrSetting = ShowSpeedDials(objWindow1)
-        SelectRows(objView1, 1, 2)
+        CUi.SelectRows(objView1, "lstDial", 1, 2)
         CUi.Click(objView1, "btnCopy_Acs")
-        SelectRows(objView1, 4)
+        CUi.SelectRows(objView1, "lstDial", 4)
         CUi.Click(objView1, "btnPaste_Acs")
         StringAssert.StartsWith("0005|Bob|E-mail", RowText(objView1, 4))
         StringAssert.StartsWith("0006|Carol|Fax", RowText(objView1, 5))
@@ -246,7 +234,7 @@ Public Class CSpeedDialTests
         ' The other device has no fax: the fax entry is left out after the question.
         Dim objWindow2 As FDeviceView = myBed.OpenWindow("mfp2")
         Dim objView2 As MfpAbbrSetting = ShowSpeedDials(objWindow2)
-        SelectRows(objView2, 0)
+        CUi.SelectRows(objView2, "lstDial", 0)
         CUi.OnMessage(DialogResult.Yes)
         CUi.Click(objView2, "btnPaste_Acs")
         StringAssert.Contains("cannot be pasted", CUi.Messages.Single())
@@ -268,9 +256,9 @@ Public Class CSpeedDialTests
                                  End Sub)
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
         Dim objView As MfpAbbrSetting = ShowSpeedDials(objWindow)
-        SelectRows(objView, 0)
+        CUi.SelectRows(objView, "lstDial", 0)
         CUi.Click(objView, "btnCopy_Acs")
-        SelectRows(objView, 5)
+        CUi.SelectRows(objView, "lstDial", 5)
         CUi.Click(objView, "btnPaste_Acs")
         Assert.AreEqual(CEnumDefine.EEditFlag.OnError, objWindow.TargetDevice.DeviceData.Address.AbbrCollection(5).EditFlag)
         Assert.AreEqual(FontStyle.Bold Or FontStyle.Italic, SpeedDialNode(objWindow).NodeFont.Style, "the tree marks the node erroneous")
@@ -298,28 +286,12 @@ Public Class CSpeedDialTests
 
     ''' <summary>Selects the speed-dial node of the window's tree; the screen it shows.</summary>
     Private Function ShowSpeedDials(ByVal objWindow As FDeviceView) As MfpAbbrSetting
-        CUi.Find(Of TreeView)(objWindow, "tvwFunction").SelectedNode = SpeedDialNode(objWindow)
-        Application.DoEvents()
-        Return CUi.AllControls(objWindow).OfType(Of MfpAbbrSetting)().Single(Function(v) v.Visible)
+        Return CUi.ShowNode(Of MfpAbbrSetting)(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType)
     End Function
 
     Private Function SpeedDialNode(ByVal objWindow As FDeviceView) As TreeNode
-        For Each objRoot As TreeNode In CUi.Find(Of TreeView)(objWindow, "tvwFunction").Nodes
-            For Each objNode As TreeNode In objRoot.Nodes
-                If CType(objNode.Tag, CR1Ph30PluginTypes.FunctionTreeNodeType) = CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType Then Return objNode
-            Next
-        Next
-        Return Nothing
+        Return CUi.Node(objWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressSpeedDialType)
     End Function
-
-    Private Sub SelectRows(ByVal objView As MfpAbbrSetting, ByVal ParamArray intRows() As Integer)
-        Dim lstDial As ListView = CUi.Find(Of ListView)(objView, "lstDial")
-        lstDial.SelectedItems.Clear()
-        For Each intRow As Integer In intRows
-            lstDial.Items(intRow).Selected = True
-        Next
-        objView.SetButtonsEnabled()
-    End Sub
 
     ''' <summary>The row's texts after the status: number|name|send mode|address|...</summary>
     Private Function RowText(ByVal objView As MfpAbbrSetting, ByVal intRow As Integer) As String
@@ -333,24 +305,19 @@ Public Class CSpeedDialTests
     ''' </summary>
     Private Sub AddEntry(ByVal objView As MfpAbbrSetting, ByVal intRow As Integer, ByVal strMode As String, _
                          ByVal objFill As Action(Of Form), Optional ByVal strModel As String = Nothing)
-        SelectRows(objView, intRow)
+        CUi.SelectRows(objView, "lstDial", intRow)
         CUi.OnDialog(Of FSelectMode)(Sub(f)
                                          CUi.Find(Of RadioButton)(f, strMode).Checked = True
                                          If strModel IsNot Nothing Then CUi.Find(Of RadioButton)(f, strModel).Checked = True
                                          CUi.Click(f, "btnOK")
                                      End Sub)
-        CUi.OnDialog(Of FSingleEdit)(Sub(f) Later(f, Sub()
-                                                         CUi.Find(Of Control)(f, "txtName").Text = "Entry" & intRow
-                                                         objFill(f)
-                                                         CUi.Click(f, "btnOK")
-                                                         If f.DialogResult <> DialogResult.OK Then CUi.Click(f, "btnCancel")
-                                                     End Sub))
+        CUi.OnDialog(Of FSingleEdit)(Sub(f) CUi.Later(f, Sub()
+                                                             CUi.Find(Of Control)(f, "txtName").Text = "Entry" & intRow
+                                                             objFill(f)
+                                                             CUi.Click(f, "btnOK")
+                                                             If f.DialogResult <> DialogResult.OK Then CUi.Click(f, "btnCancel")
+                                                         End Sub))
         CUi.Click(objView, "btnEdit_AcsD")
-    End Sub
-
-    ''' <summary>Runs the action in the dialog's own message loop, where the dialogs and message boxes it opens are answered.</summary>
-    Private Sub Later(ByVal objForm As Form, ByVal objAction As MethodInvoker)
-        objForm.BeginInvoke(objAction)
     End Sub
 
     Private Sub SetText(ByVal objForm As Form, ByVal strPanel As String, ByVal strBox As String, ByVal strText As String)

@@ -19,8 +19,11 @@ Public Class CTestBed
 
     Public ReadOnly Root As String
     Private myWindows As New List(Of Form)
+    Private myDevices As New List(Of String)
 
+    ''' <summary>A new bed; from now on every modal dialog is answered or cancelled (see CUi).</summary>
     Public Sub New()
+        CUi.ClearAnswers()
         Root = Path.Combine(Path.GetTempPath(), "r1ph30-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(DataFolder)
         For Each strFile As String In Directory.GetFiles(CTestData.DataFolder)
@@ -70,6 +73,8 @@ Public Class CTestBed
         objFile.Device = myDefaultDevice.Copy()
         objFile.Device.DeviceData = objFile.Device.DeviceDataB02.Copy()
         objFile.Device.SysName = strAddress
+        objFile.Device.MacAddress = "02:00:00:00:00:" & (myDevices.Count + 1).ToString("X2")
+        myDevices.Add(strAddress)
         If objChange IsNot Nothing Then objChange(objFile.Device)
         objFile.Save(DataFolder, strAddress)
         Return objFile.Device

@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin
 
 ''' <summary>
 ''' Drives the windows as a user does: finds controls and menu items by name, clicks them, and
@@ -9,7 +10,11 @@ Public Module CUi
     Private ReadOnly myAnswers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private ReadOnly myMessages As New List(Of String)
     Private ReadOnly myUnexpected As New List(Of String)
-    Private myTimer As Timer
+    ''' <summary>The timers that answer dialogs (one more than the answers running, for the dialogs an answer opens).</summary>
+    Private ReadOnly myTimers As New List(Of Timer)
+    Private myTimerThread As Threading.Thread
+    ''' <summary>The dialogs whose answer is running.</summary>
+    Private ReadOnly myAnswering As New List(Of Form)
 
     ''' <summary>The texts of the message boxes shown since the last ClearAnswers.</summary>
     Public ReadOnly Property Messages() As List(Of String)
@@ -31,14 +36,11 @@ Public Module CUi
         Return DirectCast(objFound(0), T)
     End Function
 
-    ''' <summary>A menu item of the form's menu strip (or a context menu of the form) by name.</summary>
-    Public Function MenuItem(ByVal objForm As Form, ByVal strName As String) As ToolStripMenuItem
-        For Each objStrip As MenuStrip In AllControls(objForm).OfType(Of MenuStrip)()
-            Dim objFound() As ToolStripItem = objStrip.Items.Find(strName, True)
-            If objFound.Length > 0 Then Return DirectCast(objFound(0), ToolStripMenuItem)
-        Next
-        Assert.Fail("menu item " & strName)
-        Return Nothing
+    ''' <summary>A main-menu item of the form by its property name (e.g. "mnuFileImportFromFile").</summary>
+    Public Function MenuItem(ByVal objForm As Form, ByVal strName As String) As MenuItem
+        Dim objProperty As PropertyInfo = objForm.GetType().GetProperty(strName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Assert.IsNotNull(objProperty, "menu item " & strName)
+        Return DirectCast(objProperty.GetValue(objForm, Nothing), MenuItem)
     End Function
 
     Public Function AllControls(ByVal objRoot As Control) As List(Of Control)
@@ -56,11 +58,120 @@ Public Module CUi
         Application.DoEvents()
     End Sub
 
-    Public Sub Click(ByVal objItem As ToolStripMenuItem)
+    ''' <summary>Clicks the menu item, which must be enabled as the user sees it.</summary>
+    Public Sub Click(ByVal objItem As MenuItem)
+        Assert.IsTrue(objItem.Enabled, objItem.Text & " enabled")
         objItem.PerformClick()
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' Runs the action once the answer's action has returned, in the dialog's own message loop,
+    ''' where the dialogs it opens are answered; the dialog itself is left alone till it is done.
+    ''' </summary>
+    Public Sub Later(ByVal objForm As Form, ByVal objAction As MethodInvoker)
+        objForm.BeginInvoke(New MethodInvoker(Sub()
+                                                  myAnswering.Add(objForm)
+                                                  Try
+                                                      objAction()
+                                                  Finally
+                                                      myAnswering.Remove(objForm)
+                                                  End Try
+                                              End Sub))
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the dialog's button after the answer's action has returned, so the message boxes
+    ''' it opens are answered too; then runs objAfter (e.g. to queue the next answer).
+    ''' </summary>
+    Public Sub ClickLater(ByVal objForm As Form, ByVal strButton As String, Optional ByVal objAfter As Action = Nothing)
+        Later(objForm, Sub()
+                           Click(objForm, strButton)
+                           If objAfter IsNot Nothing Then objAfter()
+                       End Sub)
+    End Sub
+
+#Region "Device window"
+    ''' <summary>The window's function tree.</summary>
+    Public Function Tree(ByVal objWindow As Form) As TreeView
+        Return Find(Of TreeView)(objWindow, "tvwFunction")
+    End Function
+
+    ''' <summary>The tree node of the function (Nothing when the tree has none).</summary>
+    Public Function Node(ByVal objWindow As Form, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As TreeNode
+        Return FindNode(Tree(objWindow).Nodes, enmType)
+    End Function
+
+    Private Function FindNode(ByVal objNodes As TreeNodeCollection, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As TreeNode
+        For Each objNode As TreeNode In objNodes
+            If enmType.Equals(objNode.Tag) Then Return objNode
+            Dim objFound As TreeNode = FindNode(objNode.Nodes, enmType)
+            If objFound IsNot Nothing Then Return objFound
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Selects the tree node of the function, as a click on it does; the node.</summary>
+    Public Function SelectNode(ByVal objWindow As Form, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As TreeNode
+        Dim objNode As TreeNode = Node(objWindow, enmType)
+        Assert.IsNotNull(objNode, enmType.ToString())
+        Tree(objWindow).SelectedNode = objNode
+        Application.DoEvents()
+        Return objNode
+    End Function
+
+    ''' <summary>Selects the tree node of the function; the screen of the type it shows.</summary>
+    Public Function ShowNode(Of T As Control)(ByVal objWindow As Form, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As T
+        SelectNode(objWindow, enmType)
+        Return AllControls(objWindow).OfType(Of T)().Single(Function(objView) objView.Visible)
+    End Function
+
+    ''' <summary>Selects the tree node of the function; the screen shown for it (Nothing for none).</summary>
+    Public Function ShowView(ByVal objWindow As Form, ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType) As Control
+        SelectNode(objWindow, enmType)
+        Return View(objWindow)
+    End Function
+
+    ''' <summary>The screen the window's right panel shows (Nothing for none).</summary>
+    Public Function View(ByVal objWindow As Form) As Control
+        Return Find(Of Panel)(objWindow, "pnlView").Controls.Cast(Of Control)().SingleOrDefault(Function(objView) objView.Visible)
+    End Function
+
+    ''' <summary>The string table's text of a key.</summary>
+    Public Function Text(ByVal strKey As String) As String
+        Return Library.CResource.GetResource(strKey)
+    End Function
+#End Region
+
+#Region "Lists"
+    ''' <summary>The texts of one column of a list.</summary>
+    Public Function Column(ByVal objList As ListView, ByVal intColumn As Integer) As String()
+        Return objList.Items.Cast(Of ListViewItem)().Select(Function(objItem) objItem.SubItems(intColumn).Text).ToArray()
+    End Function
+
+    ''' <summary>Selects the rows of the list as the user's click does (the mouse-up sets the buttons).</summary>
+    Public Sub SelectRows(ByVal objList As ListView, ByVal ParamArray intRows() As Integer)
+        objList.SelectedItems.Clear()
+        For Each intRow As Integer In intRows
+            objList.Items(intRow).Selected = True
+        Next
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic) _
+            .Invoke(objList, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Selects the rows of a screen's list, then has the screen set its buttons and menus.</summary>
+    Public Sub SelectRows(ByVal objView As Control, ByVal strList As String, ByVal ParamArray intRows() As Integer)
+        Dim objList As ListView = Find(Of ListView)(objView, strList)
+        objList.SelectedItems.Clear()
+        For Each intRow As Integer In intRows
+            objList.Items(intRow).Selected = True
+        Next
+        CallByName(objView, "SetButtonsEnabled", CallType.Method)
+    End Sub
+#End Region
+
+#Region "Dialogs"
     ''' <summary>Answers the next modal dialog of the type with the action (it clicks OK, Cancel...).</summary>
     Public Sub OnDialog(Of TForm As Form)(ByVal objAction As Action(Of TForm))
         Answer(Function(objForm) TypeOf objForm Is TForm, Sub(objForm) objAction(DirectCast(objForm, TForm)))
@@ -71,10 +182,12 @@ Public Module CUi
         Answer(Function(objForm) IsMessageBox(objForm), Sub(objForm) PressMessageButton(objForm, enmAnswer))
     End Sub
 
+    ''' <summary>Forgets the answers and texts so far; from now on every modal dialog is answered or cancelled.</summary>
     Public Sub ClearAnswers()
         myAnswers.Clear()
         myMessages.Clear()
         myUnexpected.Clear()
+        StartTimers()
     End Sub
 
     ''' <summary>Answers still waiting (a dialog the test expected did not come).</summary>
@@ -86,29 +199,45 @@ Public Module CUi
 
     Private Sub Answer(ByVal objMatch As Func(Of Form, Boolean), ByVal objAction As Action(Of Form))
         myAnswers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(objMatch, objAction))
-        If myTimer Is Nothing Then
-            myTimer = New Timer()
-            myTimer.Interval = 30
-            AddHandler myTimer.Tick, AddressOf Tick
-        End If
-        myTimer.Start()
+        StartTimers()
+    End Sub
+
+    ''' <summary>Starts the answering timer on this thread (a timer ticks on the thread that started it).</summary>
+    Private Sub StartTimers()
+        If myTimerThread Is Threading.Thread.CurrentThread Then Exit Sub
+        myTimerThread = Threading.Thread.CurrentThread
+        For Each objTimer As Timer In myTimers
+            objTimer.Stop()
+        Next
+        myTimers.Clear()
+        AddTimer()
+    End Sub
+
+    Private Sub AddTimer()
+        Dim objTimer As New Timer()
+        objTimer.Interval = 30
+        AddHandler objTimer.Tick, AddressOf Tick
+        myTimers.Add(objTimer)
+        objTimer.Start()
     End Sub
 
     Private Function IsMessageBox(ByVal objForm As Form) As Boolean
         Return objForm.GetType().FullName.Contains("MessageBox")
     End Function
 
-    ''' <summary>Each tick answers the newest modal dialog shown: with the first matching answer, or by cancelling it.</summary>
+    ''' <summary>
+    ''' Each tick answers the newest modal dialog shown: with the first matching answer, or by
+    ''' cancelling it. A dialog opened while an answer runs is answered by another timer (a timer
+    ''' does not tick again while its own tick runs); once it has run, the timers start again, so a
+    ''' step the answer left for later (Later) runs before the next tick.
+    ''' </summary>
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
-        Dim objDialog As Form = Nothing
-        For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If objForm.Modal AndAlso objForm.Visible Then objDialog = objForm
-        Next
-        If objDialog Is Nothing Then
-            If myAnswers.Count = 0 Then myTimer.Stop()
-            Exit Sub
-        End If
-        myTimer.Stop()
+        Dim objForms As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim intDialog As Integer = objForms.FindLastIndex(Function(objForm) objForm.Modal AndAlso objForm.Visible)
+        If intDialog < 0 OrElse intDialog <= objForms.FindLastIndex(AddressOf myAnswering.Contains) Then Exit Sub
+        Dim objDialog As Form = objForms(intDialog)
+        myAnswering.Add(objDialog)
+        If myAnswering.Count >= myTimers.Count Then AddTimer()
         Try
             If IsMessageBox(objDialog) Then myMessages.Add(MessageText(objDialog))
             For i As Integer = 0 To myAnswers.Count - 1
@@ -126,7 +255,11 @@ Public Module CUi
                 objDialog.DialogResult = DialogResult.Cancel
             End If
         Finally
-            myTimer.Start()
+            myAnswering.Remove(objDialog)
+            For Each objTimer As Timer In myTimers
+                objTimer.Stop()
+                objTimer.Start()
+            Next
         End Try
     End Sub
 
@@ -151,5 +284,6 @@ Public Module CUi
         Next
         objForm.DialogResult = enmAnswer
     End Sub
+#End Region
 
 End Module

@@ -6,6 +6,7 @@ Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Main
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.MdiChild.AddressSetting
 Imports DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Setting.Address.SubjectContext
 Imports PrefixSuffixEdit = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Setting.Address.PrefixSuffix.FSingleEdit
+Imports NodeType = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.CR1Ph30PluginTypes.FunctionTreeNodeType
 
 ''' <summary>
 ''' The title, text and prefix/suffix lists of the device window: list, edit, default, delete,
@@ -13,20 +14,9 @@ Imports PrefixSuffixEdit = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.GUI.Setting.Ad
 ''' </summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)> _
 Public Class CTextTests
+    Inherits CBedFixture
 
-    Private myBed As CTestBed
     Private myWindow As FDeviceView
-
-    <SetUp()> _
-    Public Sub NewBed()
-        CUi.ClearAnswers()
-        myBed = New CTestBed
-    End Sub
-
-    <TearDown()> _
-    Public Sub DisposeBed()
-        myBed.Dispose()
-    End Sub
 
 #Region "Helpers"
     ''' <summary>
@@ -65,14 +55,8 @@ Public Class CTextTests
     End Sub
 
     ''' <summary>Selects the function's node; the list of its screen.</summary>
-    Private Function ShowList(ByVal enmType As CR1Ph30PluginTypes.FunctionTreeNodeType, ByVal strList As String) As ListView
-        CGroupTests.SelectNode(myWindow, enmType)
-        Return CUi.Find(Of ListView)(View(), strList)
-    End Function
-
-    ''' <summary>The screen shown.</summary>
-    Private Function View() As Control
-        Return CUi.Find(Of Panel)(myWindow, "pnlView").Controls.Cast(Of Control)().First(Function(objView) objView.Visible)
+    Private Function ShowList(ByVal enmType As NodeType, ByVal strList As String) As ListView
+        Return CUi.Find(Of ListView)(CUi.ShowView(myWindow, enmType), strList)
     End Function
 
     Private ReadOnly Property Scan() As CScan
@@ -89,16 +73,16 @@ Public Class CTextTests
     <Test()> _
     Public Sub Lists_ShowTitlesTextsAndPairs_DefaultMarked()
         OpenDevice()
-        Dim objTitles As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressTitleType, "lstTitle")
+        Dim objTitles As ListView = ShowList(NodeType.AddressTitleType, "lstTitle")
         Assert.AreEqual(10, objTitles.Items.Count)
         Assert.AreEqual("01*|Scanned", Texts(objTitles.Items(0)))
         Assert.AreEqual("02 |Invoice", Texts(objTitles.Items(1)))
 
-        Dim objTexts As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressTextType, "lstTitle")
+        Dim objTexts As ListView = ShowList(NodeType.AddressTextType, "lstTitle")
         Assert.AreEqual("01*|Hello", Texts(objTexts.Items(0)))
         Assert.AreEqual("02 |Regards", Texts(objTexts.Items(1)))
 
-        Dim objPairs As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "lstData")
+        Dim objPairs As ListView = ShowList(NodeType.AddressPrefixSuffixType, "lstData")
         Assert.AreEqual(8, objPairs.Items.Count)
         Assert.AreEqual("01|in-|-out", Texts(objPairs.Items(0)))
         Assert.AreEqual("02||", Texts(objPairs.Items(1)))
@@ -107,25 +91,25 @@ Public Class CTextTests
     <Test()> _
     Public Sub Edit_ATitleAndAText()
         OpenDevice()
-        Dim objTitles As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressTitleType, "lstTitle")
-        CGroupTests.SelectRows(objTitles, 2)
+        Dim objTitles As ListView = ShowList(NodeType.AddressTitleType, "lstTitle")
+        CUi.SelectRows(objTitles, 2)
         CUi.OnDialog(Of FSubjectEdit)(Sub(objEdit)
                                           CUi.Find(Of Control)(objEdit, "txtMailInfo").Text = "Report"
                                           CUi.Click(objEdit, "btnOK")
                                       End Sub)
-        CUi.Click(View(), "btnEdit_AcsD")
+        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
         Assert.AreEqual("Report", Scan.SubjectSettingList(2).SubjectTitle)
         Assert.IsTrue(Scan.SubjectSettingList(2).IsEntry)
         Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, Scan.SubjectSettingList(2).EditFlag)
         Assert.AreEqual("03 |Report", Texts(objTitles.Items(2)))
 
-        Dim objTexts As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressTextType, "lstTitle")
-        CGroupTests.SelectRows(objTexts, 1)
+        Dim objTexts As ListView = ShowList(NodeType.AddressTextType, "lstTitle")
+        CUi.SelectRows(objTexts, 1)
         CUi.OnDialog(Of FContentEdit)(Sub(objEdit)
                                           CUi.Find(Of Control)(objEdit, "txtMailInfo").Text = "Best regards"
                                           CUi.Click(objEdit, "btnOK")
                                       End Sub)
-        CUi.Click(View(), "btnEdit_AcsD")
+        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
         CollectionAssert.IsEmpty(CUi.Unexpected)
         Assert.AreEqual("Best regards", Scan.ContentSettingList(1).Content)
         Assert.AreEqual(CEnumDefine.EEditFlag.UpdateData, Scan.ContentSettingList(1).EditFlag)
@@ -135,19 +119,19 @@ Public Class CTextTests
     <Test()> _
     Public Sub EditText_BlankIsRefused_TooLongFailsTheDefinition()
         OpenDevice()
-        Dim objTexts As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressTextType, "lstTitle")
-        CGroupTests.SelectRows(objTexts, 1)
+        Dim objTexts As ListView = ShowList(NodeType.AddressTextType, "lstTitle")
+        CUi.SelectRows(objTexts, 1)
         CUi.OnDialog(Of FContentEdit)(Sub(objEdit)
                                           CUi.Find(Of Control)(objEdit, "txtMailInfo").Text = "   "
-                                          CGroupTests.ClickLater(objEdit, "btnOK", _
+                                          CUi.ClickLater(objEdit, "btnOK", _
                                               Sub()
                                                   CUi.Find(Of Control)(objEdit, "txtMailInfo").Text = New String("x"c, 501)
-                                                  CGroupTests.ClickLater(objEdit, "btnOK", Sub() CUi.Click(objEdit, "btnCancel"))
+                                                  CUi.ClickLater(objEdit, "btnOK", Sub() CUi.Click(objEdit, "btnCancel"))
                                               End Sub)
                                       End Sub)
         CUi.OnMessage()
         CUi.OnMessage()
-        CUi.Click(View(), "btnEdit_AcsD")
+        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
 
         Assert.AreEqual(2, CUi.Messages.Count, String.Join(" | ", CUi.Messages))
         StringAssert.Contains("must be entered", CUi.Messages(0))
@@ -159,53 +143,53 @@ Public Class CTextTests
     <Test()> _
     Public Sub SetDefault_AndDelete()
         OpenDevice()
-        Dim objTitles As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressTitleType, "lstTitle")
-        CGroupTests.SelectRows(objTitles, 1)
-        CUi.Click(View(), "btnDefaultSetting_Acs")
+        Dim objTitles As ListView = ShowList(NodeType.AddressTitleType, "lstTitle")
+        CUi.SelectRows(objTitles, 1)
+        CUi.Click(CUi.View(myWindow), "btnDefaultSetting_Acs")
         Assert.AreEqual("2", Scan.ScanDefault.SendDetailMode.Email.SubjectNo)
         Assert.AreEqual("01 |Scanned", Texts(objTitles.Items(0)))
         Assert.AreEqual("02*|Invoice", Texts(objTitles.Items(1)))
-        Assert.IsFalse(CUi.Find(Of Button)(View(), "btnDefaultSetting_Acs").Enabled, "the default row is the default already")
+        Assert.IsFalse(CUi.Find(Of Button)(CUi.View(myWindow), "btnDefaultSetting_Acs").Enabled, "the default row is the default already")
 
-        Dim objTexts As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressTextType, "lstTitle")
-        CGroupTests.SelectRows(objTexts, 1)
-        CUi.Click(View(), "btnDefaultSetting_Acs")
+        Dim objTexts As ListView = ShowList(NodeType.AddressTextType, "lstTitle")
+        CUi.SelectRows(objTexts, 1)
+        CUi.Click(CUi.View(myWindow), "btnDefaultSetting_Acs")
         Assert.AreEqual("2", Scan.ScanDefault.SendDetailMode.Email.ContentNo)
         Assert.AreEqual("02*|Regards", Texts(objTexts.Items(1)))
 
-        CGroupTests.SelectRows(objTexts, 0)
+        CUi.SelectRows(objTexts, 0)
         CUi.OnMessage(DialogResult.Yes)
-        CUi.Click(View(), "btnDelete_Acs")
+        CUi.Click(CUi.View(myWindow), "btnDelete_Acs")
         Assert.AreEqual(1, CUi.Messages.Count)
         With Scan.ContentSettingList(0)
             Assert.AreEqual(CEnumDefine.EEditFlag.DeleteData, .EditFlag)
             Assert.AreEqual("", .Content)
             Assert.IsFalse(.IsExist())
         End With
-        Assert.IsFalse(CUi.Find(Of Button)(View(), "btnDelete_Acs").Enabled, "a deleted text can't be deleted again")
+        Assert.IsFalse(CUi.Find(Of Button)(CUi.View(myWindow), "btnDelete_Acs").Enabled, "a deleted text can't be deleted again")
     End Sub
 
     <Test()> _
     Public Sub PrefixSuffix_EditAndDelete()
         OpenDevice()
-        Dim objPairs As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "lstData")
-        CGroupTests.SelectRows(objPairs, 1)
-        Assert.IsFalse(CUi.Find(Of Button)(View(), "btnDelete_Acs").Enabled, "an empty pair")
+        Dim objPairs As ListView = ShowList(NodeType.AddressPrefixSuffixType, "lstData")
+        CUi.SelectRows(objPairs, 1)
+        Assert.IsFalse(CUi.Find(Of Button)(CUi.View(myWindow), "btnDelete_Acs").Enabled, "an empty pair")
         CUi.OnDialog(Of PrefixSuffixEdit)(Sub(objEdit)
                                               CUi.Find(Of Control)(objEdit, "txtPrefix").Text = "scan-"
                                               CUi.Find(Of Control)(objEdit, "txtSuffix").Text = "-doc"
                                               CUi.Click(objEdit, "btnOK")
                                           End Sub)
-        CUi.Click(View(), "btnEdit_AcsD")
+        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
         CollectionAssert.IsEmpty(CUi.Unexpected)
         Assert.AreEqual("scan-", Scan.PrefixSettingList(1).Prefix)
         Assert.AreEqual("-doc", Scan.SuffixSettingList(1).Suffix)
         Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, Scan.PrefixSettingList(1).EditFlag)
         Assert.AreEqual("02|scan-|-doc", Texts(objPairs.Items(1)))
 
-        CGroupTests.SelectRows(objPairs, 0)
+        CUi.SelectRows(objPairs, 0)
         CUi.OnMessage(DialogResult.Yes)
-        CUi.Click(View(), "btnDelete_Acs")
+        CUi.Click(CUi.View(myWindow), "btnDelete_Acs")
         Assert.AreEqual(CEnumDefine.EEditFlag.DeleteData, Scan.PrefixSettingList(0).EditFlag)
         Assert.AreEqual(CEnumDefine.EEditFlag.DeleteData, Scan.SuffixSettingList(0).EditFlag)
         Assert.AreEqual("01||", Texts(objPairs.Items(0)))
@@ -214,21 +198,21 @@ Public Class CTextTests
     <Test()> _
     Public Sub Edit_MarksTheTreeAndWriteStoresThem_WithTheAddressBook()
         OpenDevice("--functions", "Address")
-        Dim objTitles As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressTitleType, "lstTitle")
-        Dim objNode As TreeNode = CGroupTests.SelectNode(myWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressTitleType)
+        Dim objTitles As ListView = ShowList(NodeType.AddressTitleType, "lstTitle")
+        Dim objNode As TreeNode = CUi.SelectNode(myWindow, NodeType.AddressTitleType)
         Dim strPlain As String = objNode.Text
-        CGroupTests.SelectRows(objTitles, 1)
+        CUi.SelectRows(objTitles, 1)
         CUi.OnDialog(Of FSubjectEdit)(Sub(objEdit)
                                           CUi.Find(Of Control)(objEdit, "txtMailInfo").Text = "Invoices"
                                           CUi.Click(objEdit, "btnOK")
                                       End Sub)
-        CUi.Click(View(), "btnEdit_AcsD")
+        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
         Assert.AreNotEqual(strPlain, objNode.Text, "the node is marked")
 
-        Dim objPairs As ListView = ShowList(CR1Ph30PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "lstData")
-        CGroupTests.SelectRows(objPairs, 0)
+        Dim objPairs As ListView = ShowList(NodeType.AddressPrefixSuffixType, "lstData")
+        CUi.SelectRows(objPairs, 0)
         CUi.OnMessage(DialogResult.Yes)
-        CUi.Click(View(), "btnDelete_Acs")
+        CUi.Click(CUi.View(myWindow), "btnDelete_Acs")
 
         CUi.Click(myWindow, "btnWrite_AcsD")
         CollectionAssert.IsEmpty(CUi.Unexpected)
@@ -238,7 +222,7 @@ Public Class CTextTests
             Assert.AreEqual("", .PrefixSettingList(0).Prefix)
             Assert.AreEqual(CEnumDefine.EEditFlag.NonData, .PrefixSettingList(0).EditFlag)
         End With
-        objNode = CGroupTests.SelectNode(myWindow, CR1Ph30PluginTypes.FunctionTreeNodeType.AddressTitleType)
+        objNode = CUi.SelectNode(myWindow, NodeType.AddressTitleType)
         Assert.AreEqual(strPlain, objNode.Text, "the mark is gone once written")
     End Sub
 

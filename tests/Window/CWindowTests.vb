@@ -14,27 +14,15 @@ Imports NodeType = DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.CR1Ph30PluginTypes.Fun
 ''' <summary>The device window's own jobs: open, device views, menus, load, write, address clear, close.</summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)> _
 Public Class CWindowTests
-
-    Private myBed As CTestBed
-
-    <SetUp()> _
-    Public Sub NewBed()
-        CUi.ClearAnswers()
-        myBed = New CTestBed
-    End Sub
-
-    <TearDown()> _
-    Public Sub DisposeBed()
-        myBed.Dispose()
-    End Sub
+    Inherits CBedFixture
 
     <Test()> _
     Public Sub Open_CaptionAndTreeFollowTheLoadedFunctions()
         myBed.MakeDevice("mfp1")
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
-        Assert.AreEqual(Res("Message_LastAccess_AddressSetting") & "/" & Res("Message_LastAccess_AuthSetting") & "/" & _
-                        Res("Message_LastAccess_AdminSetting") & " - Group:Register:mfp1", objWindow.Text)
-        Dim objTree As TreeView = Tree(objWindow)
+        Assert.AreEqual(CUi.Text("Message_LastAccess_AddressSetting") & "/" & CUi.Text("Message_LastAccess_AuthSetting") & "/" & _
+                        CUi.Text("Message_LastAccess_AdminSetting") & " - Group:Register:mfp1", objWindow.Text)
+        Dim objTree As TreeView = CUi.Tree(objWindow)
         CollectionAssert.AreEqual(New NodeType() {NodeType.DeviceInfoRootType, NodeType.AuthRootType, NodeType.AddressRootType, _
                                                   NodeType.BoxRootType, NodeType.AdminRootType}, Tags(objTree.Nodes))
         CollectionAssert.AreEqual(New NodeType() {NodeType.DeviceSystemType, NodeType.DeviceCounterType}, Tags(objTree.Nodes(0).Nodes))
@@ -43,14 +31,14 @@ Public Class CWindowTests
 
         ' Only the address book loaded: no authentication or administration branch.
         Dim objAddressOnly As FDeviceView = myBed.OpenWindow("--host", "mfp1", "--functions", "Address")
-        Assert.AreEqual(Res("Message_LastAccess_AddressSetting") & " - Group:Register:mfp1", objAddressOnly.Text)
-        CollectionAssert.AreEqual(New NodeType() {NodeType.DeviceInfoRootType, NodeType.AddressRootType, NodeType.BoxRootType}, Tags(Tree(objAddressOnly).Nodes))
+        Assert.AreEqual(CUi.Text("Message_LastAccess_AddressSetting") & " - Group:Register:mfp1", objAddressOnly.Text)
+        CollectionAssert.AreEqual(New NodeType() {NodeType.DeviceInfoRootType, NodeType.AddressRootType, NodeType.BoxRootType}, Tags(CUi.Tree(objAddressOnly).Nodes))
 
         ' A local file, named by its register name.
         Dim objLocal As FDeviceView = myBed.OpenWindow("--local", NewLocalFile("local1.bin", Nothing), "--register", "Local1", "--functions", "Address,UserAuth")
         StringAssert.EndsWith(" - Group:Local1:", objLocal.Text)
         CollectionAssert.AreEqual(New NodeType() {NodeType.DeviceInfoRootType, NodeType.AuthRootType, NodeType.AddressRootType, _
-                                                  NodeType.BoxRootType}, Tags(Tree(objLocal).Nodes))
+                                                  NodeType.BoxRootType}, Tags(CUi.Tree(objLocal).Nodes))
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
@@ -70,21 +58,21 @@ Public Class CWindowTests
                                  End Sub)
         Dim objWindow As FDeviceView = myBed.OpenWindow("--host", "mfp1", "--register", "Front desk")
 
-        Dim objInfo As ListView = CUi.Find(Of ListView)(ShowView(objWindow, NodeType.DeviceInfoRootType), "lstDeviceBasicInfo")
-        CollectionAssert.AreEqual(New String() {"Front desk", "Group", "Generic 35C-1", "mfp1"}, Column(objInfo, 1))
+        Dim objInfo As ListView = CUi.Find(Of ListView)(CUi.ShowView(objWindow, NodeType.DeviceInfoRootType), "lstDeviceBasicInfo")
+        CollectionAssert.AreEqual(New String() {"Front desk", "Group", "Generic 35C-1", "mfp1"}, CUi.Column(objInfo, 1))
 
-        Dim objSystem As Control = ShowView(objWindow, NodeType.DeviceSystemType)
-        CollectionAssert.AreEqual(New String() {"Generic 35C-1", "FW 2.10"}, Column(CUi.Find(Of ListView)(objSystem, "lstFWVersion"), 1))
+        Dim objSystem As Control = CUi.ShowView(objWindow, NodeType.DeviceSystemType)
+        CollectionAssert.AreEqual(New String() {"Generic 35C-1", "FW 2.10"}, CUi.Column(CUi.Find(Of ListView)(objSystem, "lstFWVersion"), 1))
         Assert.AreEqual(5, CUi.Find(Of ListView)(objSystem, "lstOption").Items.Count)
 
-        Dim objCounters As ListView = CUi.Find(Of ListView)(ShowView(objWindow, NodeType.DeviceCounterType), "lstCounter")
+        Dim objCounters As ListView = CUi.Find(Of ListView)(CUi.ShowView(objWindow, NodeType.DeviceCounterType), "lstCounter")
         Assert.AreEqual("12345", objCounters.Items(0).SubItems(3).Text)
-        Assert.AreEqual(Res("Message_Counter_CopyCounter.Bw"), objCounters.Items(5).SubItems(2).Text)
+        Assert.AreEqual(CUi.Text("Message_Counter_CopyCounter.Bw"), objCounters.Items(5).SubItems(2).Text)
         Assert.AreEqual("678", objCounters.Items(5).SubItems(3).Text)
 
-        Dim objBoxView As Control = ShowView(objWindow, NodeType.BoxRootType)
-        CollectionAssert.AreEqual(New String() {"3", "7"}, Column(CUi.Find(Of ListView)(objBoxView, "lstBox"), 0))
-        CollectionAssert.AreEqual(New String() {"bob", "alice"}, Column(CUi.Find(Of ListView)(objBoxView, "lstBox"), 3))
+        Dim objBoxView As Control = CUi.ShowView(objWindow, NodeType.BoxRootType)
+        CollectionAssert.AreEqual(New String() {"3", "7"}, CUi.Column(CUi.Find(Of ListView)(objBoxView, "lstBox"), 0))
+        CollectionAssert.AreEqual(New String() {"bob", "alice"}, CUi.Column(CUi.Find(Of ListView)(objBoxView, "lstBox"), 3))
         StringAssert.StartsWith("3 / 1000", CUi.Find(Of Label)(objBoxView, "lblBoxItemCount").Text)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
@@ -94,33 +82,33 @@ Public Class CWindowTests
         myBed.MakeDevice("mfp1", Sub(objDevice) objDevice.DeviceData.Address.AbbrCollection(0) = NewAbbr(1, "Alice", "alice@example.com"))
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
 
-        ShowView(objWindow, NodeType.DeviceInfoRootType)
+        CUi.ShowView(objWindow, NodeType.DeviceInfoRootType)
         CollectionAssert.AreEqual(New String() {"mnuFileExportAll"}, EnabledItems(objWindow))
 
         ' A registered speed dial selected: its imports and export, edit, copy and search.
-        Dim objDials As MfpAbbrSetting = DirectCast(ShowView(objWindow, NodeType.AddressSpeedDialType), MfpAbbrSetting)
-        SelectRow(objDials, "lstDial", 0)
+        Dim objDials As MfpAbbrSetting = DirectCast(CUi.ShowView(objWindow, NodeType.AddressSpeedDialType), MfpAbbrSetting)
+        CUi.SelectRows(objDials, "lstDial", 0)
         CollectionAssert.AreEqual(New String() {"mnuFileImportFromFile", "mnuFileImportFromLDAP", "mnuFileImportFromDevice", _
                                                 "mnuFileImportFromFileAll", "mnuFileExportAddress", "mnuFileExportAll", "mnuEditModify", _
                                                 "mnuEditRemove", "mnuEditCopy", "mnuEditSearch", "mnuAddressSettingClear"}, EnabledItems(objWindow))
-        Click(Menu(objWindow, "mnuEditCopy"))
-        SelectRow(objDials, "lstDial", 1)
+        CUi.Click(CUi.MenuItem(objWindow, "mnuEditCopy"))
+        CUi.SelectRows(objDials, "lstDial", 1)
         CollectionAssert.AreEqual(New String() {"mnuEditModify", "mnuEditPaste", "mnuEditSearch"}, EnabledItems(objWindow).Where(Function(s) s.StartsWith("mnuEdit")).ToArray())
 
         ' Accounts: add, list columns, limits and counter clear; the mode change only at the root.
-        ShowView(objWindow, NodeType.AuthAccountType)
+        CUi.ShowView(objWindow, NodeType.AuthAccountType)
         CollectionAssert.IsSubsetOf(New String() {"mnuEditAdd", "mnuListColumnSetting", "mnuSettingLimitTrack", "mnuClearCounterTrack"}, EnabledItems(objWindow))
         CollectionAssert.DoesNotContain(EnabledItems(objWindow), "mnuAuthModeChange")
-        ShowView(objWindow, NodeType.AuthRootType)
+        CUi.ShowView(objWindow, NodeType.AuthRootType)
         CollectionAssert.Contains(EnabledItems(objWindow), "mnuAuthModeChange")
 
         ' A title that is not the default: Edit > Set default makes it the default, an edit.
-        Dim objTitles As Control = ShowView(objWindow, NodeType.AddressTitleType)
-        SelectRow(objTitles, "lstTitle", 1)
+        Dim objTitles As Control = CUi.ShowView(objWindow, NodeType.AddressTitleType)
+        CUi.SelectRows(objTitles, "lstTitle", 1)
         CollectionAssert.AreEqual(New String() {"mnuEditModify", "mnuEditSetDefault"}, EnabledItems(objWindow).Where(Function(s) s.StartsWith("mnuEdit")).ToArray())
-        Click(Menu(objWindow, "mnuEditSetDefault"))
-        StringAssert.Contains("(" & Res("EditMode_Update"), FindNode(Tree(objWindow).Nodes, NodeType.AddressTitleType).Text)
-        Assert.IsTrue(Menu(objWindow, "mnuWriteToDevice").Enabled)
+        CUi.Click(CUi.MenuItem(objWindow, "mnuEditSetDefault"))
+        StringAssert.Contains("(" & CUi.Text("EditMode_Update"), CUi.Node(objWindow, NodeType.AddressTitleType).Text)
+        Assert.IsTrue(CUi.MenuItem(objWindow, "mnuWriteToDevice").Enabled)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
@@ -140,27 +128,27 @@ Public Class CWindowTests
                                          objDevice.DeviceData.Address.AbbrCollection(0) = NewAbbr(1, "Alice", "alice@example.com")
                                          objDevice.DeviceData.Address.AbbrCollection(4) = NewAbbr(5, "Bob", "bob@example.com")
                                      End Sub)
-            Dim objDials As Control = ShowView(objWindow, NodeType.AddressSpeedDialType)
-            Click(Menu(objWindow, "mnuLoadFromDevice"))
+            Dim objDials As Control = CUi.ShowView(objWindow, NodeType.AddressSpeedDialType)
+            CUi.Click(CUi.MenuItem(objWindow, "mnuLoadFromDevice"))
             Assert.AreEqual(2, objReceiver.Notified, "notified after loading again")
             Assert.AreEqual("Bob", objWindow.TargetDevice.DeviceData.Address.AbbrCollection(4).Name)
-            objDials = CurrentView(objWindow)
+            objDials = CUi.View(objWindow)
             Assert.IsInstanceOf(Of MfpAbbrSetting)(objDials, "the selected node's screen, made anew")
-            StringAssert.Contains("Bob", String.Join("|", Column(CUi.Find(Of ListView)(objDials, "lstDial"), 2)))
+            StringAssert.Contains("Bob", String.Join("|", CUi.Column(CUi.Find(Of ListView)(objDials, "lstDial"), 2)))
 
             ' An edit marks its node and its parent and enables writing; the write clears the marks.
             Assert.IsFalse(CUi.Find(Of Button)(objWindow, "btnWrite_AcsD").Enabled, "nothing to write")
-            Click(Menu(objWindow, "mnuAddressSettingClear"))
-            Dim strEdited As String = "(" & Res("EditMode_Update")
-            StringAssert.Contains(strEdited, FindNode(Tree(objWindow).Nodes, NodeType.AddressSpeedDialType).Text)
-            StringAssert.Contains(strEdited, FindNode(Tree(objWindow).Nodes, NodeType.AddressRootType).Text)
-            Assert.IsTrue(FindNode(Tree(objWindow).Nodes, NodeType.AddressSpeedDialType).NodeFont.Bold)
-            Assert.IsTrue(Menu(objWindow, "mnuWriteToDevice").Enabled)
+            CUi.Click(CUi.MenuItem(objWindow, "mnuAddressSettingClear"))
+            Dim strEdited As String = "(" & CUi.Text("EditMode_Update")
+            StringAssert.Contains(strEdited, CUi.Node(objWindow, NodeType.AddressSpeedDialType).Text)
+            StringAssert.Contains(strEdited, CUi.Node(objWindow, NodeType.AddressRootType).Text)
+            Assert.IsTrue(CUi.Node(objWindow, NodeType.AddressSpeedDialType).NodeFont.Bold)
+            Assert.IsTrue(CUi.MenuItem(objWindow, "mnuWriteToDevice").Enabled)
             CUi.Click(objWindow, "btnWrite_AcsD")
             Assert.AreEqual(3, objReceiver.Notified, "notified after the write")
             Assert.IsFalse(myBed.DeviceData("mfp1").Address.AbbrCollection.Cast(Of Device.Address.CAbbr)().Any(Function(a) a.IsEntry()))
-            Assert.AreEqual(Res("TreeItem_AddressSetting"), FindNode(Tree(objWindow).Nodes, NodeType.AddressSpeedDialType).Text)
-            Assert.IsFalse(Menu(objWindow, "mnuWriteToDevice").Enabled)
+            Assert.AreEqual(CUi.Text("TreeItem_AddressSetting"), CUi.Node(objWindow, NodeType.AddressSpeedDialType).Text)
+            Assert.IsFalse(CUi.MenuItem(objWindow, "mnuWriteToDevice").Enabled)
         End Using
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
@@ -176,14 +164,14 @@ Public Class CWindowTests
                                      objDevice.DeviceData.Address.AbbrCollection(0) = NewAbbr(1, "Alice", "alice@example.com")
                                  End Sub)
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
-        ShowView(objWindow, NodeType.AddressRootType)
-        Click(Menu(objWindow, "mnuAddressSettingClear"))
-        Dim objAuthNode As TreeNode = FindNode(Tree(objWindow).Nodes, NodeType.AuthRootType)
-        StringAssert.Contains("(" & Res("EditMode_Error"), objAuthNode.Text)
+        CUi.ShowView(objWindow, NodeType.AddressRootType)
+        CUi.Click(CUi.MenuItem(objWindow, "mnuAddressSettingClear"))
+        Dim objAuthNode As TreeNode = CUi.Node(objWindow, NodeType.AuthRootType)
+        StringAssert.Contains("(" & CUi.Text("EditMode_Error"), objAuthNode.Text)
         Assert.IsTrue(objAuthNode.NodeFont.Italic)
-        StringAssert.Contains("(" & Res("EditMode_Update"), FindNode(Tree(objWindow).Nodes, NodeType.AddressRootType).Text)
+        StringAssert.Contains("(" & CUi.Text("EditMode_Update"), CUi.Node(objWindow, NodeType.AddressRootType).Text)
         Assert.IsFalse(CUi.Find(Of Button)(objWindow, "btnWrite_AcsD").Enabled)
-        Assert.IsFalse(Menu(objWindow, "mnuWriteToDevice").Enabled)
+        Assert.IsFalse(CUi.MenuItem(objWindow, "mnuWriteToDevice").Enabled)
         CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
@@ -195,28 +183,36 @@ Public Class CWindowTests
                                                                 objData.Address.GroupAbbrCollection(2).Name = "Team"
                                                                 objData.Address.GroupAbbrCollection(2).EditFlag = Device.Common.CEnumDefine.EEditFlag.NoEditData
                                                             End Sub)
-        Dim objWindow As FDeviceView = myBed.OpenWindow("--local", strFile, "--functions", "Address")
-        ShowView(objWindow, NodeType.AddressRootType)
-        Click(Menu(objWindow, "mnuAddressSettingClear"))
-        With objWindow.TargetDevice.DeviceData.Address
-            Assert.IsFalse(.AbbrCollection.Cast(Of Device.Address.CAbbr)().Any(Function(a) a.IsEntry()), "speed dials cleared")
-            Assert.IsFalse(.GroupAbbrCollection.Cast(Of Device.Address.CGroupAbbr)().Any(Function(g) g.IsEntry()), "groups cleared")
-        End With
-        StringAssert.Contains("(" & Res("EditMode_Update"), FindNode(Tree(objWindow).Nodes, NodeType.AddressGroupType).Text)
+        Dim objPlugin As CR1Ph30Plugin = myBed.Plugin("--local", strFile, "--functions", "Address")
+        Dim objReceiver As New CReceiver
+        objPlugin.Receiver = objReceiver
+        Using objWindow As FDeviceView = DirectCast(objPlugin.GetDeviceInfoForm(), FDeviceView)
+            objWindow.Show()
+            Application.DoEvents()
+            ' With the address book alone on a local file, the host still hears of the access date.
+            Assert.AreEqual(1, objReceiver.Notified, "notified after the first load")
+            CUi.ShowView(objWindow, NodeType.AddressRootType)
+            CUi.Click(CUi.MenuItem(objWindow, "mnuAddressSettingClear"))
+            With objWindow.TargetDevice.DeviceData.Address
+                Assert.IsFalse(.AbbrCollection.Cast(Of Device.Address.CAbbr)().Any(Function(a) a.IsEntry()), "speed dials cleared")
+                Assert.IsFalse(.GroupAbbrCollection.Cast(Of Device.Address.CGroupAbbr)().Any(Function(g) g.IsEntry()), "groups cleared")
+            End With
+            StringAssert.Contains("(" & CUi.Text("EditMode_Update"), CUi.Node(objWindow, NodeType.AddressGroupType).Text)
 
-        CUi.Click(objWindow, "btnWrite_AcsD")
-        Dim objSaved As CDevice = CBackupDataFactory.LoadFromFileWithCrypto(Path.Combine(myBed.DataFolder, strFile), CTestBed.Key).MfpDataList(0).IntegratedMfpData.Device
-        Assert.AreEqual("", objSaved.DeviceData.Address.AbbrCollection(0).Name)
-        Assert.AreEqual("", objSaved.DeviceData.Address.AbbrCollection(9).Name)
-        Assert.AreEqual("", objSaved.DeviceData.Address.GroupAbbrCollection(2).Name)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
+            CUi.Click(objWindow, "btnWrite_AcsD")
+            Dim objSaved As CDevice = CBackupDataFactory.LoadFromFileWithCrypto(Path.Combine(myBed.DataFolder, strFile), CTestBed.Key).MfpDataList(0).IntegratedMfpData.Device
+            Assert.AreEqual("", objSaved.DeviceData.Address.AbbrCollection(0).Name)
+            Assert.AreEqual("", objSaved.DeviceData.Address.AbbrCollection(9).Name)
+            Assert.AreEqual("", objSaved.DeviceData.Address.GroupAbbrCollection(2).Name)
+            CollectionAssert.IsEmpty(CUi.Unexpected)
+        End Using
     End Sub
 
     <Test()> _
     Public Sub FileClose_ClosesTheWindow()
         myBed.MakeDevice("mfp1")
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
-        Click(Menu(objWindow, "mnuFileClose"))
+        CUi.Click(CUi.MenuItem(objWindow, "mnuFileClose"))
         Assert.IsTrue(objWindow.IsDisposed)
     End Sub
 
@@ -261,52 +257,8 @@ Public Class CWindowTests
         Return objBox
     End Function
 
-    Private Function Res(ByVal strKey As String) As String
-        Return DRADEVIO.bt.psa.v2.Plugin.R1Ph30Plugin.Library.CResource.GetResource(strKey)
-    End Function
-
-    Private Function Tree(ByVal objWindow As FDeviceView) As TreeView
-        Return CUi.Find(Of TreeView)(objWindow, "tvwFunction")
-    End Function
-
     Private Function Tags(ByVal objNodes As TreeNodeCollection) As NodeType()
         Return objNodes.Cast(Of TreeNode)().Select(Function(n) CType(n.Tag, NodeType)).ToArray()
-    End Function
-
-    Private Function FindNode(ByVal objNodes As TreeNodeCollection, ByVal enmType As NodeType) As TreeNode
-        For Each objNode As TreeNode In objNodes
-            If CType(objNode.Tag, NodeType) = enmType Then Return objNode
-            Dim objFound As TreeNode = FindNode(objNode.Nodes, enmType)
-            If objFound IsNot Nothing Then Return objFound
-        Next
-        Return Nothing
-    End Function
-
-    ''' <summary>Selects the node of the function; the screen the window shows for it (Nothing for none).</summary>
-    Private Function ShowView(ByVal objWindow As FDeviceView, ByVal enmType As NodeType) As Control
-        Tree(objWindow).SelectedNode = FindNode(Tree(objWindow).Nodes, enmType)
-        Application.DoEvents()
-        Return CurrentView(objWindow)
-    End Function
-
-    Private Function CurrentView(ByVal objWindow As FDeviceView) As Control
-        Return CUi.Find(Of Panel)(objWindow, "pnlView").Controls.Cast(Of Control)().SingleOrDefault(Function(c) c.Visible)
-    End Function
-
-    ''' <summary>Selects one row of the screen's list, as a click does (the screen then sets its buttons and menus).</summary>
-    Private Sub SelectRow(ByVal objView As Control, ByVal strList As String, ByVal intRow As Integer)
-        Dim objList As ListView = CUi.Find(Of ListView)(objView, strList)
-        objList.SelectedItems.Clear()
-        objList.Items(intRow).Selected = True
-        objView.GetType().GetMethod("SetButtonsEnabled").Invoke(objView, Nothing)
-    End Sub
-
-    Private Function Column(ByVal objList As ListView, ByVal intColumn As Integer) As String()
-        Return objList.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(intColumn).Text).ToArray()
-    End Function
-
-    Private Function Menu(ByVal objWindow As FDeviceView, ByVal strName As String) As MenuItem
-        Return DirectCast(GetType(FDeviceView).GetProperty(strName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(objWindow, Nothing), MenuItem)
     End Function
 
     ''' <summary>The names of the enabled leaf items of the File and Edit menus, in menu order (load and close left out).</summary>
@@ -323,12 +275,6 @@ Public Class CWindowTests
         Next
         Return objNames.ToArray()
     End Function
-
-    Private Sub Click(ByVal objItem As MenuItem)
-        Assert.IsTrue(objItem.Enabled, objItem.Text & " enabled")
-        objItem.PerformClick()
-        Application.DoEvents()
-    End Sub
 #End Region
 
 End Class
