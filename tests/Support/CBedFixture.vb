@@ -11,6 +11,10 @@ Public MustInherit Class CBedFixture
     <TearDown()> _
     Public Sub DisposeBed()
         myBed.Dispose()
+        ' The windows' fonts and images are released here, while no window is at work: Mono's
+        ' drawing library is not safe to release them from the finalizer while it draws.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
 End Class
