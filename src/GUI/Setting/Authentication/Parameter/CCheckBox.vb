@@ -52,5 +52,25 @@ Public Class CCheckBox
         End If
     End Sub
 
+    ''' <summary>Shows the merged flag on the dialog's check box; Indeterminate when the rows differ.</summary>
+    Public Sub ToCheckBox(ByVal chkTarget As CheckBox, ByVal blnValue As Boolean)
+        If myCheckState = CheckState.Indeterminate Then
+            chkTarget.ThreeState = True
+            chkTarget.CheckState = CheckState.Indeterminate
+        Else
+            chkTarget.Checked = blnValue
+        End If
+    End Sub
+
+    ''' <summary>Takes the dialog's check box back: left indeterminate, each row keeps its own value.</summary>
+    Public Sub FromCheckBox(ByVal chkTarget As CheckBox, ByRef blnValue As Boolean)
+        If chkTarget.CheckState = CheckState.Indeterminate Then
+            myCheckState = CheckState.Indeterminate
+        Else
+            myCheckState = CheckState.Checked
+            blnValue = chkTarget.Checked
+        End If
+    End Sub
+
 End Class
 End Namespace

@@ -110,9 +110,9 @@ Public Class FEdit
             End If
             txtTrackInfo.Text = .TrackInfo
             txtTrackPassword.Text = .TrackPassword
-            SetCheck(chkColorPrint_Acs, .ColorPrint.IsPrint, myEditState.ColorEnabledCheck)
-            SetCheck(chkBwPrint_Acs, .BwPrint.IsPrint, myEditState.BwEnabledCheck)
-            SetCheck(chkColorSend_Acs, .ColorSend.IsSend, myEditState.ColorSendEnabledCheck)
+            myEditState.ColorEnabledCheck.ToCheckBox(chkColorPrint_Acs, .ColorPrint.IsPrint)
+            myEditState.BwEnabledCheck.ToCheckBox(chkBwPrint_Acs, .BwPrint.IsPrint)
+            myEditState.ColorSendEnabledCheck.ToCheckBox(chkColorSend_Acs, .ColorSend.IsSend)
         End With
         txtTrackName.Enabled = myIsSingleEdit
         chkEditTrackInfo_Acs.Visible = Not myIsSingleEdit
@@ -121,16 +121,6 @@ Public Class FEdit
         ctlLimitSetting.SetData(myEditTrackInfo.TrackSetting, myEditTrackInfo.TrackCounter, myEditTrackInfo.IsExecuteCounterClear, _
                                 myOriginalTrackInfo.TrackSetting, myEditState.LimitSetting)
         SetEnabled()
-    End Sub
-
-    ''' <summary>Shows a merged flag; Indeterminate when the entries differ.</summary>
-    Private Sub SetCheck(ByVal chkTarget As CheckBox, ByVal blnValue As Boolean, ByVal objState As Parameter.CCheckBox)
-        If objState.CheckState = CheckState.Indeterminate Then
-            chkTarget.ThreeState = True
-            chkTarget.CheckState = CheckState.Indeterminate
-        Else
-            chkTarget.Checked = blnValue
-        End If
     End Sub
 
     ''' <summary>In a multi edit a text field is editable only while its tick is set.</summary>
@@ -150,25 +140,15 @@ Public Class FEdit
             End If
             .TrackInfo = txtTrackInfo.Text
             .TrackPassword = txtTrackPassword.Text
-            GetCheck(chkColorPrint_Acs, .ColorPrint.IsPrint, myEditState.ColorEnabledCheck)
-            GetCheck(chkBwPrint_Acs, .BwPrint.IsPrint, myEditState.BwEnabledCheck)
-            GetCheck(chkColorSend_Acs, .ColorSend.IsSend, myEditState.ColorSendEnabledCheck)
+            myEditState.ColorEnabledCheck.FromCheckBox(chkColorPrint_Acs, .ColorPrint.IsPrint)
+            myEditState.BwEnabledCheck.FromCheckBox(chkBwPrint_Acs, .BwPrint.IsPrint)
+            myEditState.ColorSendEnabledCheck.FromCheckBox(chkColorSend_Acs, .ColorSend.IsSend)
         End With
         myEditState.TrackInfoText.CheckState = GetTick(chkEditTrackInfo_Acs)
         myEditState.PasswordText.CheckState = GetTick(chkEditTrackPassword_Acs)
 
         ctlLimitSetting.GetData(objTrackInfo.TrackSetting, objTrackInfo.IsExecuteCounterClear, myEditState.LimitSetting)
         ctlLimitSetting.CheckIndeterminate(objTrackInfo.TrackSetting)
-    End Sub
-
-    ''' <summary>A flag left indeterminate keeps each entry's own value.</summary>
-    Private Sub GetCheck(ByVal chkTarget As CheckBox, ByRef blnValue As Boolean, ByVal objState As Parameter.CCheckBox)
-        If chkTarget.CheckState = CheckState.Indeterminate Then
-            objState.CheckState = CheckState.Indeterminate
-        Else
-            objState.CheckState = CheckState.Checked
-            blnValue = chkTarget.Checked
-        End If
     End Sub
 
     ''' <summary>A single edit writes every text field; a multi edit the ticked ones.</summary>

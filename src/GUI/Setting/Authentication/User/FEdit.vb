@@ -138,15 +138,15 @@ Public Class FEdit
             txtPassword.Text = .Password
             txtAddress.Text = .Address
             cmbTrackName.Text = .TrackName
-            SetCheck(chkColorPrint_Acs, .ColorPrint.IsPrint, myEditState.ColorEnabledCheck)
-            SetCheck(chkBwPrint_Acs, .BwPrint.IsPrint, myEditState.BwEnabledCheck)
-            SetCheck(chkColorSend_Acs, .ColorSend.IsSend, myEditState.ColorSendEnabledCheck)
-            SetCheck(chkCopy_Acs, .FunctionLimit.IsEnableCopy, myEditState.CopyEnabledCheck)
-            SetCheck(chkScan_Acs, .FunctionLimit.IsEnableScan, myEditState.ScanEnabledCheck)
-            SetCheck(chkFaxSend_Acs, .FunctionLimit.IsEnableFaxSend, myEditState.FaxEnabledCheck)
-            SetCheck(chkBox_Acs, .FunctionLimit.IsEnableBox, myEditState.BoxEnabledCheck)
-            SetCheck(chkPrint_Acs, .FunctionLimit.IsEnablePrint, myEditState.PrintEnabledCheck)
-            SetCheck(chkPrintSend_Acs, .FunctionLimit.IsEnablePrintSend, myEditState.PrintSendEnabledCheck)
+            myEditState.ColorEnabledCheck.ToCheckBox(chkColorPrint_Acs, .ColorPrint.IsPrint)
+            myEditState.BwEnabledCheck.ToCheckBox(chkBwPrint_Acs, .BwPrint.IsPrint)
+            myEditState.ColorSendEnabledCheck.ToCheckBox(chkColorSend_Acs, .ColorSend.IsSend)
+            myEditState.CopyEnabledCheck.ToCheckBox(chkCopy_Acs, .FunctionLimit.IsEnableCopy)
+            myEditState.ScanEnabledCheck.ToCheckBox(chkScan_Acs, .FunctionLimit.IsEnableScan)
+            myEditState.FaxEnabledCheck.ToCheckBox(chkFaxSend_Acs, .FunctionLimit.IsEnableFaxSend)
+            myEditState.BoxEnabledCheck.ToCheckBox(chkBox_Acs, .FunctionLimit.IsEnableBox)
+            myEditState.PrintEnabledCheck.ToCheckBox(chkPrint_Acs, .FunctionLimit.IsEnablePrint)
+            myEditState.PrintSendEnabledCheck.ToCheckBox(chkPrintSend_Acs, .FunctionLimit.IsEnablePrintSend)
         End With
         txtUserName.Enabled = myIsSingleEdit
         chkEditPassword_Acs.Visible = Not myIsSingleEdit
@@ -156,16 +156,6 @@ Public Class FEdit
         ctlLimitSetting.SetData(myEditUserInfo.AuthUserSetting, myEditUserInfo.AuthCounter, myEditUserInfo.IsExecuteCounterClear, _
                                 myOriginalUserInfo.AuthUserSetting, myEditState.LimitSetting)
         SetEnabled()
-    End Sub
-
-    ''' <summary>Shows a merged flag; Indeterminate when the users differ.</summary>
-    Private Sub SetCheck(ByVal chkTarget As CheckBox, ByVal blnValue As Boolean, ByVal objState As Parameter.CCheckBox)
-        If objState.CheckState = CheckState.Indeterminate Then
-            chkTarget.ThreeState = True
-            chkTarget.CheckState = CheckState.Indeterminate
-        Else
-            chkTarget.Checked = blnValue
-        End If
     End Sub
 
     ''' <summary>In a multi edit a text field is editable only while its tick is set.</summary>
@@ -187,15 +177,15 @@ Public Class FEdit
             .Password = txtPassword.Text
             .Address = txtAddress.Text
             .TrackName = cmbTrackName.Text
-            GetCheck(chkColorPrint_Acs, .ColorPrint.IsPrint, myEditState.ColorEnabledCheck)
-            GetCheck(chkBwPrint_Acs, .BwPrint.IsPrint, myEditState.BwEnabledCheck)
-            GetCheck(chkColorSend_Acs, .ColorSend.IsSend, myEditState.ColorSendEnabledCheck)
-            GetCheck(chkCopy_Acs, .FunctionLimit.IsEnableCopy, myEditState.CopyEnabledCheck)
-            GetCheck(chkScan_Acs, .FunctionLimit.IsEnableScan, myEditState.ScanEnabledCheck)
-            GetCheck(chkFaxSend_Acs, .FunctionLimit.IsEnableFaxSend, myEditState.FaxEnabledCheck)
-            GetCheck(chkBox_Acs, .FunctionLimit.IsEnableBox, myEditState.BoxEnabledCheck)
-            GetCheck(chkPrint_Acs, .FunctionLimit.IsEnablePrint, myEditState.PrintEnabledCheck)
-            GetCheck(chkPrintSend_Acs, .FunctionLimit.IsEnablePrintSend, myEditState.PrintSendEnabledCheck)
+            myEditState.ColorEnabledCheck.FromCheckBox(chkColorPrint_Acs, .ColorPrint.IsPrint)
+            myEditState.BwEnabledCheck.FromCheckBox(chkBwPrint_Acs, .BwPrint.IsPrint)
+            myEditState.ColorSendEnabledCheck.FromCheckBox(chkColorSend_Acs, .ColorSend.IsSend)
+            myEditState.CopyEnabledCheck.FromCheckBox(chkCopy_Acs, .FunctionLimit.IsEnableCopy)
+            myEditState.ScanEnabledCheck.FromCheckBox(chkScan_Acs, .FunctionLimit.IsEnableScan)
+            myEditState.FaxEnabledCheck.FromCheckBox(chkFaxSend_Acs, .FunctionLimit.IsEnableFaxSend)
+            myEditState.BoxEnabledCheck.FromCheckBox(chkBox_Acs, .FunctionLimit.IsEnableBox)
+            myEditState.PrintEnabledCheck.FromCheckBox(chkPrint_Acs, .FunctionLimit.IsEnablePrint)
+            myEditState.PrintSendEnabledCheck.FromCheckBox(chkPrintSend_Acs, .FunctionLimit.IsEnablePrintSend)
         End With
         myEditState.PasswordText.CheckState = GetTick(chkEditPassword_Acs)
         myEditState.MailAddressText.CheckState = GetTick(chkEditAddress_Acs)
@@ -203,16 +193,6 @@ Public Class FEdit
 
         ctlLimitSetting.GetData(objUserInfo.AuthUserSetting, objUserInfo.IsExecuteCounterClear, myEditState.LimitSetting)
         ctlLimitSetting.CheckIndeterminate(objUserInfo.AuthUserSetting)
-    End Sub
-
-    ''' <summary>A flag left indeterminate keeps each user's own value.</summary>
-    Private Sub GetCheck(ByVal chkTarget As CheckBox, ByRef blnValue As Boolean, ByVal objState As Parameter.CCheckBox)
-        If chkTarget.CheckState = CheckState.Indeterminate Then
-            objState.CheckState = CheckState.Indeterminate
-        Else
-            objState.CheckState = CheckState.Checked
-            blnValue = chkTarget.Checked
-        End If
     End Sub
 
     ''' <summary>A single edit writes every text field; a multi edit the ticked ones.</summary>
