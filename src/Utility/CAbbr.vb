@@ -464,9 +464,9 @@ Namespace Utility
       If _SendMode = CEnumDefine.SendModeType.Fax Then
         Exit Sub
       ElseIf _SendMode = CEnumDefine.SendModeType.SipFax Then
-        ' Every entry is converted whatever its current mode. The fax number moves into the SipFax
-        ' field and the fax field is emptied.
+        ' Each fax entry is converted. The fax number moves into the SipFax field and the fax field is emptied.
         For Each objAbbr As DataObjectV23.Device.Address.CAbbr In objAbbrCollection
+          If objAbbr.SendConfiguration.AddressInfo.SendMode <> CEnumDefine.SendModeType.Fax.ToString Then Continue For
           objAbbr.SendConfiguration.AddressInfo.SendMode = CEnumDefine.SendModeType.SipFax.ToString
           objAbbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber = objAbbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber
           objAbbr.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = ""

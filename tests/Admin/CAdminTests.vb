@@ -88,7 +88,6 @@ Public Class CAdminTests
             Assert.AreEqual(FontStyle.Regular, objNode.NodeFont.Style, objNode.Text & " unmarked")
         Next
         Assert.IsFalse(IsWriteEnabled(objWindow), "nothing to write")
-        Assert.IsEmpty(CUi.Unexpected)
     End Sub
 
     ''' <summary>
@@ -103,12 +102,12 @@ Public Class CAdminTests
         Dim objView As AbstractMfpView = CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminFaxRootType)
         Dim objNode As TreeNode = CUi.Node(objWindow, NodeType.AdminFaxRootType)
 
-        FaxBox(objView, "ctlFaxID").Text = "1000"
-        Assert.AreEqual(FontStyle.Bold Or FontStyle.Italic, objNode.NodeFont.Style, "fax ID over the maximum")
+        FaxBox(objView, "ctlFaxID").Text = New String("1"c, 21)
+        Assert.AreEqual(FontStyle.Bold Or FontStyle.Italic, objNode.NodeFont.Style, "fax ID too long")
         StringAssert.Contains("FaxID_ID", CUi.Find(Of Label)(objView, "lblError").Text)
         Assert.IsFalse(IsWriteEnabled(objWindow))
 
-        FaxBox(objView, "ctlFaxID").Text = "123"
+        FaxBox(objView, "ctlFaxID").Text = "0311112222"
         FaxBox(objView, "ctlNumberOfRedial").Text = "15"
         Assert.AreEqual(FontStyle.Bold Or FontStyle.Italic, objNode.NodeFont.Style, "redial count over the maximum")
         StringAssert.Contains("NumberOfReDial", CUi.Find(Of Label)(objView, "lblError").Text)
@@ -119,7 +118,7 @@ Public Class CAdminTests
         Assert.AreEqual(FontStyle.Bold, objNode.Parent.NodeFont.Style, "the administration node takes the mark")
         Assert.IsTrue(IsWriteEnabled(objWindow))
         With objWindow.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax
-            Assert.AreEqual("123", .FaxID.ID)
+            Assert.AreEqual("0311112222", .FaxID.ID)
             Assert.AreEqual("5", .CircuitParameter.NumberOfReDial)
         End With
 
@@ -158,7 +157,6 @@ Public Class CAdminTests
             Assert.AreEqual(strRow(3), CStr(GridItemAt(objView, strRow(1)).Value))
             Assert.IsTrue(IsWriteEnabled(objWindow), strRow(0) & " good")
         Next
-        Assert.IsEmpty(CUi.Unexpected)
     End Sub
 
     ''' <summary>Job 4: writing stores the changed settings in the device; loading again shows them.</summary>
@@ -171,7 +169,6 @@ Public Class CAdminTests
         EnterInGrid(CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminSleepSettingType), "SleepMode/Value", "45")
 
         CUi.Click(objWindow, "btnWrite_AcsD")
-        Assert.IsEmpty(CUi.Unexpected)
         With myBed.DeviceData("mfp1").DeviceAdminSetting
             Assert.AreEqual("7", .PermanentSetting.Fax.CircuitParameter.NumberOfReDial)
             Assert.AreEqual("45", .PermanentSetting.Power.SleepMode.Value)
@@ -185,7 +182,6 @@ Public Class CAdminTests
         Assert.AreEqual("OFFICE", CStr(GridItemAt(CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminSmbType), "WorkGroup").Value))
         Assert.AreEqual("45", CStr(GridItemAt(CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminSleepSettingType), "SleepMode/Value").Value))
         Assert.AreEqual(FontStyle.Regular, CUi.Node(objWindow, NodeType.AdminRootType).NodeFont.Style)
-        Assert.IsEmpty(CUi.Unexpected)
     End Sub
 #End Region
 

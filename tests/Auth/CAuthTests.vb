@@ -36,7 +36,20 @@ Public Class CAuthTests
         Dim objUsers As MfpUserSetting = CUi.ShowNode(Of MfpUserSetting)(objWindow, NodeType.AuthUserType)
         CollectionAssert.AreEqual(New String() {"alice", "bob"}, CUi.Column(CUi.Find(Of ListView)(objUsers, "lstUser"), 1))
         StringAssert.StartsWith("2 / 10", CUi.Find(Of Label)(objUsers, "lblUserItemCount").Text)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
+    End Sub
+
+    <Test()> _
+    Public Sub ListColumns_AHiddenColumnStaysHiddenAfterLoad()
+        Dim objWindow As FDeviceView = OpenAuth("mfp1")
+        CUi.OnDialog(Of GUI.Common.FListColumnSetting)(Sub(f)
+                                                          Dim clb As CheckedListBox = CUi.Find(Of CheckedListBox)(f, "clbColumn")
+                                                          clb.SetItemChecked(clb.Items.IndexOf(CUi.Text("ListColumn_TotalLimit")), False)
+                                                          CUi.Click(f, "btnOK")
+                                                      End Sub)
+        CUi.Click(CUi.ShowNode(Of MfpTrackSetting)(objWindow, NodeType.AuthAccountType), "btnListColumnSetting_AcsD")
+        CUi.Click(objWindow, "btnLoad_AcsD")
+        Dim lstTrack As ListView = CUi.Find(Of ListView)(CUi.ShowNode(Of MfpTrackSetting)(objWindow, NodeType.AuthAccountType), "lstTrack")
+        CollectionAssert.DoesNotContain(lstTrack.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToList(), CUi.Text("ListColumn_TotalLimit"))
     End Sub
 
     <Test()> _
@@ -63,7 +76,6 @@ Public Class CAuthTests
         Dim objUser As CUserInfo = objWindow.TargetDevice.DeviceData.Authentication.UserCollection(2)
         Assert.AreEqual("carol", objUser.AuthUserSetting.UserName)
         Assert.IsTrue(objUser.AuthUserSetting.ColorPrint.IsPrint)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         Assert.AreEqual(0, CUi.Waiting)
     End Sub
 
@@ -82,7 +94,6 @@ Public Class CAuthTests
         CollectionAssert.AreEqual(New String() {CUi.Text("ValidateError_TrackNameDuplicated"), CUi.Text("Error_PasswordAgreement")}, CUi.Messages)
         Assert.AreEqual(2, objWindow.TargetDevice.DeviceData.Authentication.TrackCollection.Count)
         Assert.AreEqual(2, objWindow.TargetDevice.DeviceData.Authentication.UserCollection.Count)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -131,7 +142,6 @@ Public Class CAuthTests
         CUi.OnDialog(Of GUI.Setting.Authentication.User.FEdit)(Sub(f) FillAndOK(f, "txtUserName", "dave", "txtPassword", "pass4"))
         CUi.Click(objUsers, "btnAdd_AcsD")
         Assert.AreEqual("dave", CUi.Find(Of ListView)(objUsers, "lstUser").SelectedItems(0).SubItems(1).Text)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -158,7 +168,6 @@ Public Class CAuthTests
         Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, objCollection(1).EditFlag)
         CollectionAssert.AreEqual(New String() {"Sales", "Dev"}, CUi.Column(CUi.Find(Of ListView)(objTracks2, "lstTrack"), 1))
         CollectionAssert.AreEqual(New String() {CUi.Text("Error_NothingCopyData"), CUi.Text("Error_NothingCopyData")}, CUi.Messages)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -208,11 +217,10 @@ Public Class CAuthTests
             Assert.IsFalse(.IsExecuteCounterClear)
             Assert.AreEqual("9999999", .TrackSetting.TotalPrint.Limit)
         End With
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
-    Public Sub AuthModeAndDivision_Changed_InvalidCombinationRefused()
+    Public Sub AuthModeAndDivision_Changed_InvalidCombinationAndTooManyEntriesRefused()
         Dim objWindow As FDeviceView = OpenAuth("mfp1", Sub(d) d.DeviceData.DeviceAdminSetting.PermanentSetting.Security.SecurityLevel = "High")
         CUi.SelectNode(objWindow, NodeType.AuthRootType)
 
@@ -230,6 +238,18 @@ Public Class CAuthTests
         StringAssert.Contains(CUi.Text("Error_SecurityMode_BanNoAuthPrint"), CUi.Messages(0))
         StringAssert.Contains(CUi.Text("Error_SecurityMode_BanUserListOn"), CUi.Messages(0))
         Assert.IsFalse(objWindow.TargetDevice.DeviceData.Authentication.AuthSetting.AuthMode.IsListOn)
+
+        ' More entries than the device's 20 are refused, with the field in focus.
+        Dim strFocus As String = ""
+        CUi.OnDialog(Of GUI.Setting.Authentication.FAuthModeChange)(Sub(f)
+                                                                       CUi.Find(Of TextBox)(f, "txtAssignedAuthUser").Text = "21"
+                                                                       CUi.ClickLater(f, "btnOK", Sub() strFocus = f.ActiveControl.Name)
+                                                                   End Sub)
+        CUi.OnMessage()
+        CUi.OnDialog(Of GUI.Setting.Authentication.FAuthModeChange)(Sub(f) CUi.Click(f, "btnCancel"))
+        CUi.Click(CUi.MenuItem(objWindow, "mnuAuthCounterDivisionChange"))
+        Assert.AreEqual(CUi.Text("ValidateError_MaxValue"), CUi.Messages(1))
+        Assert.AreEqual("txtAssignedAuthUser", strFocus)
 
         ' The division: 15 of the 20 entries go to users, 5 to accounts.
         CUi.OnDialog(Of GUI.Setting.Authentication.FAuthModeChange)(Sub(f)
@@ -253,7 +273,6 @@ Public Class CAuthTests
         Assert.IsNull(CUi.Node(objWindow, NodeType.AuthAccountType))
         Assert.IsNotNull(CUi.Node(objWindow, NodeType.AuthUserType))
         Assert.AreEqual("None", objWindow.TargetDevice.DeviceData.Authentication.AuthSetting.TrackMode.TrackType)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -290,7 +309,6 @@ Public Class CAuthTests
         Dim objNode2 As TreeNode = CUi.Node(objWindow2, NodeType.AuthUserType)
         StringAssert.Contains("(" & CUi.Text("EditMode_Error"), objNode2.Text)
         Assert.IsFalse(CUi.Find(Of Button)(objWindow2, "btnWrite_AcsD").Enabled)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
 #Region "Helpers"

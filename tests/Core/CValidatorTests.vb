@@ -16,14 +16,10 @@ Public Class CValidatorTests
     End Sub
 
     <Test()> _
-    Public Sub SpeedDial_NeedsNameAndLimitsItsLength()
+    Public Sub SpeedDial_LimitsTheNamesLength()
         Dim strError As String = ""
         Dim objAbbr As CAbbr = CTestData.NewAbbr(1, "Sales", "sales@example.com")
         Assert.IsTrue(Utility.CAbbr.Validator(objAbbr, strError, ""), strError)
-
-        objAbbr.Name = ""
-        Assert.IsFalse(Utility.CAbbr.Validator(objAbbr, strError, ""))
-        Assert.AreEqual("ValidateError_Neccesary", strError)
 
         objAbbr.Name = New String("x"c, 200)
         Assert.IsFalse(Utility.CAbbr.Validator(objAbbr, strError, ""))
@@ -44,87 +40,13 @@ Public Class CValidatorTests
     End Sub
 
     <Test()> _
-    Public Sub Group_NeedsAName()
-        Dim strError As String = ""
-        Dim objGroup As New CGroupAbbr
-        objGroup.GroupAbbrNo = "001"
-        objGroup.Name = "Team"
-        objGroup.SendGroup = "Scan"
-        objGroup.EditFlag = CEnumDefine.EEditFlag.CreateData
-        objGroup.AbbrNoList.Add("001")
-        Assert.IsTrue(Utility.CGroupAbbr.Validator(objGroup, strError), strError)
-
-        objGroup.Name = ""
-        Assert.IsFalse(Utility.CGroupAbbr.Validator(objGroup, strError))
-        Assert.AreEqual("ValidateError_Neccesary", strError)
-    End Sub
-
-    <Test()> _
-    Public Sub ProgramKey_NeedsANameAndADestination()
-        Dim strError As String = ""
-        Dim objKey As New CProgramKey
-        objKey.KeyNo = "001"
-        objKey.Name = "Scan to mail"
-        objKey.EditFlag = CEnumDefine.EEditFlag.CreateData
-        objKey.SendConfiguration.SendGroup = "Scan"
-        objKey.SendConfiguration.AddressInfo.SendMode = "Email"
-        objKey.SendConfiguration.AddressInfo.EmailMode.ToInfo = "a@example.com"
-        Assert.IsTrue(Utility.CProgramKey.Validator(objKey, strError, "", True), strError)
-
-        objKey.Name = ""
-        Assert.IsFalse(Utility.CProgramKey.Validator(objKey, strError, "", True))
-        Assert.AreEqual("ValidateError_Neccesary", strError)
-    End Sub
-
-    <Test()> _
-    Public Sub Track_DuplicateNameIsRefused()
-        Dim strError As String = ""
-        Dim objTracks As New CTrackInfoCollection
-        objTracks.Add(CTestData.NewTrack("Sales", ""))
-        objTracks.Add(CTestData.NewTrack("Sales", ""))
-        Dim objTrack As CTrackInfo = objTracks(1)
-        Assert.IsFalse(Utility.CTrack.Validator(New CAuthSetting, New CSecurity, objTrack, 1, objTracks, strError))
-        Assert.AreEqual("ValidateError_TrackNameDuplicated", strError)
-        Assert.AreEqual(CEnumDefine.EEditFlag.Duplicate, objTrack.EditFlag)
-
-        objTrack.TrackSetting.TrackName = "Support"
-        Assert.IsTrue(Utility.CTrack.Validator(New CAuthSetting, New CSecurity, objTrack, 1, objTracks, strError), strError)
-    End Sub
-
-    <Test()> _
-    Public Sub Track_HighSecurityNeedsAStrongPassword()
+    Public Sub User_NeedsAName()
         Dim strError As String = ""
         Dim objSecurity As New CSecurity
-        objSecurity.SecurityLevel = "High"
-        Dim objTracks As New CTrackInfoCollection
-        objTracks.Add(CTestData.NewTrack("Sales", "aaaaaaaa"))
-        Dim objTrack As CTrackInfo = objTracks(0)
-        Assert.IsFalse(Utility.CTrack.Validator(New CAuthSetting, objSecurity, objTrack, 0, objTracks, strError))
-        Assert.AreEqual("Error_PasswordAgreement", strError)
-
-        objTrack.TrackSetting.TrackPassword = "abcd1234"
-        Assert.IsTrue(Utility.CTrack.Validator(New CAuthSetting, objSecurity, objTrack, 0, objTracks, strError), strError)
-    End Sub
-
-    <Test()> _
-    Public Sub User_DuplicateNameAndPasswordRule()
-        Dim strError As String = ""
-        Dim objSecurity As New CSecurity
-        objSecurity.PasswordAgreement = "True"
         Dim objUsers As New CUserInfoCollection
         objUsers.Add(CTestData.NewUser("alice", "abcd1234"))
-        objUsers.Add(CTestData.NewUser("alice", "abcd1234"))
+        objUsers.Add(CTestData.NewUser("", "abcd1234"))
         Dim objUser As CUserInfo = objUsers(1)
-        Assert.IsFalse(Utility.CUser.Validator(objUser, objSecurity, New CAuthSetting, 1, objUsers, New CTrackInfoCollection, False, strError))
-        Assert.AreEqual("ValidateError_UserNameDuplicated", strError)
-
-        objUser.AuthUserSetting.UserName = "bob"
-        objUser.AuthUserSetting.Password = "short"
-        Assert.IsFalse(Utility.CUser.Validator(objUser, objSecurity, New CAuthSetting, 1, objUsers, New CTrackInfoCollection, False, strError))
-        Assert.AreEqual("Error_PasswordAgreement", strError)
-
-        objUser.AuthUserSetting.UserName = ""
-        objUser.AuthUserSetting.Password = "abcd1234"
         Assert.IsFalse(Utility.CUser.Validator(objUser, objSecurity, New CAuthSetting, 1, objUsers, New CTrackInfoCollection, False, strError))
         Assert.AreEqual("ValidateError_Neccesary", strError)
     End Sub

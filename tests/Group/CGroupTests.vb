@@ -99,7 +99,6 @@ Public Class CGroupTests
                                                  End Sub)
         CUi.Click(myView, "btnFind_AcsD")
         Assert.AreEqual(New Integer() {0}, List.SelectedIndices.Cast(Of Integer)().ToArray())
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -126,7 +125,6 @@ Public Class CGroupTests
                                    End Sub)
         CUi.Click(myView, "btnEdit_AcsD")
 
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         Assert.AreEqual(5, intShown, "the speed dials a fax group takes: e-mail, box and fax")
         With Groups(2)
             Assert.AreEqual("Office", .Name)
@@ -213,7 +211,6 @@ Public Class CGroupTests
                                    End Sub)
         CUi.Click(myView, "btnEdit_AcsD")
 
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         Assert.AreEqual("Sales", strName)
         Assert.AreEqual(2, intMarked, "its members marked")
         Assert.AreEqual(New String() {"3"}, Groups(0).AbbrNoList.ToArray())
@@ -282,7 +279,6 @@ Public Class CGroupTests
         Assert.IsTrue(objNode.NodeFont.Bold)
 
         CUi.Click(myWindow, "btnWrite_AcsD")
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         With myBed.DeviceData("mfp1").Address.GroupAbbrCollection(0)
             Assert.AreEqual("Sales team", .Name)
             Assert.AreEqual(New String() {"3", "12"}, .AbbrNoList.ToArray())

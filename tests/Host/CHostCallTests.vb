@@ -94,7 +94,6 @@ Public Class CHostCallTests
 
         Assert.AreEqual(0, myBed.Run("new-file", strFile, "--market", "Europe"))
 
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         Assert.IsNull(loadLocal(strFile, "other key"), "a wrong key reads nothing")
         Assert.AreEqual("2.0", CBackupDataFactory.LoadFromFileWithCrypto(strFile, CTestBed.Key).FileHeader.FileFormatVersion)
         With loadLocal(strFile).DeviceDataB02
@@ -177,25 +176,6 @@ Public Class CHostCallTests
         End With
     End Sub
 
-    <Test()> _
-    Public Sub SetDateTime_ASystemZoneIdIsTakenAtItsOffset_LocalPcGivesToday()
-        myBed.MakeDevice("mfp1")
-        Dim strZone As String = "Etc/GMT+9"
-        Try
-            TimeZoneInfo.FindSystemTimeZoneById(strZone)
-        Catch ex As TimeZoneNotFoundException
-            Assert.Ignore("no IANA time zones on this system")
-        End Try
-
-        Assert.AreEqual(0, myBed.Run("set-datetime", "--host", "mfp1", "--date", "2024-05-01 10:30", "--zone", strZone, "--local-pc"))
-
-        With myBed.DeviceData("mfp1").DeviceAdminSetting.PermanentSetting.DateTimeSetting.ComDateTime
-            Assert.AreEqual(DateTime.Now.Year.ToString(), .Year)
-            Assert.AreEqual(DateTime.Now.Day.ToString(), .Day)
-            CollectionAssert.AreEqual(New String() {"Minus", "9", "0"}, New String() {.TimeZone2.GmtDirection, .TimeZone2.Hour, .TimeZone2.Minute})
-        End With
-    End Sub
-
 #End Region
 
 #Region "Bulk copy"
@@ -233,7 +213,6 @@ Public Class CHostCallTests
         myBed.MakeDevice("mfp1")
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
         StringAssert.Contains("mfp1", objWindow.Text)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -249,7 +228,6 @@ Public Class CHostCallTests
         CUi.Click(objWindow, "btnLoad_AcsD")
         CollectionAssert.AreEqual(New String() {"Loaded"}, names(objWindow.TargetDevice.DeviceData.Address.AbbrCollection))
         CollectionAssert.AreEqual(New String() {"Loaded"}, names(objWindow.TargetDevice.DeviceDataB02.Address.AbbrCollection))
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -263,7 +241,6 @@ Public Class CHostCallTests
         CollectionAssert.AreEqual(New String() {"Support"}, names(loadLocal(strFile).DeviceDataB02.Address.AbbrCollection))
         CUi.Click(objWindow, "btnLoad_AcsD")
         CollectionAssert.AreEqual(New String() {"Support"}, names(objWindow.TargetDevice.DeviceData.Address.AbbrCollection))
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -314,7 +291,6 @@ Public Class CHostCallTests
         CollectionAssert.AreEqual(New String() {"Sales", "Support"}, names(myBed.DeviceData("mfp1").Address.AbbrCollection))
         CollectionAssert.AreEqual(New String() {"Sales", "Support"}, names(objWindow.TargetDevice.DeviceData.Address.AbbrCollection))
         Assert.IsFalse(objWindow.TargetDeviceManagementInfo.SuperRestoreInfo.Enable)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _

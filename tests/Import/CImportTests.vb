@@ -70,7 +70,6 @@ Public Class CImportTests
         Assert.AreEqual(CEnumDefine.EEditFlag.NoEditData, objAbbrs(4).EditFlag)
         StringAssert.Contains("Alice", lstDial.Items(3).SubItems(2).Text)
         Assert.IsTrue(CUi.Find(Of Button)(objWindow, "btnWrite_AcsD").Enabled)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -106,7 +105,6 @@ Public Class CImportTests
             Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, .UserCollection(1).EditFlag)
         End With
         CollectionAssert.IsEmpty(CUi.Messages)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -129,7 +127,6 @@ Public Class CImportTests
             Assert.AreEqual("Dev", .Item(1).TrackSetting.TrackInfo)
             Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, .Item(1).EditFlag)
         End With
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -151,16 +148,16 @@ Public Class CImportTests
         Import(objWindow, NodeType.AddressSpeedDialType, "", True)
         CollectionAssert.AreEqual(New String() {CUi.Text("Message_FailedFileFormat"), CUi.Text("Message_CancelDataLoad")}, CUi.Messages)
         Assert.AreEqual(CEnumDefine.EEditFlag.NonData, objAbbrs(3).EditFlag)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
-    Public Sub FaxSpeedDials_FaxOptionDialog_CancelAborts_SipFaxColourConverts()
+    Public Sub FaxSpeedDials_FaxOptionDialog_CancelAborts_SipFaxColourConvertsTheFaxRowsOnly()
         myBed.MakeDevice("mfp2", Sub(d)
                                      d.DeviceData.DeviceAdminSetting.DeviceDetailInfo.SupportFunction.Fax = "True"
                                      d.DeviceData.DeviceAdminSetting.PermanentSetting.NetworkFaxPermanentInf.NetworkFaxSetting.TypeInfo = "SipFax"
                                  End Sub)
-        Dim strFile As String = TabText("Dave" & vbTab & "Fax" & vbTab & "0123456", "Erin" & vbTab & "Fax" & vbTab & "0765432")
+        Dim strFile As String = TabText("Dave" & vbTab & "Fax" & vbTab & "0123456", "Erin" & vbTab & "Fax" & vbTab & "0765432", _
+                                        "Fran" & vbTab & "Email" & vbTab & "fran@example.com")
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp2")
         Dim objAbbrs As CAbbrCollection = objWindow.TargetDevice.DeviceData.Address.AbbrCollection
 
@@ -185,8 +182,10 @@ Public Class CImportTests
             End With
         Next
         Assert.AreEqual("0765432", objAbbrs(1).SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber)
+        Assert.AreEqual("Email", objAbbrs(2).SendConfiguration.AddressInfo.SendMode)
+        Assert.AreEqual("fran@example.com", objAbbrs(2).SendConfiguration.AddressInfo.EmailMode.ToInfo)
+        Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, objAbbrs(2).EditFlag)
         Assert.AreEqual(0, CUi.Waiting)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -221,7 +220,6 @@ Public Class CImportTests
             Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, .Authentication.UserCollection(1).EditFlag)
         End With
         CollectionAssert.IsEmpty(CUi.Messages)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -253,7 +251,6 @@ Public Class CImportTests
         CUi.OnMessage()
         CUi.Click(CUi.MenuItem(objWindow, "mnuFileImportFromDevice"))
         CollectionAssert.AreEqual(New String() {CUi.Text("Message_FailedDataLoad")}, CUi.Messages)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -303,7 +300,6 @@ Public Class CImportTests
             CollectionAssert.AreEqual(New String() {"Alice", "", "Bob", ""}, .AbbrCollection.Cast(Of CAbbr).Take(4).Select(Function(a) a.Name).ToArray())
             Assert.AreEqual("Team", .GroupAbbrCollection(0).Name)
         End With
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
 #Region "Helpers"

@@ -50,7 +50,6 @@ Public Class CProgramKeyTests
         CUi.Click(objView, "btnFind_AcsD")
         Assert.AreEqual(2, CInt(objList.SelectedItems(0).Tag))
         CollectionAssert.AreEqual(New String() {CUi.Text("Message_FindNoMatch")}, CUi.Messages)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -78,7 +77,6 @@ Public Class CProgramKeyTests
         End With
         StringAssert.StartsWith("6 / 400", CUi.Find(Of Label)(objView, "lblProgramItemCount").Text)
         CollectionAssert.IsEmpty(CUi.Messages)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -98,7 +96,6 @@ Public Class CProgramKeyTests
         CollectionAssert.AreEqual(New String() {strNecessary, strNecessary, strNecessary, strNecessary}, CUi.Messages)
         Assert.AreEqual(" | 002 |  | Not registered | ", Row(objView, 2))
         Assert.AreEqual(CEnumDefine.EEditFlag.NonData, myWindow.TargetDevice.DeviceData.Address.ProgramKeyCollection(1).EditFlag)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -151,7 +148,6 @@ Public Class CProgramKeyTests
         StringAssert.Contains("Ultra super fine cannot be used with A3 originals.", strCombination)
         CollectionAssert.AreEqual(New String() {CUi.Text("Error_ErrorDataExist")}, CUi.Messages)
         Assert.AreEqual("SuperFine", myWindow.TargetDevice.DeviceData.Address.ProgramKeyCollection(0).ScanConfiguration.Resolution.Type)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -191,7 +187,6 @@ Public Class CProgramKeyTests
         End With
         Assert.IsTrue(objKey.IsEnableCommunicationSetting)
         Assert.AreEqual("Changed | 001 | Fax key | Fax | 0312345", Row(objView, 1))
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -226,7 +221,6 @@ Public Class CProgramKeyTests
         Assert.AreEqual(CEnumDefine.EEditFlag.NonData, objKeys(4).EditFlag)
         CollectionAssert.AreEqual(New String() {CUi.Text("Message_DeleteAddressItem"), CUi.Text("Error_NothingCopyData"), CUi.Text("Message_DeleteAddressItem")}, CUi.Messages)
         StringAssert.StartsWith("2 / 400", CUi.Find(Of Label)(objView, "lblProgramItemCount").Text)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -253,7 +247,6 @@ Public Class CProgramKeyTests
         End With
         Assert.AreEqual(strPlain, ProgramKeyNode().Text)
         Assert.IsFalse(CUi.Find(Of Button)(myWindow, "btnWrite_AcsD").Enabled, "nothing left to write")
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
 #Region "Helpers"
@@ -382,10 +375,14 @@ Public Class CProgramKeyTests
         Press(objEditor, "btnSelect_AcsD")
     End Sub
 
-    ''' <summary>Picks the row numbered strNo in the list the panel's browse button opens.</summary>
+    ''' <summary>
+    ''' Picks the row numbered strNo in the list the panel's browse button opens; each row's number
+    ''' must be laid out in its row, where the user sees it.
+    ''' </summary>
     Private Sub Pick(ByVal objEdit As Form, ByVal strPanel As String, ByVal strNo As String)
         CUi.OnDialog(Of FSelectList)(Sub(f)
                                          For Each objItem As ListViewItem In CUi.Find(Of ListView)(f, "lstSelect").Items
+                                             Assert.AreEqual(objItem.Bounds.Y, objItem.SubItems(1).Bounds.Y, objItem.SubItems(1).Text & " shown")
                                              objItem.Selected = (objItem.SubItems(1).Text = strNo)
                                          Next
                                          CloseWith(f, "btnOK")

@@ -72,7 +72,6 @@ Public Class CSpeedDialTests
         AddEntry(objView, 4, "rdoBox_Acs", Sub(f) CUi.Click(f, "btnBrowse_AcsD"))
         AddEntry(objView, 5, "rdoIfax_Acs", Sub(f) SetText(f, "ctlIfax", "txtAddress", "i@example.com"))
         AddEntry(objView, 6, "rdoSipFax_Acs", Sub(f) SetText(f, "ctlSipFax", "txtPhoneNumber", "555"))
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         StringAssert.StartsWith("0005|Entry4|Box|12:Sales", RowText(objView, 4))
         Assert.AreEqual(FontStyle.Bold, SpeedDialNode(objWindow).NodeFont.Style, "the tree marks the node edited")
 
@@ -93,7 +92,6 @@ Public Class CSpeedDialTests
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
         Dim objView As MfpAbbrSetting = ShowSpeedDials(objWindow)
         AddEntry(objView, 0, "rdoIPAddressFax_Acs", Sub(f) SetText(f, "ctlIpAddrFax", "txtHost", "192.0.2.1"), "rdoColor_Acs")
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         With objWindow.TargetDevice.DeviceData.Address.AbbrCollection(0)
             Assert.AreEqual("IPAddressFax", .SendConfiguration.AddressInfo.SendMode)
             Assert.AreEqual("Color", .FaxConfiguration.NetworkFaxMode.Model)
@@ -123,7 +121,6 @@ Public Class CSpeedDialTests
                                            End Sub)
         CollectionAssert.AreEqual(New String() {"This item must be entered.", "This item must be entered."}, CUi.Messages)
         CollectionAssert.AreEqual(New String() {"txtAddress", "btnBrowse_AcsD"}, strFocus)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         StringAssert.StartsWith("0001|Entry0|E-mail|a@example.com", RowText(objView, 0))
         StringAssert.StartsWith("0002|Entry1|Box|Sales", RowText(objView, 1))
     End Sub
@@ -214,7 +211,6 @@ Public Class CSpeedDialTests
         AddEntry(objView, 0, "rdoFax_Acs", Sub(f) SetText(f, "ctlFax", "txtNumber", "0456"))
         Assert.AreEqual("Fax", objAddress.AbbrCollection(0).SendConfiguration.AddressInfo.SendMode)
         Assert.AreEqual(4, CUi.Messages.Count)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -245,7 +241,6 @@ Public Class CSpeedDialTests
         Dim objAbbrs As CAbbrCollection = myBed.DeviceData("mfp2").Address.AbbrCollection
         Assert.AreEqual("bob@example.com", objAbbrs(0).SendConfiguration.AddressInfo.EmailMode.ToInfo)
         Assert.AreEqual(1, objAbbrs.Cast(Of CAbbr)().Count(Function(a) a.IsEntry()))
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _

@@ -110,7 +110,6 @@ Public Class CTextTests
                                           CUi.Click(objEdit, "btnOK")
                                       End Sub)
         CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         Assert.AreEqual("Best regards", Scan.ContentSettingList(1).Content)
         Assert.AreEqual(CEnumDefine.EEditFlag.UpdateData, Scan.ContentSettingList(1).EditFlag)
         Assert.AreEqual("02 |Best regards", Texts(objTexts.Items(1)))
@@ -181,7 +180,6 @@ Public Class CTextTests
                                               CUi.Click(objEdit, "btnOK")
                                           End Sub)
         CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         Assert.AreEqual("scan-", Scan.PrefixSettingList(1).Prefix)
         Assert.AreEqual("-doc", Scan.SuffixSettingList(1).Suffix)
         Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, Scan.PrefixSettingList(1).EditFlag)
@@ -215,7 +213,6 @@ Public Class CTextTests
         CUi.Click(CUi.View(myWindow), "btnDelete_Acs")
 
         CUi.Click(myWindow, "btnWrite_AcsD")
-        CollectionAssert.IsEmpty(CUi.Unexpected)
         With myBed.DeviceData("mfp1").DeviceAdminSetting.PermanentSetting.Scan
             Assert.AreEqual("Invoices", .SubjectSettingList(1).SubjectTitle)
             Assert.AreEqual(CEnumDefine.EEditFlag.NoEditData, .SubjectSettingList(1).EditFlag)

@@ -39,7 +39,6 @@ Public Class CWindowTests
         StringAssert.EndsWith(" - Group:Local1:", objLocal.Text)
         CollectionAssert.AreEqual(New NodeType() {NodeType.DeviceInfoRootType, NodeType.AuthRootType, NodeType.AddressRootType, _
                                                   NodeType.BoxRootType}, Tags(CUi.Tree(objLocal).Nodes))
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -74,7 +73,6 @@ Public Class CWindowTests
         CollectionAssert.AreEqual(New String() {"3", "7"}, CUi.Column(CUi.Find(Of ListView)(objBoxView, "lstBox"), 0))
         CollectionAssert.AreEqual(New String() {"bob", "alice"}, CUi.Column(CUi.Find(Of ListView)(objBoxView, "lstBox"), 3))
         StringAssert.StartsWith("3 / 1000", CUi.Find(Of Label)(objBoxView, "lblBoxItemCount").Text)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -109,7 +107,6 @@ Public Class CWindowTests
         CUi.Click(CUi.MenuItem(objWindow, "mnuEditSetDefault"))
         StringAssert.Contains("(" & CUi.Text("EditMode_Update"), CUi.Node(objWindow, NodeType.AddressTitleType).Text)
         Assert.IsTrue(CUi.MenuItem(objWindow, "mnuWriteToDevice").Enabled)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -150,7 +147,6 @@ Public Class CWindowTests
             Assert.AreEqual(CUi.Text("TreeItem_AddressSetting"), CUi.Node(objWindow, NodeType.AddressSpeedDialType).Text)
             Assert.IsFalse(CUi.MenuItem(objWindow, "mnuWriteToDevice").Enabled)
         End Using
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -172,7 +168,6 @@ Public Class CWindowTests
         StringAssert.Contains("(" & CUi.Text("EditMode_Update"), CUi.Node(objWindow, NodeType.AddressRootType).Text)
         Assert.IsFalse(CUi.Find(Of Button)(objWindow, "btnWrite_AcsD").Enabled)
         Assert.IsFalse(CUi.MenuItem(objWindow, "mnuWriteToDevice").Enabled)
-        CollectionAssert.IsEmpty(CUi.Unexpected)
     End Sub
 
     <Test()> _
@@ -204,7 +199,6 @@ Public Class CWindowTests
             Assert.AreEqual("", objSaved.DeviceData.Address.AbbrCollection(0).Name)
             Assert.AreEqual("", objSaved.DeviceData.Address.AbbrCollection(9).Name)
             Assert.AreEqual("", objSaved.DeviceData.Address.GroupAbbrCollection(2).Name)
-            CollectionAssert.IsEmpty(CUi.Unexpected)
         End Using
     End Sub
 

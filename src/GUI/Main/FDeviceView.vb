@@ -284,15 +284,23 @@ Public Class FDeviceView
     End Sub
 
     ''' <summary>
-    ''' Shows a device anew: new parameter info, no screens yet, the tree of the loaded functions,
-    ''' the node that was selected (or the device info), and the tree marks.
+    ''' Shows a device anew: new parameter info that keeps the window's list columns, no screens yet,
+    ''' the tree of the loaded functions, the node that was selected (or the device info), and the tree marks.
     ''' </summary>
     Private Sub ShowDevice(ByVal objDevice As CDevice)
         Dim enmFunction As CR1Ph30PluginTypes.FunctionTreeNodeType = myCurrentFunction
+        Dim objOldParameterInfo As CParameterInfo = myParameterInfo
 
         myTargetDevice = objDevice
         myParameterInfo = New CParameterInfo(myTargetDeviceManagementInfo, myPlugin.MessageBoxTitle, myPlugin.DataFolderPath, _
                                              myPlugin.HelpFolderPath, objDevice)
+        If objOldParameterInfo IsNot Nothing Then
+            myParameterInfo.AbbrListColumn = objOldParameterInfo.AbbrListColumn
+            myParameterInfo.GroupAbbrListColumn = objOldParameterInfo.GroupAbbrListColumn
+            myParameterInfo.ProgramKeyListColumn = objOldParameterInfo.ProgramKeyListColumn
+            myParameterInfo.TrackListColumn = objOldParameterInfo.TrackListColumn
+            myParameterInfo.UserListColumn = objOldParameterInfo.UserListColumn
+        End If
         myParameterInfo.FDeviceView = Me
         ClearViews()
         ReDim myMfpView(CParameterInfo.TreeItem_TimeCompensation)

@@ -8,8 +8,8 @@ Namespace GUI.Setting.Authentication
 ''' Edits the device's authentication setting: the mode (user authentication and account
 ''' tracking), the authentication and server type, the action at a limit, the panel options and
 ''' the entries given to users when both are on. Opened for the counter division, only the entries
-''' given to users can change. The setting is checked (definitions and security level) before it
-''' replaces the device's.
+''' given to users can change. The setting is checked (definitions, security level, the device's
+''' entries) before it replaces the device's.
 ''' </summary>
 Public Class FAuthModeChange
 
@@ -182,6 +182,12 @@ Public Class FAuthModeChange
                 FocusItem(objSecurityErrorItemList(0))
                 myMessageBox.ShowErrorMsgJapanese(strMessage)
             End If
+            Return
+        End If
+        ' The entries given to users come out of the device's entries.
+        If Val(objAuthSetting.AuthMode.AssignedAuthUser) > Val(myDeviceInfo.DeviceData.Authentication.AuthCapability.MaxEntry) Then
+            FocusItem(Fixed.AUTH_SETTING.AuthMode_AssignedAuthUser)
+            myMessageBox.ShowErrorMsg("ValidateError_MaxValue")
             Return
         End If
 

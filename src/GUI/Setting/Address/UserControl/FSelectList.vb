@@ -70,7 +70,11 @@ Public Class FSelectList
                 .Columns.Add(objColumn.Text, objColumn.Width, objColumn.TextAlign)
             Next
             For Each objItem As ListViewItem In lstSource.Items
-                .Items.Add(CType(objItem.Clone(), ListViewItem))
+                Dim strTexts(objItem.SubItems.Count - 1) As String
+                For intSub As Integer = 0 To objItem.SubItems.Count - 1
+                    strTexts(intSub) = objItem.SubItems(intSub).Text
+                Next
+                .Items.Add(New ListViewItem(strTexts)).Tag = objItem.Tag
             Next
             .EndUpdate()
         End With
