@@ -258,6 +258,7 @@ Public Class CAuthTests
                                                                        CUi.Click(f, "btnOK")
                                                                    End Sub)
         CUi.Click(CUi.MenuItem(objWindow, "mnuAuthCounterDivisionChange"))
+        Assert.AreEqual(NodeType.AuthRootType, CUi.Tree(objWindow).SelectedNode.Tag)
         StringAssert.StartsWith("2 / 15", CUi.Find(Of Label)(CUi.ShowNode(Of MfpUserSetting)(objWindow, NodeType.AuthUserType), "lblUserItemCount").Text)
         StringAssert.StartsWith("2 / 5", CUi.Find(Of Label)(CUi.ShowNode(Of MfpTrackSetting)(objWindow, NodeType.AuthAccountType), "lblTrackItemCount").Text)
 
@@ -270,6 +271,7 @@ Public Class CAuthTests
                                                                        CUi.Click(f, "btnOK")
                                                                    End Sub)
         CUi.Click(CUi.MenuItem(objWindow, "mnuAuthModeChange"))
+        Assert.AreEqual(NodeType.AuthRootType, CUi.Tree(objWindow).SelectedNode.Tag)
         Assert.IsNull(CUi.Node(objWindow, NodeType.AuthAccountType))
         Assert.IsNotNull(CUi.Node(objWindow, NodeType.AuthUserType))
         Assert.AreEqual("None", objWindow.TargetDevice.DeviceData.Authentication.AuthSetting.TrackMode.TrackType)

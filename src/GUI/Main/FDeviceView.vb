@@ -777,11 +777,12 @@ Public Class FDeviceView
                 Return
             End If
         End Using
+        Dim enmFunction As CR1Ph30PluginTypes.FunctionTreeNodeType = myCurrentFunction
         myParameterInfo.CreateListColumn(myTargetDevice)
         DisposeView(CParameterInfo.TreeItem_TrackSetting)
         DisposeView(CParameterInfo.TreeItem_UserSetting)
         CreateTree()
-        SelectFunction(myCurrentFunction)
+        SelectFunction(enmFunction)
         myParameterInfo.UpdateTree(myTargetDevice, True, True)
     End Sub
 
