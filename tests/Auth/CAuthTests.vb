@@ -251,6 +251,17 @@ Public Class CAuthTests
         Assert.AreEqual(CUi.Text("ValidateError_MaxValue"), CUi.Messages(1))
         Assert.AreEqual("txtAssignedAuthUser", strFocus)
 
+        ' An empty field is refused and the setting stays.
+        CUi.OnDialog(Of GUI.Setting.Authentication.FAuthModeChange)(Sub(f)
+                                                                       CUi.Find(Of TextBox)(f, "txtAssignedAuthUser").Text = ""
+                                                                       CUi.ClickLater(f, "btnOK")
+                                                                   End Sub)
+        CUi.OnMessage()
+        CUi.OnDialog(Of GUI.Setting.Authentication.FAuthModeChange)(Sub(f) CUi.Click(f, "btnCancel"))
+        CUi.Click(CUi.MenuItem(objWindow, "mnuAuthCounterDivisionChange"))
+        Assert.AreEqual(CUi.Text("ValidateError_Neccesary"), CUi.Messages(2))
+        Assert.AreEqual("10", objWindow.TargetDevice.DeviceData.Authentication.AuthSetting.AuthMode.AssignedAuthUser)
+
         ' The division: 15 of the 20 entries go to users, 5 to accounts.
         CUi.OnDialog(Of GUI.Setting.Authentication.FAuthModeChange)(Sub(f)
                                                                        Assert.IsFalse(CUi.Find(Of ComboBox)(f, "cmbAuthMode").Enabled)
