@@ -85,6 +85,8 @@ Namespace Define.Constant
             FaxConfiguration_IfaxMode_Capability_ResolutionCapability_Resol400_400
             FaxConfiguration_IfaxMode_Capability_ResolutionCapability_Resol600_600
             FaxConfiguration_IfaxMode_Capability_PaperCapability_FaxOriginalWidthA4
+            FaxConfiguration_IfaxMode_Capability_PaperCapability_FaxOriginalWidthB4
+            FaxConfiguration_IfaxMode_Capability_PaperCapability_FaxOriginalWidthA3
             FaxConfiguration_IfaxMode_Capability_Compression_Mh
             FaxConfiguration_IfaxMode_Capability_Compression_Mr
             FaxConfiguration_IfaxMode_Capability_Compression_Mmr

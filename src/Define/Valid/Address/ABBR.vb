@@ -432,13 +432,13 @@ Namespace Define.Valid.Address
 
                                     'B4
                                     If chkDefineItem(.FaxOriginalWidth2, objDefObject.FaxConfiguration.IfaxMode.Capability.PaperCapability.FaxOriginalWidth2) = False Then
-                                        Validater.ErrorItem_ABBR = Define.Constant.Fixed.ABBR.FaxConfiguration_IfaxMode_Capability_PaperCapability_FaxOriginalWidthA4
+                                        Validater.ErrorItem_ABBR = Define.Constant.Fixed.ABBR.FaxConfiguration_IfaxMode_Capability_PaperCapability_FaxOriginalWidthB4
                                         Return (False)
                                     End If
 
                                     'A3
                                     If chkDefineItem(.FaxOriginalWidth3, objDefObject.FaxConfiguration.IfaxMode.Capability.PaperCapability.FaxOriginalWidth3) = False Then
-                                        Validater.ErrorItem_ABBR = Define.Constant.Fixed.ABBR.FaxConfiguration_IfaxMode_Capability_PaperCapability_FaxOriginalWidthA4
+                                        Validater.ErrorItem_ABBR = Define.Constant.Fixed.ABBR.FaxConfiguration_IfaxMode_Capability_PaperCapability_FaxOriginalWidthA3
                                         Return (False)
                                     End If
 
