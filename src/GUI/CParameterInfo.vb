@@ -1019,7 +1019,7 @@ Public Class CParameterInfo
                 Return mySearchKey(TreeItem_FaxRoot)
             Case "Other"
                 Return mySearchKey(TreeItem_FaxMultiLine)
-            Case "Other"
+            Case "JpOther"
                 Return mySearchKey(TreeItem_SecurityRoot)
             ' NO_SETTING selects the last search key slot.
             Case NO_SETTING
