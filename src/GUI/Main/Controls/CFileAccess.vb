@@ -1002,6 +1002,7 @@ Public Class CFileAccess
             objMsgbox.ShowMsgWithProduct("Message_CompleteCreateTabTextFile", MessageBoxButtons.OK)
 
         Catch ex As Exception
+            objMsgbox.ShowSystemErrorMsg(ex.Message)
         Finally
             objOutput = Nothing
             objMsgbox = Nothing
@@ -1098,6 +1099,7 @@ Public Class CFileAccess
             objMsgbox.ShowMsgWithProduct("Message_CompleteCreateTabTextFile", MessageBoxButtons.OK)
 
         Catch ex As Exception
+            objMsgbox.ShowSystemErrorMsg(ex.Message)
         Finally
             objOutput = Nothing
             objMsgbox = Nothing
@@ -1177,6 +1179,7 @@ Public Class CFileAccess
             objMsgbox.ShowMsgWithProduct("Message_CompleteCreateTabTextFile", MessageBoxButtons.OK)
 
         Catch ex As Exception
+            objMsgbox.ShowSystemErrorMsg(ex.Message)
         Finally
             objOutput = Nothing
             objMsgbox = Nothing
