@@ -27,8 +27,8 @@ Public Class FFaxOptionSetting
     End Sub
 
     ''' <summary>
-    ''' Setters store the value only; the radios are filled from the fields once, in the
-    ''' constructor, so values set afterwards are not shown.
+    ''' Setters store the value and refill the radios from the fields, so values set
+    ''' after the constructor are shown.
     ''' </summary>
     Property SendMode() As SendModeType
         Get
@@ -36,6 +36,7 @@ Public Class FFaxOptionSetting
         End Get
         Set(ByVal Value As SendModeType)
             mySendMode = Value
+            Call updateDisplay()
         End Set
     End Property
 
@@ -45,6 +46,7 @@ Public Class FFaxOptionSetting
         End Get
         Set(ByVal Value As TargetModelType)
             myDeviceType = Value
+            Call updateDisplay()
         End Set
     End Property
 
