@@ -52,8 +52,11 @@ Public Class CImportTests
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp2")
         Dim objView As MfpAbbrSetting = CUi.ShowNode(Of MfpAbbrSetting)(objWindow, NodeType.AddressSpeedDialType)
         Dim lstDial As ListView = CUi.Find(Of ListView)(objView, "lstDial")
+        ' With the e-mail entries hidden, the third row shown is slot 4.
+        Dim clbFilter As CheckedListBox = CUi.Find(Of CheckedListBox)(objView, "clbSendModeFilter")
+        clbFilter.SetItemChecked(0, False)
         lstDial.SelectedItems.Clear()
-        lstDial.Items(3).Selected = True
+        lstDial.Items(2).Selected = True
         Dim strAsked As String = ""
         CUserChoice.AskYesNoCancel = Function(o, q, t)
                                          strAsked = q
@@ -63,6 +66,7 @@ Public Class CImportTests
         CUi.Click(CUi.MenuItem(objWindow, "mnuFileImportFromFile"))
 
         StringAssert.Contains("(1996)", strAsked, "free rows from the selected row")
+        clbFilter.SetItemChecked(0, True)
         Dim objAbbrs As CAbbrCollection = objWindow.TargetDevice.DeviceData.Address.AbbrCollection
         CollectionAssert.AreEqual(New String() {"Carol", "", "", "Alice", "Dan", "Bob", "Cy", ""}, objAbbrs.Cast(Of CAbbr).Take(8).Select(Function(a) a.Name).ToArray())
         Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, objAbbrs(5).EditFlag)
