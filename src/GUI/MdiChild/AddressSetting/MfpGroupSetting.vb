@@ -272,6 +272,7 @@ Public Class MfpGroupSetting
                     Me.GetObject(intIndex) = .EditGroupAbbr
                     bolStatusOK = True
                 End If
+                .Dispose()
             End With
         End If
 
