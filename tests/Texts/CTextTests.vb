@@ -21,8 +21,8 @@ Public Class CTextTests
 #Region "Helpers"
     ''' <summary>
     ''' A device with titles 1 "Scanned" and 2 "Invoice", texts 1 "Hello" and 2 "Regards", the
-    ''' first of each the default, and prefix/suffix pair 1 "in-"/"-out"; the window opened on it
-    ''' (with the host's options given).
+    ''' first of each the default, prefix/suffix pair 1 "in-"/"-out" and pair 3 with the suffix
+    ''' "-end" only; the window opened on it (with the host's options given).
     ''' </summary>
     Private Sub OpenDevice(ByVal ParamArray strOptions() As String)
         myBed.MakeDevice("mfp1", Sub(objDevice)
@@ -35,6 +35,8 @@ Public Class CTextTests
                                          .PrefixSettingList(0).EditFlag = CEnumDefine.EEditFlag.NoEditData
                                          .SuffixSettingList(0).Suffix = "-out"
                                          .SuffixSettingList(0).EditFlag = CEnumDefine.EEditFlag.NoEditData
+                                         .SuffixSettingList(2).Suffix = "-end"
+                                         .SuffixSettingList(2).EditFlag = CEnumDefine.EEditFlag.NoEditData
                                          .ScanDefault.SendDetailMode.Email.SubjectNo = "1"
                                          .ScanDefault.SendDetailMode.Email.ContentNo = "1"
                                      End With
@@ -184,6 +186,16 @@ Public Class CTextTests
         Assert.AreEqual("-doc", Scan.SuffixSettingList(1).Suffix)
         Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, Scan.PrefixSettingList(1).EditFlag)
         Assert.AreEqual("02|scan-|-doc", Texts(objPairs.Items(1)))
+
+        ' A pair that held a suffix only is registered: edited, it is updated, not new.
+        CUi.SelectRows(objPairs, 2)
+        CUi.OnDialog(Of PrefixSuffixEdit)(Sub(objEdit)
+                                              CUi.Find(Of Control)(objEdit, "txtPrefix").Text = "top-"
+                                              CUi.Click(objEdit, "btnOK")
+                                          End Sub)
+        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
+        Assert.AreEqual(CEnumDefine.EEditFlag.UpdateData, Scan.PrefixSettingList(2).EditFlag)
+        Assert.AreEqual(CEnumDefine.EEditFlag.UpdateData, Scan.SuffixSettingList(2).EditFlag)
 
         CUi.SelectRows(objPairs, 0)
         CUi.OnMessage(DialogResult.Yes)

@@ -158,9 +158,15 @@ Public Class MfpPrefixSuffixSetting
     ''' <remarks></remarks>
     Private ReadOnly Property OriginalEditFlagData(ByVal intIndex As Integer) As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag
         Get
-            ' Reads only the prefix flag, and reads it from DeviceDataB02, the pre-edit data, not
-            ' from DeviceData.
-            Return m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
+            ' Combines the prefix and suffix flags as EditFlagData does, and reads them from
+            ' DeviceDataB02, the pre-edit data, not from DeviceData.
+            Dim prefixEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
+            Dim suffixEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
+            If prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData And _
+               suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData Then
+                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
+            End If
+            Return prefixEditFlag
         End Get
     End Property
     ''' <summary>
