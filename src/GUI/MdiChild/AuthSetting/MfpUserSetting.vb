@@ -563,6 +563,7 @@ Public Class MfpUserSetting
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
             End If
         End With
+        frmEdit.Dispose()
     End Sub
 
     ''' <summary>
@@ -1022,6 +1023,12 @@ Public Class MfpUserSetting
                 SetEnabledAddButton(IsDataFull())
                 SetEnabledCopyButton(Not isExistDeleted)
         End Select
+
+        If IsDataFull() Then
+            DataEmpty = CParameterInfo.DataEmptyStatus.Normal
+        Else
+            DataEmpty = CParameterInfo.DataEmptyStatus.LimitOver
+        End If
 
         'Update 2013/03/18 クリップボード内を調査し 貼付けボタン制御 clm
         SetEnabledPasteButton(IsExistCopyData(DataEmpty))
@@ -1561,8 +1568,8 @@ Public Class MfpUserSetting
         For intTargetIndex = 0 To objList.Count - 1
             ' Finds the first empty row at or after the start index among the rows shown before
             ' this paste. Items appended in this loop have no row yet, because the list is rebuilt
-            ' only after the loop. After an append, intSearchIndex is -1, so the next search
-            ' starts at row 0.
+            ' only after the loop. After an append, the next search starts past the last row,
+            ' so the remaining items are appended as well.
             intSearchIndex = SearchPasteItemByList(intObjectIndex)
             With m_DeviceInfo.DeviceData.Authentication.UserCollection
 
@@ -1623,7 +1630,11 @@ Public Class MfpUserSetting
                 End If
             End With
             '次の行を指すように変更する
-            intObjectIndex = intSearchIndex + 1
+            If intSearchIndex < 0 Then
+                intObjectIndex = Me.lstUser.Items.Count
+            Else
+                intObjectIndex = intSearchIndex + 1
+            End If
 
         Next intTargetIndex
 
