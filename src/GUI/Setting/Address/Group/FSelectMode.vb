@@ -92,10 +92,9 @@ Public Class FSelectMode
 
             '対象機能
             ctlTargetModel.ObjectToGUI(.Model)
-            ' Both target options are switched off after the send group is loaded, so the dialog
-            ' always opens with them locked; only a later SendGroupChanged can unlock them.
-            ctlTargetModel.MonoEnabled = False
-            ctlTargetModel.ColorEnabled = False
+            ' Both target options are set from the loaded send group, using the same rule as
+            ' SendGroupChanged.
+            SendGroupChanged(Nothing)
 
         End With
     End Sub
