@@ -1715,9 +1715,9 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
                         Call SetErrorMessage(CStr(ctlAutoColor.Tag), objErrorItemCollection)
                     Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ColorInfo_Mode
                         Call SetErrorMessage(CStr(ctlAutoColor.Tag), objErrorItemCollection)
-                    Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_Density, Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_AutoExpo
+                    Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_Density
                         Call SetErrorMessage(CStr(ctlDensity.Tag), objErrorItemCollection)
-                    Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_BackGroundDensity
+                    Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_BackGroundDensity, Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_AutoExpo
                         Call SetErrorMessage(CStr(ctlBackDensity.Tag), objErrorItemCollection)
                     Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_Brightness
                         Call SetErrorMessage(CStr(ctlBrightness.Tag), objErrorItemCollection)
@@ -1820,10 +1820,10 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
                 Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ColorInfo_Mode
                     Call SelectListRow(CStr(ctlAutoColor.Tag))
                     ctlAutoColor.cmbData.Focus()
-                Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_AutoExpo, Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_Density
+                Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_Density
                     Call SelectListRow(CStr(ctlDensity.Tag))
                     ctlDensity.cmbData.Focus()
-                Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_BackGroundDensity
+                Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_BackGroundDensity, Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_AutoExpo
                     Call SelectListRow(CStr(ctlBackDensity.Tag))
                     ctlBackDensity.cmbData.Focus()
                 Case Define.Constant.Fixed.PROGRAM_KEY.JobCommonConfiguration_ImageAdjust_Brightness
