@@ -101,6 +101,10 @@ Public Class CProgramKeyTests
     <Test()> _
     Public Sub ScanSettings_AreStored_OutOfRangeAndForbiddenCombinationsListed()
         Dim objView As MfpProgramKeySetting = OpenKeys(Nothing, LoadedKey(1, "Fax key", "Fax", "Fax", "0312345"))
+        ' The key was loaded without its own scan settings: opened and closed, it keeps that.
+        EditKey(objView, 1, Sub(f)
+                            End Sub)
+        Assert.IsFalse(myWindow.TargetDevice.DeviceData.Address.ProgramKeyCollection(0).IsEnableScanSetting)
         Dim strMark As String = Nothing
         EditKey(objView, 1, Sub(f) OpenDetail(Of Detail.FScanSetting)(f, "btnScanSetting_AcsD", Sub(d)
                                                                        Choose(d, "ctlResolution", "cmbData", "SuperFine")

@@ -232,10 +232,14 @@ Namespace GUI.Setting.Address.ProgramKey
 
             With myEditProgramKey
 
-                ' Both flags are forced to the string "True" before the labels are built. So on
-                ' load both summary labels always show the On text, whatever the stored key held.
-                .EnableCommunicationSetting = Boolean.TrueString
-                .EnableScanSetting = Boolean.TrueString
+                ' An empty flag is set to the string "True" before the labels are built. A stored
+                ' value is kept, so the summary labels show what the key holds.
+                If .EnableCommunicationSetting = "" Then
+                    .EnableCommunicationSetting = Boolean.TrueString
+                End If
+                If .EnableScanSetting = "" Then
+                    .EnableScanSetting = Boolean.TrueString
+                End If
 
 
                 'キー番号
