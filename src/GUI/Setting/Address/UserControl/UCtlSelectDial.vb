@@ -312,6 +312,7 @@ Public Class  UCtlSelectDial
 
             End If
         End With
+        frm.Dispose()
     End Sub
 
 #End Region
