@@ -307,6 +307,7 @@ Public Class UCtlSelectGroup
             End If
 
         End With
+        dlg.Dispose()
 
     End Sub
 #End Region
