@@ -168,6 +168,7 @@ Namespace MainControl
                 ' dialog was closed.
                 .ShowDialog()
                 selectSipFaxType = .SelectSipFaxType
+                .Dispose()
             End With
 
             With device
