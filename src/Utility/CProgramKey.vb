@@ -188,8 +188,8 @@ Namespace Utility
         With objProgramKey
           If .WhatIsMySendMode = CEnumDefine.SendModeType.Abbr Then
             ' The numbers are compared as integers, so "005" and "5" match. A key whose AbbrNo is
-            ' not numeric throws out of this method, since there is no Try here.
-            If CType(.SendConfiguration.AddressInfo.AbbrNo, Integer) = CType(strAbbrNo, Integer) Then
+            ' not numeric is skipped.
+            If IsNumeric(.SendConfiguration.AddressInfo.AbbrNo) AndAlso CType(.SendConfiguration.AddressInfo.AbbrNo, Integer) = CType(strAbbrNo, Integer) Then
               ' The flag is read before SetDefault so that the branch below uses the state the key
               ' had before it was reset.
               Dim preEditFlag As CEnumDefine.EEditFlag = .EditFlag
@@ -210,8 +210,7 @@ Namespace Utility
 
     ''' <summary>
     ''' Returns True at the first Abbr key that links the number. A non-numeric number returns
-    ''' False. An exception while scanning is swallowed and returns False, because a match exits the
-    ''' loop before anything else can throw.
+    ''' False. A key whose AbbrNo is not numeric is skipped.
     ''' </summary>
     Public Shared Function IsFoundLinkAbbrData(ByVal objProgramKeyCollection As CProgramKeyCollection, ByVal strAbbrNo As String) As Boolean
       Dim blnReturnValue As Boolean = False
@@ -220,7 +219,7 @@ Namespace Utility
           For Each objProgramKey As AddressProgramKey In objProgramKeyCollection
             With objProgramKey
               If .WhatIsMySendMode = CEnumDefine.SendModeType.Abbr Then
-                If CType(.SendConfiguration.AddressInfo.AbbrNo, Integer) = CType(strAbbrNo, Integer) Then
+                If IsNumeric(.SendConfiguration.AddressInfo.AbbrNo) AndAlso CType(.SendConfiguration.AddressInfo.AbbrNo, Integer) = CType(strAbbrNo, Integer) Then
                   blnReturnValue = True
                   Exit For
                 End If
@@ -245,9 +244,9 @@ Namespace Utility
       For Each objProgramKey As AddressProgramKey In objProgramKeyCollection
         With objProgramKey
           If .WhatIsMySendMode = CEnumDefine.SendModeType.GroupAbbr Then
-            ' The numbers are compared as integers. A key whose GroupAbbrNo is not numeric throws
-            ' out of this method.
-            If CType(.SendConfiguration.AddressInfo.GroupAbbrNo, Integer) = CType(strGroupAbbrNo, Integer) Then
+            ' The numbers are compared as integers. A key whose GroupAbbrNo is not numeric is
+            ' skipped.
+            If IsNumeric(.SendConfiguration.AddressInfo.GroupAbbrNo) AndAlso CType(.SendConfiguration.AddressInfo.GroupAbbrNo, Integer) = CType(strGroupAbbrNo, Integer) Then
               Dim preEditFlag As CEnumDefine.EEditFlag = .EditFlag
               .SetDefault(False)
               Select Case preEditFlag
@@ -264,7 +263,7 @@ Namespace Utility
 
     ''' <summary>
     ''' Returns True at the first GroupAbbr key that links the number. A non-numeric number returns
-    ''' False, and an exception while scanning returns False.
+    ''' False. A key whose GroupAbbrNo is not numeric is skipped.
     ''' </summary>
     Public Shared Function IsFoundLinkGroupAbbrData(ByVal objProgramKeyCollection As CProgramKeyCollection, ByVal strGroupAbbrNo As String) As Boolean
       Dim blnReturnValue As Boolean = False
@@ -273,7 +272,7 @@ Namespace Utility
           For Each objProgramKey As AddressProgramKey In objProgramKeyCollection
             With objProgramKey
               If .WhatIsMySendMode = CEnumDefine.SendModeType.GroupAbbr Then
-                If CType(.SendConfiguration.AddressInfo.GroupAbbrNo, Integer) = CType(strGroupAbbrNo, Integer) Then
+                If IsNumeric(.SendConfiguration.AddressInfo.GroupAbbrNo) AndAlso CType(.SendConfiguration.AddressInfo.GroupAbbrNo, Integer) = CType(strGroupAbbrNo, Integer) Then
                   blnReturnValue = True
                   Exit For
                 End If
