@@ -431,10 +431,8 @@ Public Class MfpTextSetting
                 Else
                     Select Case blnOriginalEditFlag
                         Case EEditFlag.NoEditData
-                            'No.14
                             .EditFlag = EEditFlag.UpdateData
                         Case EEditFlag.NonData
-                            'No.18
                             .EditFlag = EEditFlag.CreateData
                         Case Else
                     End Select

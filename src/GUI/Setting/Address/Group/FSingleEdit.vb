@@ -509,7 +509,6 @@ Public Class FSingleEdit
             Exit Sub
         End If
 
-        '[NW-580]ListView.SelectedIndicesListView.SelectedItemsListView.CheckedIndicesListView.CheckedItemsを使用していない箇所の修正
         'ユーザーが選択した数と既にグループに選択されている件数の合計が、
         '宛先アドレス帳の最大件数を超えている場合は、エラーメッセージを表示する
         If intCnt > intLimitCnt Then

@@ -892,7 +892,7 @@ Namespace GUI.Setting.Address.ProgramKey
                     SetPanelVisible(ctlGroup, True)
 
                 ' An empty mode shows the same panel as "None".
-                Case "" ''#9 追加
+                Case ""
                     SetPanelVisible(ctlNoSetting, True)
 
                 Case "SipFax"

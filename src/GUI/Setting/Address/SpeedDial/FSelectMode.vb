@@ -211,7 +211,6 @@ Public Class FSelectMode
     ''' Runs on user changes and once from ObjectToGUI for the loaded entry.
     ''' </summary>
     Private Sub mySendModeChanged(ByVal sendModeType As Device.Common.CEnumDefine.SendModeType)
-        '#758
         Select Case sendModeType
             ' Only IP-address and SIP fax use the remote fax model. Every other send type disables
             ' the control.
