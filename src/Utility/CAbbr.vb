@@ -245,14 +245,14 @@ Namespace Utility
       Dim objListColumnCollection As MainControl.CListView.CListColumnCollection = New MainControl.CListView.CListColumnCollection
       With objListColumnCollection
 
-        .Add(New CListView.CListColumn(0, CResource.GetResource("ListColumn_Status", "", ""), 65, HorizontalAlignment.Left, True))  'ステータス
-        .Add(New CListView.CListColumn(1, CResource.GetResource("ListColumn_No", "", ""), 40, HorizontalAlignment.Center, True))  'No.
-        .Add(New CListView.CListColumn(2, CResource.GetResource("ListColumn_DialName", "", ""), 150, HorizontalAlignment.Left, True))  'ダイアル名
-        .Add(New CListView.CListColumn(3, CResource.GetResource("ListColumn_SendMode", "", ""), 55, HorizontalAlignment.Left, True))  '送信モード
-        .Add(New CListView.CListColumn(4, CResource.GetResource("ListColumn_Address", "", ""), -2, HorizontalAlignment.Left, True))  'アドレス
-        .Add(New CListView.CListColumn(5, CResource.GetResource("ListColumn_WellUse", "", ""), 55, HorizontalAlignment.Left, True))  'よく使う場所
+        .Add(New CListView.CListColumn(SUBITEM_EDIT_MODE, CResource.GetResource("ListColumn_Status", "", ""), 65, HorizontalAlignment.Left, True))  'ステータス
+        .Add(New CListView.CListColumn(SUBITEM_NUMBER, CResource.GetResource("ListColumn_No", "", ""), 40, HorizontalAlignment.Center, True))  'No.
+        .Add(New CListView.CListColumn(SUBITEM_NAME, CResource.GetResource("ListColumn_DialName", "", ""), 150, HorizontalAlignment.Left, True))  'ダイアル名
+        .Add(New CListView.CListColumn(SUBITEM_SEND_MODE, CResource.GetResource("ListColumn_SendMode", "", ""), 55, HorizontalAlignment.Left, True))  '送信モード
+        .Add(New CListView.CListColumn(SUBITEM_ADDRESS, CResource.GetResource("ListColumn_Address", "", ""), -2, HorizontalAlignment.Left, True))  'アドレス
+        .Add(New CListView.CListColumn(SUBITEM_WELL_USE, CResource.GetResource("ListColumn_WellUse", "", ""), 55, HorizontalAlignment.Left, True))  'よく使う場所
         'アドレス帳　サーチキー追加 20100302
-        .Add(New CListView.CListColumn(6, CResource.GetResource("ListColumn_SearchKey", "", ""), 55, HorizontalAlignment.Left, True))  'サーチキー
+        .Add(New CListView.CListColumn(SUBITEM_SEARCH_KEY, CResource.GetResource("ListColumn_SearchKey", "", ""), 55, HorizontalAlignment.Left, True))  'サーチキー
       End With
 
       Return objListColumnCollection

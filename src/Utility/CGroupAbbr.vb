@@ -154,12 +154,11 @@ Namespace Utility
             Dim objResult As New CListColumnCollection
 
             With objResult
-                ' Column indexes 0 to 3 match the SUBITEM_ constants. The width -2 makes the
-                ' address column fill the remaining width.
-                .Add(New CListColumn(0, Library.CResource.GetResource("ListColumn_Status", "", ""), 65, HorizontalAlignment.Left, True))
-                .Add(New CListColumn(1, Library.CResource.GetResource("ListColumn_No", "", ""), 40, HorizontalAlignment.Center, True))
-                .Add(New CListColumn(2, Library.CResource.GetResource("ListColumn_GroupName", "", ""), 150, HorizontalAlignment.Left, True))
-                .Add(New CListColumn(3, Library.CResource.GetResource("ListColumn_Address", "", ""), -2, HorizontalAlignment.Left, True))
+                ' The width -2 makes the address column fill the remaining width.
+                .Add(New CListColumn(SUBITEM_EDIT_MODE, Library.CResource.GetResource("ListColumn_Status", "", ""), 65, HorizontalAlignment.Left, True))
+                .Add(New CListColumn(SUBITEM_NUMBER, Library.CResource.GetResource("ListColumn_No", "", ""), 40, HorizontalAlignment.Center, True))
+                .Add(New CListColumn(SUBITEM_NAME, Library.CResource.GetResource("ListColumn_GroupName", "", ""), 150, HorizontalAlignment.Left, True))
+                .Add(New CListColumn(SUBITEM_ADDRESS, Library.CResource.GetResource("ListColumn_Address", "", ""), -2, HorizontalAlignment.Left, True))
             End With
 
             Return objResult

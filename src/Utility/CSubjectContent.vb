@@ -107,13 +107,13 @@ Namespace Utility
         Public Shared Function CreateListContentColumns() As CListColumnCollection
             Dim objListColumnCollection As New CListColumnCollection
             With objListColumnCollection
-                .Add(New CListColumn(0, CResource.GetResource("ListColumn_Status", "", ""), 65, _
+                .Add(New CListColumn(SUBITEM_EDIT_MODE, CResource.GetResource("ListColumn_Status", "", ""), 65, _
                     HorizontalAlignment.Left, True)) ' Status
-                .Add(New CListColumn(1, CResource.GetResource("ListColumn_No", "", ""), 40, _
+                .Add(New CListColumn(SUBITEM_NUMBER, CResource.GetResource("ListColumn_No", "", ""), 40, _
                     HorizontalAlignment.Center, True)) ' No.
                 ' A width of -2 lets the text column take the space left after the 65- and
                 ' 40-pixel columns.
-                .Add(New CListColumn(2, CResource.GetResource("ListColumn_MailText", "", ""), _
+                .Add(New CListColumn(SUBITEM_NAME, CResource.GetResource("ListColumn_MailText", "", ""), _
                             -2, HorizontalAlignment.Left, True)) ' Text
             End With
             Return objListColumnCollection
@@ -122,12 +122,12 @@ Namespace Utility
         Public Shared Function CreateListSubjectColumns() As CListColumnCollection
             Dim objListColumnCollection As New CListColumnCollection
             With objListColumnCollection
-                .Add(New CListColumn(0, CResource.GetResource("ListColumn_Status", "", ""), 65, _
+                .Add(New CListColumn(SUBITEM_EDIT_MODE, CResource.GetResource("ListColumn_Status", "", ""), 65, _
                     HorizontalAlignment.Left, True)) ' Status
-                .Add(New CListColumn(1, CResource.GetResource("ListColumn_No", "", ""), 40, _
+                .Add(New CListColumn(SUBITEM_NUMBER, CResource.GetResource("ListColumn_No", "", ""), 40, _
                     HorizontalAlignment.Center, True)) ' No.
                 ' Same layout as the content columns; only the caption of the last column differs.
-                .Add(New CListColumn(2, CResource.GetResource("ListColumn_MailTitle", "", ""), _
+                .Add(New CListColumn(SUBITEM_NAME, CResource.GetResource("ListColumn_MailTitle", "", ""), _
                             -2, HorizontalAlignment.Left, True)) ' Text
             End With
             Return objListColumnCollection

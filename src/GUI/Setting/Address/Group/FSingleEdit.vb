@@ -19,7 +19,7 @@ Public Class FSingleEdit
     Private Const SUBITEM_EDIT_MODE As Integer = 0
     ''' <summary>
     ''' These indices must match the column order in CreateListColumns and the SubItems order in
-    ''' DispAbbrList. GUIToObject and the selection code use 0 and 1 directly.
+    ''' DispAbbrList.
     ''' </summary>
     Private Const SUBITEM_NUMBER As Integer = 1
     Private Const SUBITEM_NAME As Integer = 2
@@ -333,10 +333,10 @@ Public Class FSingleEdit
                 For i As Integer = 0 To (lstAbbr.Items.Count - 1)
                     ' Selection state lives only in the first column's text. Highlighted but
                     ' unmarked rows are not saved.
-                    If lstAbbr.Items(i).SubItems(0).Text = SELECTED_TEXT_SELECT Then
+                    If lstAbbr.Items(i).SubItems(SUBITEM_EDIT_MODE).Text = SELECTED_TEXT_SELECT Then
                         ' CInt then ToString normalises the shown number, so "007" is stored as
                         ' "7". A non-numeric number column would throw here.
-                        .AbbrNoList.Add(CInt(lstAbbr.Items(i).SubItems(1).Text).ToString)
+                        .AbbrNoList.Add(CInt(lstAbbr.Items(i).SubItems(SUBITEM_NUMBER).Text).ToString)
                     End If
                 Next i
             End If
@@ -416,7 +416,7 @@ Public Class FSingleEdit
 
             If .Items.Count > 0 Then
                 For i = 0 To (.Items.Count - 1)
-                    If .Items(i).SubItems(0).Text = SELECTED_TEXT_SELECT Then
+                    If .Items(i).SubItems(SUBITEM_EDIT_MODE).Text = SELECTED_TEXT_SELECT Then
                         Return True
                     End If
                 Next i
@@ -490,7 +490,7 @@ Public Class FSingleEdit
                     ' intCnt is the group size after this select would apply. Each row is counted
                     ' once even when it is both. For example, 3 marked rows plus 2 highlighted
                     ' unmarked rows gives 5.
-                    If .Selected Or .SubItems(0).Text = SELECTED_TEXT_SELECT Then
+                    If .Selected Or .SubItems(SUBITEM_EDIT_MODE).Text = SELECTED_TEXT_SELECT Then
                         intCnt += 1
                         '-- BOXアドレスのカウント
                         If CType(.Tag, DataObjectV23.Device.Address.CAbbr).IsSendModeTypeBox Then
@@ -537,7 +537,7 @@ Public Class FSingleEdit
             ' because marks changed.
             If .SelectedItems.Count > 0 Then
                 For i = 0 To (.SelectedItems.Count - 1)
-                    .SelectedItems(i).SubItems(0).Text = strSelect
+                    .SelectedItems(i).SubItems(SUBITEM_EDIT_MODE).Text = strSelect
                 Next i
             End If
         End With
@@ -557,7 +557,7 @@ Public Class FSingleEdit
         With lstAbbr
             If .Items.Count > 0 Then
                 For i = 0 To (.Items.Count - 1)
-                    If .Items(i).SubItems(0).Text = SELECTED_TEXT_SELECT Then
+                    If .Items(i).SubItems(SUBITEM_EDIT_MODE).Text = SELECTED_TEXT_SELECT Then
                         intSelectCount += 1
                     End If
                 Next i

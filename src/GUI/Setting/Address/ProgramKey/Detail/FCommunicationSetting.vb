@@ -722,11 +722,10 @@ Public Class FCommunicationSetting
         With Me.lstSetting
             If .Items.Count > 0 Then
                 ' Recomputes the change mark and the shown value, and clears the result, because
-                ' an error reported for the old value may no longer apply. Indexes 0, 3 and 4 are
-                ' COLUMN_STATUS, COLUMN_VALUE and COLUMN_RESULT.
-                .Items(intListIndex).SubItems(0).Text = Me.GetEditMode(Me.GetDisplayData(enmType), Me.GetDefaultData(enmType))
-                .Items(intListIndex).SubItems(3).Text = Me.GetDisplayValue(enmType)
-                .Items(intListIndex).SubItems(4).Text = ""
+                ' an error reported for the old value may no longer apply.
+                .Items(intListIndex).SubItems(COLUMN_STATUS).Text = Me.GetEditMode(Me.GetDisplayData(enmType), Me.GetDefaultData(enmType))
+                .Items(intListIndex).SubItems(COLUMN_VALUE).Text = Me.GetDisplayValue(enmType)
+                .Items(intListIndex).SubItems(COLUMN_RESULT).Text = ""
             End If
         End With
     End Sub
@@ -821,10 +820,10 @@ Public Class FCommunicationSetting
             With .Items(CInt(strListIndex))
                 ' Several errors on the same row are joined with ", ". The status column shows the
                 ' error mark either way.
-                If .SubItems(4).Text = "" Then
-                    .SubItems(4).Text = GetResource(strErrorMessage)
+                If .SubItems(COLUMN_RESULT).Text = "" Then
+                    .SubItems(COLUMN_RESULT).Text = GetResource(strErrorMessage)
                 Else
-                    .SubItems(4).Text &= ", " & GetResource(strErrorMessage)
+                    .SubItems(COLUMN_RESULT).Text &= ", " & GetResource(strErrorMessage)
                 End If
 
                 .SubItems(COLUMN_STATUS).Text = GetResource("EditMode_Error")
