@@ -61,8 +61,7 @@ Public Class CR1Ph30Plugin
 
 
     Public Overrides Function SaveLocalFile(loadFilename As String, loadCryptoKey As String, saveFileName As String, saveCryptoKey As String) As Boolean
-        Dim _Result As Boolean = CLocalFileConctol.SaveLocalFile(loadFilename, loadCryptoKey, saveFileName, saveCryptoKey, m_TargetDeviceManagementInfo, HelpFolderPath)
-        Return _Result
+        Return CLocalFileConctol.SaveLocalFile(loadFilename, loadCryptoKey, saveFileName, saveCryptoKey, m_TargetDeviceManagementInfo, HelpFolderPath)
     End Function
 
     Public Overrides Function SetMarketAreaDataSource(_targetCombobox As ComboBox) As ArrayList

@@ -169,8 +169,7 @@ Namespace Library
         End Function
 
         Public Function GetProgressMsgSearchMFP() As String 'ok 
-            Dim strResult As String = CResource.GetResource("Message_ChangingName")
-            Return strResult
+            Return CResource.GetResource("Message_ChangingName")
         End Function
 
         ''' <summary>

@@ -1017,11 +1017,7 @@ Namespace MainControl
 
             ' upgrade 2.0
             Dim container As CCommonBackupContainer = BackupV23.CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), dev)
-            Dim fileName As String = _FileName
-
-            Dim ret As Boolean = BackupV23.CBackupDataFactory.SaveWithCryptoTo(container, fileName, cryptoKey)
-
-            Return ret
+            Return BackupV23.CBackupDataFactory.SaveWithCryptoTo(container, _FileName, cryptoKey)
 
         End Function
 

@@ -22,11 +22,11 @@ Namespace Utility
     ''' These indices are used as column positions in CreateListColumns, so they must stay in the
     ''' same order as the columns added there.
     ''' </summary>
-    Public Const SUBITEM_EDIT_MODE As Integer = CType(0, Integer)
-    Public Const SUBITEM_NUMBER As Integer = CType(1, Integer)
-    Public Const SUBITEM_NAME As Integer = CType(2, Integer)
-    Public Const SUBITEM_SEND_MODE As Integer = CType(3, Integer)
-    Public Const SUBITEM_ADDRESS As Integer = CType(4, Integer)
+    Public Const SUBITEM_EDIT_MODE As Integer = 0
+    Public Const SUBITEM_NUMBER As Integer = 1
+    Public Const SUBITEM_NAME As Integer = 2
+    Public Const SUBITEM_SEND_MODE As Integer = 3
+    Public Const SUBITEM_ADDRESS As Integer = 4
 #End Region
 
 #Region "Enum"

@@ -52,11 +52,10 @@ Namespace Define.Valid.DeviceInfoDetail
                             setErrorItem(WINDOWS_NETWORK.PrintFunction_SmbPrinterList_ArraySize)
                         End If
                     Else
-                        Dim objSmbPrinterListCount As String = CStr(.SmbPrinterList.Count)
                         ' Entries are checked only when the count matches the definition. On a
                         ' size mismatch only the size error is recorded, and the per-printer
                         ' checks are skipped.
-                        If Not chkDefineItem(objSmbPrinterListCount.ToString, objDefObject.PrintFunction.SmbPrinterList.ArraySize) Then
+                        If Not chkDefineItem(.SmbPrinterList.Count.ToString, objDefObject.PrintFunction.SmbPrinterList.ArraySize) Then
                             setErrorItem(WINDOWS_NETWORK.PrintFunction_SmbPrinterList_ArraySize)
                         Else
                             For i = 0 To .SmbPrinterList.Count - 1
@@ -92,10 +91,9 @@ Namespace Define.Valid.DeviceInfoDetail
                             setErrorItem(WINDOWS_NETWORK.Wins_ServerList_ArraySize)
                         End If
                     Else
-                        Dim objserverListCount As String = CStr(.WinsServerList.Count)
                         ' A count mismatch reports only the list size. None of the servers' own
                         ' fields are checked.
-                        If Not chkDefineItem(objserverListCount.ToString, objDefObject.Wins.ServerList.ArraySize) Then
+                        If Not chkDefineItem(.WinsServerList.Count.ToString, objDefObject.Wins.ServerList.ArraySize) Then
                             setErrorItem(WINDOWS_NETWORK.Wins_ServerList_ArraySize)
                         Else
                             For j = 0 To .WinsServerList.Count - 1

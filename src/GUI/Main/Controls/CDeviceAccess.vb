@@ -80,7 +80,7 @@ Public Class CDeviceAccess
             objSettingAndRequest = .Request
             ' 共通設定
             setCommonSetting(objSettingAndRequest.CommonSetting _
-                            , CType(objDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo.MarketArea = "Japan", Boolean))
+                            , objDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo.MarketArea = "Japan")
             ' ==========================================================================
             ' Adds setting and request data
             ' import limit
@@ -196,7 +196,7 @@ Public Class CDeviceAccess
             ' common setting
             ' 共通設定
             setCommonSetting(.Request.CommonSetting _
-                            , CType(objDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo.MarketArea = "Japan", Boolean))
+                            , objDeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo.MarketArea = "Japan")
 
             ' ==========================================================================
             With .Request.ImportLimitSetting

@@ -61,7 +61,7 @@ Public Class FContentEdit
     Private Sub ObjectToGUI()
         With Me.myEditScan
             ' Pads the number to two digits: 3 shows as "03", and 12 stays "12".
-            Me.lblNumber.Text = CType(.ContentSettingList(Me.myEditIndex).ContentNo, String).PadLeft(2, "0"c)
+            Me.lblNumber.Text = .ContentSettingList(Me.myEditIndex).ContentNo.PadLeft(2, "0"c)
             Me.txtMailInfo.Text = .ContentSettingList(Me.myEditIndex).Content
         End With
     End Sub

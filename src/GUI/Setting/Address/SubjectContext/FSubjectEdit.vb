@@ -63,7 +63,7 @@ Public Class FSubjectEdit
     Private Sub ObjectToGUI()
         With Me.myEditScan
             ' Pads the number to two digits: 3 shows as "03", and 12 stays "12".
-            Me.lblNumber.Text = CType(.SubjectSettingList(Me.myEditIndex).SubjectNo, String).PadLeft(2, "0"c)
+            Me.lblNumber.Text = .SubjectSettingList(Me.myEditIndex).SubjectNo.PadLeft(2, "0"c)
             Me.txtMailInfo.Text = .SubjectSettingList(Me.myEditIndex).SubjectTitle
         End With
     End Sub

@@ -280,7 +280,7 @@ Public Class  UCtlSelectDial
                 Me.lblAbbrName.Text = objAbbr.Name
                 Me.lblSendMode.Text = myParameterInfo.GetSendModeNameSpeedDial(objAbbr.SendConfiguration.AddressInfo.SendMode)
                 Me.lblAddress.Text = myParameterInfo.GetAddressPhone(objAbbr.SendConfiguration.AddressInfo, Nothing, Nothing)
-                lblSendModeImage.ImageIndex = CType(UCtlIconListAddress.GetImageIndex(objAbbr), Integer)
+                lblSendModeImage.ImageIndex = UCtlIconListAddress.GetImageIndex(objAbbr)
 
                 Exit For
             End If

@@ -93,7 +93,6 @@ Namespace GUI.Setting.Address.UserControl
         ''' 項目ID取得
         ''' </summary>
         Public Function GetGUI() As Double
-            Dim strResult As Double = 0
             Dim dblTmpMilli As Double
             Dim intCentMicro As Integer
 
@@ -113,9 +112,8 @@ Namespace GUI.Setting.Address.UserControl
             End Select
 
             CCalc.CentMicroMeterToMilliMeter(intCentMicro, dblTmpMilli)
-            strResult = (dblTmpMilli)
 
-            Return strResult
+            Return dblTmpMilli
 
         End Function
 
@@ -246,8 +244,8 @@ Namespace GUI.Setting.Address.UserControl
             End Select
 
             'セントミクロン単位に変換
-            CCalc.MilliMeterToCentMicroMeter(CDbl(myMaxMilli), intCentMicroMeterMax)
-            CCalc.MilliMeterToCentMicroMeter(CDbl(myMinMilli), intCentMicroMeterMin)
+            CCalc.MilliMeterToCentMicroMeter(myMaxMilli, intCentMicroMeterMax)
+            CCalc.MilliMeterToCentMicroMeter(myMinMilli, intCentMicroMeterMin)
 
             'Min/Max設定(インチ)　※ミクロン（１０^－6乗）表示にならないよう配慮する必要あり。
             GetRangeForInch(intCentMicroMeterMax, intCentMicroMeterMin, myMaxInch, myMinInch)
