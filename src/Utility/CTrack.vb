@@ -21,7 +21,7 @@ Namespace Utility
         Public Const SUBITEM_PRINT_ENABLED As Integer = 2
         Public Const SUBITEM_ENABLED_COLOR_PRINT As Integer = 3
         Public Const SUBITEM_ENABLED_BW_PRINT As Integer = 4
-        Public Const SUBITEM_ENABLED_BW_SEND As Integer = 5
+        Public Const SUBITEM_ENABLED_COLOR_SEND As Integer = 5
         Public Const SUBITEM_TOTAL_LIMIT As Integer = 6
         Public Const SUBITEM_COLOR_LIMIT_MANAGE As Integer = 7
         Public Const SUBITEM_BW_LIMIT_MANAGE As Integer = 8
@@ -370,7 +370,7 @@ Namespace Utility
                 .Add(New MainControl.CListView.CListColumn( _
                     SUBITEM_ENABLED_BW_PRINT, Library.CResource.GetResource("EnableBwPrint", "", ""), 90, HorizontalAlignment.Center, False))
                 .Add(New MainControl.CListView.CListColumn( _
-                    SUBITEM_ENABLED_BW_SEND, Library.CResource.GetResource("EnableColorSend", "", ""), 90, HorizontalAlignment.Center, False))
+                    SUBITEM_ENABLED_COLOR_SEND, Library.CResource.GetResource("EnableColorSend", "", ""), 90, HorizontalAlignment.Center, False))
                 .Add(New MainControl.CListView.CListColumn( _
                     SUBITEM_TOTAL_LIMIT, Library.CResource.GetResource("ListColumn_TotalLimit", "", ""), 90, HorizontalAlignment.Right, True))
                 .Add(New MainControl.CListView.CListColumn( _

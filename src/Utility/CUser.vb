@@ -20,7 +20,7 @@ Public Class CUser
     Public Const SUBITEM_ENABLED_BOX As Integer = 9 'Box
     Public Const SUBITEM_ENABLED_PRINT As Integer = 10
     Public Const SUBITEM_ENABLED_PRINT_SEND As Integer = 11
-    Public Const SUBITEM_ENABLED_BW_SEND As Integer = 12
+    Public Const SUBITEM_ENABLED_COLOR_SEND As Integer = 12
     Public Const SUBITEM_TOTAL_LIMIT As Integer = 13
     Public Const SUBITEM_COLOR_LIMIT_MANAGE As Integer = 14
     Public Const SUBITEM_BW_LIMIT_MANAGE As Integer = 15
@@ -370,7 +370,7 @@ Public Class CUser
             .Add(New MainControl.CListView.CListColumn(SUBITEM_ENABLED_BOX, Library.CResource.GetResource("EnableBox", "", ""), 90, HorizontalAlignment.Center, False))
             .Add(New MainControl.CListView.CListColumn(SUBITEM_ENABLED_PRINT, Library.CResource.GetResource("EnablePrint", "", ""), 90, HorizontalAlignment.Center, False))
             .Add(New MainControl.CListView.CListColumn(SUBITEM_ENABLED_PRINT_SEND, Library.CResource.GetResource("EnablePrintSend", "", ""), 90, HorizontalAlignment.Center, False))
-            .Add(New MainControl.CListView.CListColumn(SUBITEM_ENABLED_BW_SEND, Library.CResource.GetResource("EnableColorSend", "", ""), 90, HorizontalAlignment.Center, False))
+            .Add(New MainControl.CListView.CListColumn(SUBITEM_ENABLED_COLOR_SEND, Library.CResource.GetResource("EnableColorSend", "", ""), 90, HorizontalAlignment.Center, False))
             .Add(New MainControl.CListView.CListColumn(SUBITEM_TOTAL_LIMIT, Library.CResource.GetResource("ListColumn_TotalLimit", "", ""), 90, HorizontalAlignment.Left, True))
             .Add(New MainControl.CListView.CListColumn(SUBITEM_COLOR_LIMIT_MANAGE, Library.CResource.GetResource("ListColumn_ColorLimit", "", ""), 90, HorizontalAlignment.Left, True))
             .Add(New MainControl.CListView.CListColumn(SUBITEM_BW_LIMIT_MANAGE, Library.CResource.GetResource("ListColumn_BwLimit", "", ""), 90, HorizontalAlignment.Left, True))

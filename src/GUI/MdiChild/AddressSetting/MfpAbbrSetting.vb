@@ -219,11 +219,11 @@ Partial Public Class MfpAbbrSetting
     ''' <summary>
     ''' アドレス帳オブジェクトのプロパティ
     ''' </summary>
-    ''' <param name="intListViewItem">ListView選択位置</param>
+    ''' <param name="objListViewItem">ListView選択位置</param>
     ''' <returns>アドレス帳オブジェクト</returns>
     ''' <remarks></remarks>
-    Private Function GetObjectIndex(ByVal intListViewItem As ListViewItem) As Integer
-        Return CInt(intListViewItem.Tag)
+    Private Function GetObjectIndex(ByVal objListViewItem As ListViewItem) As Integer
+        Return CInt(objListViewItem.Tag)
     End Function
 
     ''' <summary>

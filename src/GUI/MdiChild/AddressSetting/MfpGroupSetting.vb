@@ -189,11 +189,11 @@ Public Class MfpGroupSetting
         End Set
     End Property
 
-    Private Function GetObjectIndex(ByVal intListViewItem As ListViewItem) As Integer
+    Private Function GetObjectIndex(ByVal objListViewItem As ListViewItem) As Integer
         ' The Tag holds GroupAbbrNo minus one, set in DispListView. Group number "5" maps to
         ' collection index 4, so this relies on each group sitting at position number-1 in
         ' GroupAbbrCollection.
-        Return CInt(intListViewItem.Tag)
+        Return CInt(objListViewItem.Tag)
     End Function
 
     Private Function SelectedObject(ByVal intSelectedIndex As Integer) As DataObjectV23.Device.Address.CGroupAbbr

@@ -775,7 +775,7 @@ Public Class MfpProgramKeySetting
     '**************************************************************************************************
     '* Method:     GetObjectIndex
     '*
-    '* Parameters: intListViewItem : リストビューのインデックス
+    '* Parameters: objListViewItem : リストビューのインデックス
     '*
     '* Return:     
     '*
@@ -784,8 +784,8 @@ Public Class MfpProgramKeySetting
     '*
     '* Note:
     '**************************************************************************************************
-    Private Function GetObjectIndex(ByVal intListViewItem As ListViewItem) As Integer
-        Return CInt(intListViewItem.Tag)
+    Private Function GetObjectIndex(ByVal objListViewItem As ListViewItem) As Integer
+        Return CInt(objListViewItem.Tag)
     End Function
 
 

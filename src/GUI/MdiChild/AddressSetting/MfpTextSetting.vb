@@ -204,8 +204,8 @@ Public Class MfpTextSetting
     ''' <summary>
     ''' list view 上のアイテムからContentSettingのインデックスを取得します。
     ''' </summary>
-    Private Function GetObjectIndex(ByVal intListViewItem As ListViewItem) As Integer
-        Return (CInt(intListViewItem.Tag))
+    Private Function GetObjectIndex(ByVal objListViewItem As ListViewItem) As Integer
+        Return (CInt(objListViewItem.Tag))
     End Function
 
     Private Function SelectedObject(ByVal intSelectedIndex As Integer) As CContentSetting
@@ -421,15 +421,15 @@ Public Class MfpTextSetting
         If obj.ShowDialog() = DialogResult.OK Then
             With Me(intOjectIndex)
                 '元データを取得する
-                Dim blnOriginalEditFlag As EEditFlag = GetOriginalInfo(intOjectIndex).EditFlag
+                Dim enmOriginalEditFlag As EEditFlag = GetOriginalInfo(intOjectIndex).EditFlag
                 ' If the edited text matches the copy in DeviceDataB02, the original flag comes
                 ' back, so undoing an edit returns the entry to its unchanged state. Otherwise
                 ' NoEditData becomes UpdateData and NonData becomes CreateData, and other flags stay as they
                 ' are.
                 If obj.EditScan.ContentSettingList(intOjectIndex).Content.Equals(GetOriginalInfo(intOjectIndex).Content) = True Then
-                    .EditFlag = blnOriginalEditFlag
+                    .EditFlag = enmOriginalEditFlag
                 Else
-                    Select Case blnOriginalEditFlag
+                    Select Case enmOriginalEditFlag
                         Case EEditFlag.NoEditData
                             .EditFlag = EEditFlag.UpdateData
                         Case EEditFlag.NonData

@@ -218,8 +218,8 @@ Namespace GUI.MdiChild.AddressSetting
             End Set
         End Property
 
-        Private Function GetObjectIndex(ByVal intListViewItem As ListViewItem) As Integer
-            Return CInt(intListViewItem.Tag)
+        Private Function GetObjectIndex(ByVal objListViewItem As ListViewItem) As Integer
+            Return CInt(objListViewItem.Tag)
         End Function
 
         Private Function SelectedObject(ByVal intSelectedIndex As Integer) As CSubjectSetting

@@ -616,8 +616,8 @@ Public Class MfpTrackSetting
 #End Region
 
 #Region "Index¨Object"
-    Private Function GetObjectIndex(ByVal intListViewItem As ListViewItem) As Integer
-        Return CInt(intListViewItem.Tag)
+    Private Function GetObjectIndex(ByVal objListViewItem As ListViewItem) As Integer
+        Return CInt(objListViewItem.Tag)
     End Function
 
 

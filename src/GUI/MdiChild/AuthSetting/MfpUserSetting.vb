@@ -941,11 +941,11 @@ Public Class MfpUserSetting
     ''' <summary>
     ''' リストビューアイテムのオブジェクトインデックスを返す
     ''' </summary>
-    ''' <param name="intListViewItem">リストビューIndex</param>
+    ''' <param name="objListViewItem">リストビューIndex</param>
     ''' <returns>リストビューに表示されたオブジェクトのAddresscollection内インデックス</returns>
     ''' <remarks></remarks>
-    Private Function GetObjectIndex(ByVal intListViewItem As ListViewItem) As Integer
-        Return CInt(intListViewItem.Tag)
+    Private Function GetObjectIndex(ByVal objListViewItem As ListViewItem) As Integer
+        Return CInt(objListViewItem.Tag)
     End Function
 
     Private Function SelectedObject(ByVal intSelectedIndex As Integer) As CUserInfo

@@ -140,16 +140,16 @@ Namespace GUI.Setting.Address.ProgramKey.Detail
 
             ' Example: with the designer width of 816, 816 - 22 = 794, and the first four columns
             ' get 79, 79, 119 and 238.
-            Dim intListWidth As Double = lstSetting.Width - intScrollBarWidth
+            Dim dblListWidth As Double = lstSetting.Width - intScrollBarWidth
 
             ' CInt rounds to the nearest whole number, with halves going to the even one.
-            Dim intWidth1 As Integer = CInt(intListWidth * 0.1)         ' 1列目の幅
-            Dim intWidth2 As Integer = CInt(intListWidth * 0.1)         ' 2列目の幅
-            Dim intWidth3 As Integer = CInt(intListWidth * 0.15)        ' 3列目の幅
-            Dim intWidth4 As Integer = CInt(intListWidth * 0.3)         ' 4列目の幅
+            Dim intWidth1 As Integer = CInt(dblListWidth * 0.1)         ' 1列目の幅
+            Dim intWidth2 As Integer = CInt(dblListWidth * 0.1)         ' 2列目の幅
+            Dim intWidth3 As Integer = CInt(dblListWidth * 0.15)        ' 3列目の幅
+            Dim intWidth4 As Integer = CInt(dblListWidth * 0.3)         ' 4列目の幅
             ' The last column takes the remainder, so the widths always add up to the width used:
             ' for 794 that is 794 - 515 = 279.
-            Dim intWidth5 As Integer = CInt(intListWidth) - (intWidth1 + intWidth2 + intWidth3 + intWidth4)
+            Dim intWidth5 As Integer = CInt(dblListWidth) - (intWidth1 + intWidth2 + intWidth3 + intWidth4)
             ' 5列目の幅
 
             With lstSetting
