@@ -961,7 +961,7 @@ Partial Public Class MfpAbbrSetting
             Return myEmptyCount
         Else
             Dim intEmpty As Integer = 0
-            Dim intIndex As Integer = Me.GetObjectIndex(Me.lstDial.Items(Me.lstDial.SelectedIndices(0)))
+            Dim intIndex As Integer = Me.SelectedObjectIndex(0)
             With m_DeviceInfo.DeviceData.Address
                 For i As Integer = intIndex To .AbbrCollection.Count - 1
                     If Not .AbbrCollection(i).IsEntry Then
@@ -980,7 +980,7 @@ Partial Public Class MfpAbbrSetting
         If Me.lstDial.SelectedItems.Count = 0 Then
             Return 0
         Else
-            Return Me.GetObjectIndex(Me.lstDial.Items(Me.lstDial.SelectedIndices(0)))
+            Return Me.SelectedObjectIndex(0)
         End If
     End Function
     Public Function GetFocusRow() As Integer

@@ -107,38 +107,7 @@ Public Class MfpPrefixSuffixSetting
     ''' <remarks></remarks>
     Private Property EditFlagData(ByVal intIndex As Integer) As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag
         Get
-            Dim prefixEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag
-            Dim suffixEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag
-
-            prefixEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
-            suffixEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
-
-            ' Prefix and suffix share one index but each has its own flag. Both NonData gives
-            ' NonData. One NoEditData with the other NonData gives NoEditData. Any other pair falls
-            ' through to the prefix flag, so the suffix flag is ignored there. SuffixSettingList
-            ' must have an entry at every index that PrefixSettingList has.
-            If prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData And _
-               suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData Then
-
-                ' prefix/suffixの両方が未登録ならば、未登録を返す。
-                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
-
-            ElseIf prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData And _
-                   suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData Then
-
-                ' prefixが登録済で、suffixが未登録ならば、登録済を返す。
-                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
-
-            ElseIf prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData And _
-                   suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData Then
-
-                ' prefixが未登録で、suffixが登録済ならば、登録済を返す。
-                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
-
-            End If
-
-            ' 上記以外ならば、prefixのeditflagを返す。
-            Return prefixEditFlag
+            Return CombinedEditFlag(m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan, intIndex)
         End Get
         Set(ByVal Value As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag)
             ' prefix/suffixの両方にセット
@@ -158,17 +127,47 @@ Public Class MfpPrefixSuffixSetting
     ''' <remarks></remarks>
     Private ReadOnly Property OriginalEditFlagData(ByVal intIndex As Integer) As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag
         Get
-            ' Combines the prefix and suffix flags as EditFlagData does, and reads them from
-            ' DeviceDataB02, the pre-edit data, not from DeviceData.
-            Dim prefixEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
-            Dim suffixEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
-            If prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData And _
-               suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData Then
-                Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
-            End If
-            Return prefixEditFlag
+            ' Combines the flags as EditFlagData does, but from DeviceDataB02, the pre-edit data.
+            Return CombinedEditFlag(m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan, intIndex)
         End Get
     End Property
+    ''' <summary>
+    ''' The flag of pair intIndex in objScan, combined from its prefix and suffix flags.
+    ''' </summary>
+    Private Shared Function CombinedEditFlag(ByVal objScan As v2.DataObjectV23.Device.AdminSetting.Permanent.CScan, ByVal intIndex As Integer) As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag
+        Dim prefixEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag
+        Dim suffixEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag
+
+        prefixEditFlag = objScan.PrefixSettingList(intIndex).EditFlag
+        suffixEditFlag = objScan.SuffixSettingList(intIndex).EditFlag
+
+        ' Prefix and suffix share one index but each has its own flag. Both NonData gives
+        ' NonData. One NoEditData with the other NonData gives NoEditData. Any other pair falls
+        ' through to the prefix flag, so the suffix flag is ignored there. SuffixSettingList
+        ' must have an entry at every index that PrefixSettingList has.
+        If prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData And _
+           suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData Then
+
+            ' prefix/suffixの両方が未登録ならば、未登録を返す。
+            Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData
+
+        ElseIf prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData And _
+               suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData Then
+
+            ' prefixが登録済で、suffixが未登録ならば、登録済を返す。
+            Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
+
+        ElseIf prefixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NonData And _
+               suffixEditFlag = v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData Then
+
+            ' prefixが未登録で、suffixが登録済ならば、登録済を返す。
+            Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditData
+
+        End If
+
+        ' 上記以外ならば、prefixのeditflagを返す。
+        Return prefixEditFlag
+    End Function
     ''' <summary>
     ''' PREFIXデータプロパティー
     ''' </summary>
