@@ -61,6 +61,17 @@ Public Class CTextTests
         Return CUi.Find(Of ListView)(CUi.ShowView(myWindow, enmType), strList)
     End Function
 
+    ''' <summary>Edits the selected row in its dialog: types each text into the box named before it, then OK.</summary>
+    Private Sub EditSelected(Of TDialog As Form)(ByVal ParamArray strBoxesAndTexts() As String)
+        CUi.OnDialog(Of TDialog)(Sub(objEdit)
+                                     For i As Integer = 0 To strBoxesAndTexts.Length - 1 Step 2
+                                         CUi.Find(Of Control)(objEdit, strBoxesAndTexts(i)).Text = strBoxesAndTexts(i + 1)
+                                     Next
+                                     CUi.Click(objEdit, "btnOK")
+                                 End Sub)
+        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
+    End Sub
+
     Private ReadOnly Property Scan() As CScan
         Get
             Return myWindow.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan
@@ -95,11 +106,7 @@ Public Class CTextTests
         OpenDevice()
         Dim objTitles As ListView = ShowList(NodeType.AddressTitleType, "lstTitle")
         CUi.SelectRows(objTitles, 2)
-        CUi.OnDialog(Of FSubjectEdit)(Sub(objEdit)
-                                          CUi.Find(Of Control)(objEdit, "txtMailInfo").Text = "Report"
-                                          CUi.Click(objEdit, "btnOK")
-                                      End Sub)
-        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
+        EditSelected(Of FSubjectEdit)("txtMailInfo", "Report")
         Assert.AreEqual("Report", Scan.SubjectSettingList(2).SubjectTitle)
         Assert.IsTrue(Scan.SubjectSettingList(2).IsEntry)
         Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, Scan.SubjectSettingList(2).EditFlag)
@@ -107,11 +114,7 @@ Public Class CTextTests
 
         Dim objTexts As ListView = ShowList(NodeType.AddressTextType, "lstTitle")
         CUi.SelectRows(objTexts, 1)
-        CUi.OnDialog(Of FContentEdit)(Sub(objEdit)
-                                          CUi.Find(Of Control)(objEdit, "txtMailInfo").Text = "Best regards"
-                                          CUi.Click(objEdit, "btnOK")
-                                      End Sub)
-        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
+        EditSelected(Of FContentEdit)("txtMailInfo", "Best regards")
         Assert.AreEqual("Best regards", Scan.ContentSettingList(1).Content)
         Assert.AreEqual(CEnumDefine.EEditFlag.UpdateData, Scan.ContentSettingList(1).EditFlag)
         Assert.AreEqual("02 |Best regards", Texts(objTexts.Items(1)))
@@ -176,12 +179,7 @@ Public Class CTextTests
         Dim objPairs As ListView = ShowList(NodeType.AddressPrefixSuffixType, "lstData")
         CUi.SelectRows(objPairs, 1)
         Assert.IsFalse(CUi.Find(Of Button)(CUi.View(myWindow), "btnDelete_Acs").Enabled, "an empty pair")
-        CUi.OnDialog(Of PrefixSuffixEdit)(Sub(objEdit)
-                                              CUi.Find(Of Control)(objEdit, "txtPrefix").Text = "scan-"
-                                              CUi.Find(Of Control)(objEdit, "txtSuffix").Text = "-doc"
-                                              CUi.Click(objEdit, "btnOK")
-                                          End Sub)
-        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
+        EditSelected(Of PrefixSuffixEdit)("txtPrefix", "scan-", "txtSuffix", "-doc")
         Assert.AreEqual("scan-", Scan.PrefixSettingList(1).Prefix)
         Assert.AreEqual("-doc", Scan.SuffixSettingList(1).Suffix)
         Assert.AreEqual(CEnumDefine.EEditFlag.CreateData, Scan.PrefixSettingList(1).EditFlag)
@@ -189,11 +187,7 @@ Public Class CTextTests
 
         ' A pair that held a suffix only is registered: edited, it is updated, not new.
         CUi.SelectRows(objPairs, 2)
-        CUi.OnDialog(Of PrefixSuffixEdit)(Sub(objEdit)
-                                              CUi.Find(Of Control)(objEdit, "txtPrefix").Text = "top-"
-                                              CUi.Click(objEdit, "btnOK")
-                                          End Sub)
-        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
+        EditSelected(Of PrefixSuffixEdit)("txtPrefix", "top-")
         Assert.AreEqual(CEnumDefine.EEditFlag.UpdateData, Scan.PrefixSettingList(2).EditFlag)
         Assert.AreEqual(CEnumDefine.EEditFlag.UpdateData, Scan.SuffixSettingList(2).EditFlag)
 
@@ -212,11 +206,7 @@ Public Class CTextTests
         Dim objNode As TreeNode = CUi.SelectNode(myWindow, NodeType.AddressTitleType)
         Dim strPlain As String = objNode.Text
         CUi.SelectRows(objTitles, 1)
-        CUi.OnDialog(Of FSubjectEdit)(Sub(objEdit)
-                                          CUi.Find(Of Control)(objEdit, "txtMailInfo").Text = "Invoices"
-                                          CUi.Click(objEdit, "btnOK")
-                                      End Sub)
-        CUi.Click(CUi.View(myWindow), "btnEdit_AcsD")
+        EditSelected(Of FSubjectEdit)("txtMailInfo", "Invoices")
         Assert.AreNotEqual(strPlain, objNode.Text, "the node is marked")
 
         Dim objPairs As ListView = ShowList(NodeType.AddressPrefixSuffixType, "lstData")
