@@ -208,9 +208,8 @@ Namespace MainControl
 		''' <remarks>Support</remarks>
 		Private Sub loadMfpInfo()
 			Dim loadControll As CLoadController
-			' Any exception ends in this Try. Callers see only m_LoadResult, m_LastSdkError and
-			' m_LastError, which keep their earlier values if the exception came before they were
-			' set.
+			' An exception is shown to the user and ends the load as failed. Callers see only
+			' m_LoadResult, m_LastSdkError and m_LastError.
 			Try
                 ' A first load runs with mode and isAll set, and a reload runs with both cleared.
                 Dim mode As Boolean = Not m_Reload
@@ -239,6 +238,8 @@ Namespace MainControl
 					End If
 				End If
 			Catch ex As Exception
+				Dim msgBox As New Library.CMessageBox(m_Phase2Plugin.MessageBoxTitle)
+				msgBox.ShowSystemErrorMsg(ex.Message)
 			Finally
 				' This runs on success, failure and exception alike.
 				loadControll = Nothing

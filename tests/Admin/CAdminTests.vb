@@ -220,7 +220,10 @@ Public Class CAdminTests
     ''' </summary>
     <Test()> _
     Public Sub RefusedValueElsewhereInTheSection()
-        myBed.MakeDevice("mfp1", Sub(objDevice) objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.CircuitParameter.NumberOfReceive = "99")
+        myBed.MakeDevice("mfp1", Sub(objDevice)
+                                     objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.CircuitParameter.NumberOfReceive = "99"
+                                     objDevice.DeviceData.DeviceAdminSetting.NetworkSetting.TcpipGeneral.Address.AutoConfigList.Add(New Device.AdminSetting.Network.Parameter.CAutoConfig With {.Index = "5"})
+                                 End Sub)
         Dim objWindow As FDeviceView = myBed.OpenWindow("mfp1")
         Dim objFaxNode As TreeNode = CUi.Node(objWindow, NodeType.AdminFaxRootType)
         Dim objLineNode As TreeNode = CUi.Node(objWindow, NodeType.AdminFaxMultiLineType)
@@ -237,6 +240,11 @@ Public Class CAdminTests
         Assert.AreEqual(FontStyle.Bold, objLineNode.NodeFont.Style, "second line")
         StringAssert.Contains("NumberOfReceive", CUi.Find(Of Label)(objView, "lblError").Text)
         Assert.IsFalse(IsWriteEnabled(objWindow))
+
+        ' One automatic address method more than the definition allows is named as such.
+        objView = CUi.ShowNode(Of AbstractMfpView)(objWindow, NodeType.AdminDnsType)
+        EnterInGrid(objView, "Dns/HostName", "mfp-host")
+        StringAssert.Contains("Address_AutoConfigList_ArraySize", CUi.Find(Of Label)(objView, "lblError").Text)
     End Sub
 #End Region
 

@@ -248,6 +248,9 @@ Namespace Define.Constant
             ScanFaxCounterList_ArraySize
             ScanFaxCounterList_ScanFaxCounter_CounterType
             ScanFaxCounterList_ScanFaxCounter_Count
+            TotalSizeCounterList_ArraySize
+            TotalSizeCounterList_SizeCounter_SizeCode
+            TotalSizeCounterList_SizeCounter_Count
         End Enum
 #End Region
 
@@ -255,6 +258,7 @@ Namespace Define.Constant
         Public Enum TCPIP_GENERAL
             Enable
             Address_IpDefinitionMethod
+            Address_AutoConfigList_ArraySize
             Address_AutoConfigList_AutoConfig_Index
             Address_AutoConfigList_AutoConfig_Enable
             Address_IpAddress

@@ -25,13 +25,13 @@ Public Class TcpipGeneral
                 If .AutoConfigList Is Nothing Then
                     ' A missing list on the device counts as zero entries and is compared against
                     ' the defined ArraySize as "0".
-                    If Not chkDefineItem("0", objDefObject.Address.AutoConfigList.ArraySize) Then setErrorItem(Constant.Fixed.TCPIP_GENERAL.Dns_DnsSearchDomainList_ArraySize)
+                    If Not chkDefineItem("0", objDefObject.Address.AutoConfigList.ArraySize) Then setErrorItem(Constant.Fixed.TCPIP_GENERAL.Address_AutoConfigList_ArraySize)
                 Else
                     Dim nSize As Integer = .AutoConfigList.Count
                     ' Entries are compared only when the counts agree. For example, 2 entries
                     ' against a defined ArraySize of "3" give one size error and no entry errors.
                     If Not chkDefineItem(nSize.ToString, objDefObject.Address.AutoConfigList.ArraySize) Then
-                        setErrorItem(Constant.Fixed.TCPIP_GENERAL.Dns_DnsSearchDomainList_ArraySize)
+                        setErrorItem(Constant.Fixed.TCPIP_GENERAL.Address_AutoConfigList_ArraySize)
                     Else
                         For i As Integer = 0 To .AutoConfigList.Count - 1
                             With .AutoConfigList(i)

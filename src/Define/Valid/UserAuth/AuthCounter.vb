@@ -165,12 +165,12 @@ Namespace Define.Valid.UserAuth
                 ' counts as zero entries.
                 If .TotalSizeCounterList Is Nothing Then
                     If chkDefineItem("0", objDefObject.TotalSizeCounterList.ArraySize) = False Then
-                        ErrorItem_AUTH_COUNTER = Constant.Fixed.AUTH_COUNTER.ScanFaxCounterList_ArraySize
+                        ErrorItem_AUTH_COUNTER = Constant.Fixed.AUTH_COUNTER.TotalSizeCounterList_ArraySize
                         Return False
                     End If
                 Else
                     If chkDefineItem(.TotalSizeCounterList.Count.ToString(), objDefObject.TotalSizeCounterList.ArraySize) = False Then
-                        ErrorItem_AUTH_COUNTER = Constant.Fixed.AUTH_COUNTER.ScanFaxCounterList_ArraySize
+                        ErrorItem_AUTH_COUNTER = Constant.Fixed.AUTH_COUNTER.TotalSizeCounterList_ArraySize
                         Return False
                     End If
                     Dim iCnt As Integer
@@ -180,13 +180,13 @@ Namespace Define.Valid.UserAuth
                         ' Entries in this list carry a SizeCode instead of a CounterType. They are
                         ' checked against the SizeCounter definition.
                         If chkDefineItem(.TotalSizeCounterList.Item(iCnt).SizeCode, objDefObject.TotalSizeCounterList.SizeCounter.SizeCode) = False Then
-                            ErrorItem_AUTH_COUNTER = Constant.Fixed.AUTH_COUNTER.ScanFaxCounterList_ScanFaxCounter_CounterType
+                            ErrorItem_AUTH_COUNTER = Constant.Fixed.AUTH_COUNTER.TotalSizeCounterList_SizeCounter_SizeCode
                             ErrorArrayPoint = iCnt
                             Return False
                         End If
 
                         If chkDefineItem(.TotalSizeCounterList.Item(iCnt).Count, objDefObject.TotalSizeCounterList.SizeCounter.Count) = False Then
-                            ErrorItem_AUTH_COUNTER = Constant.Fixed.AUTH_COUNTER.ScanFaxCounterList_ScanFaxCounter_Count
+                            ErrorItem_AUTH_COUNTER = Constant.Fixed.AUTH_COUNTER.TotalSizeCounterList_SizeCounter_Count
                             ErrorArrayPoint = iCnt
                             Return False
                         End If
